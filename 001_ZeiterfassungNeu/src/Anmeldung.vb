@@ -129,14 +129,15 @@ Public Class Anmeldung
                         XtraMessageBox.Show("Sie haben noch kein Passwort hinterlegt. Bitte hinterlegen Sie ein neues Passwort!", Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                         'neues Pw eintragen
-                        Using a As New pass With {.BenutzerID = aktiveBenutzerID}
+                        Passwort.BenutzerID = aktiveBenutzerID
+                        Using a As New Passwort
                             TopMost = False
                             a.ShowDialog()
                         End Using
 
                         'nachträglich prüfen, ob Passwort hinzugefügt wurde
                         Dim table2 As DataTable = sql.SqlDt(String.Format("SELECT passwort FROM Mitarbeiter WHERE BenutzerID = {0};", aktiveBenutzerID), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
-                        If table.Rows.Count > 0 Then
+                        If table2.Rows.Count > 0 Then
                             If Not IsDBNull(table2.Rows(0)("passwort")) Then
 
                                 'Einstellung speichern
@@ -176,7 +177,7 @@ Public Class Anmeldung
     Private Sub EnterMainFrm()
         log.Debug("Start EnterMainFrm()")
         Try
-            Dim frm As New Zeiterfassung With {.aktiverBenutzer = aktiveBenutzerID}
+            Dim frm As Zeiterfassung = My.Forms.Zeiterfassung
 
             'Check codemeter dongle
             log.Info("Codemeter wird abgefragt.")
@@ -275,7 +276,7 @@ Public Class Anmeldung
         CheckEdit1.Text = $"Anmeldung über die Domäne ({Environment.UserDomainName})"
         LabelControl1.Text = AppconfigHelper.ReadConfigValue("DB_Name")
         'gespeicherte Anmeldeeinstellungen setzen
-        If Not AppconfigHelper.ReadConfigValue("PCCheckDomain") = Nothing Then CheckEdit1.Checked = CBool(AppconfigHelper.ReadConfigValue("PCCheckDomain"))
+        CheckEdit1.Checked = My.Settings.PCCheckDomain
         If Not My.Settings.PCUser = Nothing Then
             ComboBoxEdit1.SelectedItem = My.Settings.PCUser
         End If

@@ -330,9 +330,9 @@ Public Class Einstellungen
     End Sub
 
     Private Sub btnChangePW_Click(sender As Object, e As EventArgs) Handles btnChangePW.Click
-        Dim pWindow As New pass
+        Dim pWindow As New Passwort
         pWindow.BenutzerID = benutzerid
-        Using ze As pass = pWindow
+        Using ze As Passwort = pWindow
             ze.ShowDialog()
         End Using
     End Sub
@@ -425,8 +425,8 @@ Public Class Einstellungen
                 Dim resizer As New SaveResizedImage
                 ' The picked file is handed over with a target path in LocalApplicationData under
                 ' the same file name. The next lines assume a file now exists at that path.
-                resizer.j(Image.FromFile(myImageFile), String.Format("{0}\{1}", Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), IO.Path.GetFileName(myImageFile)), 128)
-                myImageFile = String.Format("{0}\{1}", Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), IO.Path.GetFileName(myImageFile))
+                resizer.SaveResizedImage(Image.FromFile(myImageFile), IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), IO.Path.GetFileName(myImageFile)), 128)
+                myImageFile = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), IO.Path.GetFileName(myImageFile))
                 Me.PictureEdit1.Image = Image.FromFile(myImageFile)
 
                 Try

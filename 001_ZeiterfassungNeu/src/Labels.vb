@@ -20,9 +20,8 @@ Public Class Labels
         ' control.
         For Each item As LayoutControlItem In LayoutControlGroup2.Items
             If TypeOf item.Control Is ColorPickEdit Then
-                ' Stored as "A,R,G,B". For example, opaque red is "255,255,0,0"; refreshform
-                ' parses this same order.
-                sql.SqlSET($"UPDATE grund SET Farbe = '{CType(item.Control, ColorPickEdit).Color.A},{CType(item.Control, ColorPickEdit).Color.R},{CType(item.Control, ColorPickEdit).Color.G},{CType(item.Control, ColorPickEdit).Color.B}' WHERE ID = {CType(item.Control, ColorPickEdit).Name};", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
+                ' Stored as the packed ARGB integer that every reader of grund.Farbe takes.
+                sql.SqlSET($"UPDATE grund SET Farbe = '{CType(item.Control, ColorPickEdit).Color.ToArgb()}' WHERE ID = {CType(item.Control, ColorPickEdit).Name};", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
             ElseIf TypeOf item.Control Is TextEdit Then
                 sql.SqlSET($"UPDATE grund SET Bezeichnung = '{CType(item.Control, TextEdit).Text.Replace("'", "''")}' WHERE ID = {CType(item.Control, TextEdit).Name};", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
             ElseIf TypeOf item.Control Is CheckBox Then
@@ -59,9 +58,7 @@ Public Class Labels
             simpletext.TextVisible = False
             Dim colorvar As New ColorPickEdit With {.Name = dt.Rows(i)("ID")}
             If dt.Rows(i)("Farbe").ToString <> Nothing Then
-                ' Expects exactly four comma-separated integers in A,R,G,B order.
-                Dim var As String() = dt.Rows(i)("Farbe").ToString.Split(",")
-                colorvar.Color = System.Drawing.Color.FromArgb(CInt(var(0)), CInt(var(1)), CInt(var(2)), CInt(var(3)))
+                colorvar.Color = System.Drawing.Color.FromArgb(CInt(dt.Rows(i)("Farbe")))
             End If
             Dim colour As LayoutControlItem = New LayoutControlItem(LayoutControl1, colorvar)
             colour.TextVisible = False

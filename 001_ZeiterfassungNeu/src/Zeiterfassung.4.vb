@@ -29,8 +29,8 @@ Partial Public Class Zeiterfassung
         log.Debug("Start Sub New()")
         Try
             aktiverBenutzer = Anmeldung.aktiveBenutzerID
-            _constring = AppconfigHelper.ReadConfigValue("DB_Connectionstring")
-            _dbart = AppconfigHelper.ReadConfigValue("DB_Art")
+            constring = AppconfigHelper.ReadConfigValue("DB_Connectionstring")
+            dbart = AppconfigHelper.ReadConfigValue("DB_Art")
             ' The wait form covers InitializeComponent only. Any exception in the constructor is
             ' logged and swallowed, so the form can still be created with settings missing.
             SplashScreenManager.ShowForm(Me, GetType(ZeiterfassungNeu.WaitForm1), False, False, False)
@@ -54,8 +54,7 @@ Partial Public Class Zeiterfassung
         ' midnight today. The parse uses the current culture.
         DatumDashboardVon.DateTime = CDate(Now.ToString("dd.MM.yyyy"))
         DatumDashboardBis.DateTime = CDate(Now.ToString("dd.MM.yyyy"))
-        ' Labels, statuses and appointments are emptied here because LabelsEintragen and
-        ' StatusEintragen only append.
+        ' Labels, statuses and appointments start empty.
         SchedulerStorage1.Appointments.Labels.Clear()
         SchedulerStorage1.Appointments.Statuses.Clear()
         SchedulerStorage1.Appointments.Clear()
@@ -86,6 +85,7 @@ Partial Public Class Zeiterfassung
         HoleMitarbeiter()
         LabelsEintragen()
         StatusEintragen()
+        AktionenEintragen()
         ' The active user's ID is also the Name of that user's NavBar item, which is looked up
         ' below to select it.
         selectedItem = CStr(Anmeldung.aktiveBenutzerID)
@@ -195,8 +195,110 @@ Partial Public Class Zeiterfassung
         log.Debug("Ende HoleMitarbeiter()")
     End Sub
 
+    Public Sub HoleMitarbeitergruppen()
+        log.Debug("Start HoleMitarbeitergruppen()")
+        ' One group per Benutzergruppen row in gruppenid order, so HoleMitarbeiter can use the
+        ' gruppe value as the group index.
+        Dim dtGruppen As DataTable = sql.SqlDt("SELECT Bezeichnung FROM Benutzergruppen ORDER BY gruppenid ASC;", constring, dbart)
+        NavBarControl1.Groups.Clear()
+        For i = 0 To dtGruppen.Rows.Count - 1
+            NavBarControl1.Groups.Add(New DevExpress.XtraNavBar.NavBarGroup(CStr(dtGruppen.Rows(i)("Bezeichnung"))) With {.Expanded = True})
+        Next
+        log.Debug("Ende HoleMitarbeitergruppen()")
+    End Sub
+
+    Public Shared Function HoleEigeneGruppe(benutzerID As Integer) As Integer
+        Dim dt As DataTable = sql.SqlDt("SELECT gruppe FROM Mitarbeiter WHERE BenutzerID = @id;", ReadConfigValue("DB_Connectionstring"), ReadConfigValue("DB_Art"), New SqlParameter("@id", benutzerID))
+        If dt IsNot Nothing AndAlso dt.Rows.Count > 0 AndAlso Not IsDBNull(dt.Rows(0)(0)) Then Return CInt(dt.Rows(0)(0))
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' Vornamen der aktiven Mitarbeiter für die Anmeldung; läuft vor jedem Hauptfenster, daher Shared.
+    ''' </summary>
+    Public Shared Function HoleDBBenutzer() As String()
+        Dim dt As DataTable = sql.SqlDt("SELECT Vorname FROM Mitarbeiter WHERE Aktiv = 1 AND BenutzerID > 0 ORDER BY Vorname;", ReadConfigValue("DB_Connectionstring"), ReadConfigValue("DB_Art"))
+        If dt Is Nothing Then Return New String() {}
+        Return (From r As DataRow In dt.Rows Select CStr(r("Vorname"))).ToArray()
+    End Function
+
+    Private Sub SchedulerStorage1_FetchAppointments(sender As Object, e As FetchAppointmentsEventArgs) Handles SchedulerStorage1.FetchAppointments
+        SchedulerStorage1_FetchAppointmentsExtracted(viewsUnlocked)
+    End Sub
+
+    Private Sub SchedulerStorage1_FetchAppointmentsExtracted(viewsUnlocked As Boolean)
+        log.Debug("Start SchedulerStorage1_FetchAppointmentsExtracted()")
+        ' Nothing is fetched before groups, employees, labels and statuses are loaded.
+        If Not viewsUnlocked Then Exit Sub
+        Dim bereich As TimeIntervalCollection = SchedulerControl1.ActiveView.GetVisibleIntervals()
+        ' Employee "0" stands for all employees, which only admins get.
+        Dim alle As Integer = If(selectedItem = "0" AndAlso recht = 0, 1, 0)
+        Dim dt As DataTable = sql.SqlDt("SELECT s.ID, s.BenutzerID, s.Datum, ISNULL(s.Datum_End, GETDATE()) AS Datum_End, s.Grund, s.notiz, m.gruppe, m.Vorname + ' ' + m.Nachname + ISNULL(' - ' + g.Bezeichnung, '') AS Betreff FROM stempel s JOIN Mitarbeiter m ON m.BenutzerID = s.BenutzerID LEFT JOIN grund g ON g.ID = s.Grund WHERE s.sichtbar = 1 AND s.Status <> 2 AND s.Datum < @bis AND ISNULL(s.Datum_End, GETDATE()) > @von AND (@alle = 1 OR s.BenutzerID = @id);", constring, dbart,
+                                        New SqlParameter("@von", bereich.Start), New SqlParameter("@bis", bereich.End), New SqlParameter("@alle", alle), New SqlParameter("@id", If(selectedItem, CStr(aktiverBenutzer))))
+        With SchedulerStorage1.Appointments.Mappings
+            .AppointmentId = "ID"
+            .Start = "Datum"
+            .End = "Datum_End"
+            .Subject = "Betreff"
+            .Description = "notiz"
+            .ResourceId = "BenutzerID"
+            .Status = "Grund"
+            .StatusConverter = New StatusConverter
+            .Label = "gruppe"
+            .LabelConverter = New LabelConverter
+        End With
+        SchedulerStorage1.Appointments.DataSource = dt
+        ResourceMapping(selectedItem, Nothing)
+        log.Debug("Ende SchedulerStorage1_FetchAppointmentsExtracted()")
+    End Sub
+
+    Private Sub FeiertageEintragen()
+        log.Debug("Start FeiertageEintragen()")
+        ' Only the holidays switched on in the settings (key = name) are marked in the calendar.
+        Dim feiertage As FeiertagLogic = FeiertagLogic.GetInstance(Now.Year)
+        For Each f As Feiertag In feiertage.FesteFeiertage.Concat(feiertage.VariableFeiertage)
+            If CBool(ReadConfigValue(Trim(f.Name))) Then SchedulerControl1.WorkDays.Add(New Holiday(f.Datum, f.Name))
+        Next
+        log.Debug("Ende FeiertageEintragen()")
+    End Sub
+
+    Private Sub CheckForUpdateAndUpdate()
+        log.Debug("Start CheckForUpdateAndUpdate()")
+        If My.Settings.Update AndAlso IsConnectionAvailable() Then
+            Try
+                Dim neueVersion As New Version(New Net.WebClient().DownloadString(remotepath & "version.txt").Trim())
+                If neueVersion > New Version(Application.ProductVersion) Then
+                    XtraMessageBox.Show($"Eine neue Version ({neueVersion}) ist verfügbar.", ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Using frm As New Changelog
+                        frm.ShowDialog()
+                    End Using
+                End If
+            Catch ex As Exception
+                log.Error(ex.Message, ex)
+            End Try
+        End If
+        log.Debug("Ende CheckForUpdateAndUpdate()")
+    End Sub
+
+    ''' <summary>
+    ''' True, wenn der Update-Server (Host von remotepath) antwortet.
+    ''' </summary>
+    Public Shared Function IsConnectionAvailable() As Boolean
+        Try
+            Dim anfrage As Net.WebRequest = Net.WebRequest.Create(New Uri(remotepath).GetLeftPart(UriPartial.Authority))
+            anfrage.Timeout = 5000
+            anfrage.GetResponse().Close()
+            Return True
+        Catch ex As Net.WebException When ex.Response IsNot Nothing
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
     Public Sub StatusEintragen()
         log.Debug("Start StatusEintragen()")
+        SchedulerStorage1.Appointments.Statuses.Clear()
         Dim dtStatus As DataTable
         dtStatus = sql.SqlDt("SELECT Bezeichnung,Farbe FROM Grund;", constring, dbart)
 
@@ -220,6 +322,7 @@ Partial Public Class Zeiterfassung
 
     Public Sub LabelsEintragen()
         log.Debug("Start LabelsEintragen()")
+        SchedulerStorage1.Appointments.Labels.Clear()
         Dim dtAppointment As DataTable
         dtAppointment = sql.SqlDt("SELECT Farbe,Bezeichnung FROM Benutzergruppen ORDER BY gruppenid ASC;", constring, dbart)
         For i = 0 To dtAppointment.Rows.Count - 1 Step 1

@@ -29,7 +29,7 @@ Partial Public Class Zeiterfassung
 
 #Region "Apt Changed"
 
-    Private Sub SchedulerStorage1_AppointmentsChanged(sender As Object, e As PersistentObjectsEventArgs)
+    Private Sub SchedulerStorage1_AppointmentsChanged(sender As Object, e As PersistentObjectsEventArgs) Handles SchedulerStorage1.AppointmentsChanged
         log.Debug("Start SchedulerStorage1_AppointmentsChanged()")
         ' recht 0 always writes. Values above 0 need the EintraegeAendern setting. Negative values
         ' write nothing and show no message.
@@ -57,7 +57,7 @@ Partial Public Class Zeiterfassung
 #End Region
 #Region "NavBar Changes"
 
-    Private Sub NavBarControl1_SelectedLinkChanged(sender As Object, e As DevExpress.XtraNavBar.ViewInfo.NavBarSelectedLinkChangedEventArgs)
+    Private Sub NavBarControl1_SelectedLinkChanged(sender As Object, e As DevExpress.XtraNavBar.ViewInfo.NavBarSelectedLinkChangedEventArgs) Handles NavBarControl1.SelectedLinkChanged
         log.Debug("Start NavBarControl1_SelectedLinkChanged()")
         Dim group As NavBarGroup = e.Group
         If Not (group.SelectedLink Is Nothing) Then
@@ -126,7 +126,7 @@ Partial Public Class Zeiterfassung
 #End Region
 #Region "Eintrag löschen"
 
-    Private Sub SchedulerStorage1_AppointmentDeleting(sender As Object, e As PersistentObjectCancelEventArgs)
+    Private Sub SchedulerStorage1_AppointmentDeleting(sender As Object, e As PersistentObjectCancelEventArgs) Handles SchedulerStorage1.AppointmentDeleting
         log.Debug("Start SchedulerStorage1_AppointmentDeleting()")
 
         ' Any value other than 0, 1 or 2 neither calls DeleteApt nor cancels, so the appointment
@@ -179,6 +179,7 @@ Partial Public Class Zeiterfassung
         HoleMitarbeiter()
         LabelsEintragen()
         StatusEintragen()
+        AktionenEintragen()
         HoleAnzahlderAnfragen()
         rechteAktualisieren(recht)
 
@@ -275,13 +276,13 @@ Partial Public Class Zeiterfassung
     End Sub
 #End Region
 
-    Private Sub schedulerControl2_InitAppointmentDisplayText(sender As Object, e As AppointmentDisplayTextEventArgs)
+    Private Sub schedulerControl2_InitAppointmentDisplayText(sender As Object, e As AppointmentDisplayTextEventArgs) Handles SchedulerControl2.InitAppointmentDisplayText
         e.Text = e.Appointment.Subject
     End Sub
 
-    Private Sub fillDataUrlaubScheduler(query As String)
+    Private Sub fillDataUrlaubScheduler(query As String, ParamArray parameter As SqlParameter())
         log.Debug("Start fillDataUrlaubScheduler()")
-        Dim dt As DataTable = sql.SqlDt(query, constring, dbart)
+        Dim dt As DataTable = sql.SqlDt(query, constring, dbart, parameter)
 
         ' The storage is refilled only when the row count differs from the appointment count. A
         ' result with the same count but different rows leaves the old appointments on screen.
@@ -376,7 +377,7 @@ Partial Public Class Zeiterfassung
         log.Debug("Ende fillDataUrlaubScheduler()")
     End Sub
 
-    Private Sub GridView3_RowStyle(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs)
+    Private Sub GridView3_RowStyle(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs) Handles GridView3.RowStyle
         log.Debug("Start GridView3_RowStyle()")
         ' Negative row handles, such as group rows and the new item row, keep their default
         ' colour.
@@ -385,6 +386,155 @@ Partial Public Class Zeiterfassung
         End If
         log.Debug("Ende GridView3_RowStyle()")
     End Sub
+
+    Private Sub GridView1_RowStyle(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs) Handles GridView1.RowStyle
+        If e.RowHandle >= 0 Then
+            e.Appearance.BackColor = Color.LightGoldenrodYellow
+        End If
+    End Sub
+
+    Private Sub GridView2_RowStyle(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs) Handles GridView2.RowStyle
+        If e.RowHandle >= 0 Then
+            e.Appearance.BackColor = Color.LightGreen
+        End If
+    End Sub
+
+    Public Sub HoleAnzahlderAnfragen()
+        log.Debug("Start HoleAnzahlderAnfragen()")
+        ' Requests are entries whose reason needs confirmation. Right 2 sees only its own, right 1
+        ' those of its group, admins all of them.
+        Dim abfrage As String = "SELECT s.ID, s.BenutzerID, s.Datum, s.Datum_End, s.Datum AS Start, s.Datum_End AS Ende, CASE WHEN DATEDIFF(HOUR, s.Datum, s.Datum_End) < 8 THEN 0.5 ELSE 1 END AS Dauer, s.notiz, s.verkettung, s.sichtbar, s.grund, m.gruppe, m.Vorname + ' ' + m.Nachname AS Name, g.Bezeichnung AS Status FROM stempel s JOIN Mitarbeiter m ON m.BenutzerID = s.BenutzerID JOIN grund g ON g.ID = s.Grund WHERE g.bestaetigung = 1 AND (@recht = 0 OR (@recht = 1 AND m.gruppe = @gruppe) OR s.BenutzerID = @id)"
+        Dim parameter = Function() New SqlParameter() {New SqlParameter("@recht", recht), New SqlParameter("@gruppe", HoleEigeneGruppe(angemeldeterBenutzer)), New SqlParameter("@id", angemeldeterBenutzer)}
+        Dim gitter() As GridControl = {GridControl1, GridControl2, GridControl3}
+        ' Status 0 pending, 1 approved, 2 rejected; a chain of days becomes one row.
+        For status As Integer = 0 To 2
+            Dim dt As DataTable = sql.SqlDt(abfrage & " AND s.Status = @status ORDER BY s.Datum;", constring, dbart, parameter().Concat({New SqlParameter("@status", status)}).ToArray())
+            gitter(status).DataSource = GetDtUrlaub(New List(Of String), dt)
+        Next
+        lcgAusstehendeAntraege.Text = $"ausstehende Anträge ({GridView1.RowCount})"
+        fillDataUrlaubScheduler(abfrage & ";", parameter())
+        If GridControl1.ContextMenuStrip Is Nothing Then
+            GridControl1.ContextMenuStrip = New ContextMenuStrip()
+            For Each art As ButtonArt In [Enum].GetValues(GetType(ButtonArt))
+                GridControl1.ContextMenuStrip.Items.Add(art.ToString(), Nothing, Sub() AnfrageBearbeiten(art))
+            Next
+        End If
+        log.Debug("Ende HoleAnzahlderAnfragen()")
+    End Sub
+
+    Private Sub AnfrageBearbeiten(art As ButtonArt)
+        log.Debug("Start AnfrageBearbeiten()")
+        If GridView1.FocusedRowHandle < 0 Then Exit Sub
+        ' The whole chain of the focused pending request is handled at once.
+        Dim bedingung As String = " WHERE Status = 0 AND (ID = @id OR verkettung = (SELECT verkettung FROM stempel WHERE ID = @id));"
+        Dim stempelID As New SqlParameter("@id", CInt(GridView1.GetFocusedRowCellValue("id")))
+        If art = ButtonArt.Zurückziehen Then
+            If CInt(GridView1.GetFocusedRowCellValue("BenutzerID")) <> angemeldeterBenutzer Then
+                XtraMessageBox.Show("Nur der Antragsteller kann den Antrag zurückziehen.", ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
+            End If
+            sql.SqlSET("DELETE FROM stempel" & bedingung, constring, dbart, stempelID)
+        ElseIf recht = 2 Then
+            XtraMessageBox.Show("Die Funktion wurde von der Administration deaktiviert.", ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        Else
+            Dim bestaetigt As Integer = If(art = ButtonArt.Bestätigen, 1, 0)
+            sql.SqlSET("UPDATE stempel SET Status = @status, sichtbar = @sichtbar" & bedingung, constring, dbart, New SqlParameter("@status", If(bestaetigt = 1, 1, 2)), New SqlParameter("@sichtbar", bestaetigt), stempelID)
+        End If
+        refreshdata()
+        log.Debug("Ende AnfrageBearbeiten()")
+    End Sub
+
+    Private Function CheckResEintrag(benutzerid As Object) As Boolean
+        For Each res As Resource In SchedulerControl2.Storage.Resources.Items
+            If res.Id.Equals(benutzerid) Then Return True
+        Next
+        Return False
+    End Function
+
+    Public Sub ZeitInfoSchreiben2(boolStichtag As Boolean)
+        log.Debug("Start ZeitInfoSchreiben2()")
+        If selectedItem Is Nothing OrElse DateEdit1.EditValue Is Nothing OrElse DateEdit2.EditValue Is Nothing Then Exit Sub
+        Dim benutzer As Integer = CInt(selectedItem)
+        Dim von As Date = DateEdit1.DateTime.Date
+        Dim bis As Date = DateEdit2.DateTime.Date
+        Dim ist As New TimeSpan(GetWorkingTime(von, bis, selectedItem, boolStichtag))
+        Dim soll As New TimeSpan(GetTargetTime(von, bis, boolStichtag))
+        ' Compensation bookings (hours) reduce the balance, as in the working-time overview.
+        Dim gegenbuchung As Integer = GetGegenbuchungen(benutzer, von, bis).Sum(Function(g) g.dauer)
+        Dim saldo As TimeSpan = ist - soll - TimeSpan.FromHours(gegenbuchung)
+        Dim anspruch As Double = GetTotalHolidaysThisYear(benutzer)
+        Dim genommen As Double = CDbl(GetClaimedHolidayAmount(benutzer, New Date(von.Year, 1, 1).ToString(), New Date(von.Year, 12, 31).ToString()))
+        Dim vorjahr As Double = CDbl(GetResturlaubVorjahr(selectedItem))
+        Dim stichtag As Date? = GetStichtag()
+        Dim zeilen As New List(Of String) From {
+            $"Istzeit: {Math.Floor(ist.TotalHours)}:{ist.Minutes:00} Std.",
+            $"Sollzeit: {Math.Floor(soll.TotalHours)}:{soll.Minutes:00} Std.",
+            $"Gegenbuchungen: {gegenbuchung} Std.",
+            $"Saldo: {If(saldo.Ticks < 0, "-", "")}{Math.Floor(saldo.Duration.TotalHours)}:{saldo.Duration.Minutes:00} Std.",
+            $"Urlaubsanspruch {von.Year}: {anspruch} Tage",
+            $"Urlaub genommen: {genommen} Tage",
+            $"Resturlaub: {anspruch + vorjahr - genommen} Tage",
+            $"Resturlaub Vorjahr: {vorjahr} Tage"}
+        If stichtag.HasValue Then zeilen.Add($"Stichtag: {stichtag:dd.MM.yyyy}")
+        lcgAuswertung.Clear()
+        For Each zeile In zeilen
+            lcgAuswertung.AddItem(New DevExpress.XtraLayout.SimpleLabelItem() With {.Text = zeile})
+        Next
+        log.Debug("Ende ZeitInfoSchreiben2()")
+    End Sub
+
+    Private Sub DateEdit_EditValueChanged(sender As Object, e As EventArgs) Handles DateEdit1.EditValueChanged, DateEdit2.EditValueChanged
+        ZeitInfoSchreiben2(boolStichtag)
+    End Sub
+
+#Region "Menüpunkte"
+    Private Sub BarButtonItem12_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem12.ItemClick
+        Using frm As New Status
+            frm.ShowDialog()
+        End Using
+        refreshdata()
+    End Sub
+
+    Private Sub BarButtonItem19_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem19.ItemClick
+        Using frm As New Tasks
+            frm.ShowDialog()
+        End Using
+    End Sub
+
+    Private Sub BarButtonItem20_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem20.ItemClick
+        Using frm As New Meine_Macros
+            frm.ShowDialog()
+        End Using
+    End Sub
+
+    Private Sub BarButtonItem24_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem24.ItemClick
+        Using frm As New Info
+            frm.ShowDialog()
+        End Using
+    End Sub
+
+    Private Sub BarButtonItem25_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem25.ItemClick
+        Using frm As New Einführung
+            frm.ShowDialog()
+        End Using
+    End Sub
+
+    Private Sub BarButtonItem51_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem51.ItemClick
+        Using frm As New Überstundenausgleich
+            frm.ShowDialog()
+        End Using
+    End Sub
+
+    Private Sub BtnViewDiagrammAnsicht_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BtnViewDiagrammAnsicht.ItemClick
+        lcgMainDashboardViewer.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
+        AuswertungAnpassen(DatumDashboardVon.DateTime, DatumDashboardBis.DateTime, If(selectedItem, CStr(aktiverBenutzer)))
+    End Sub
+
+    Private Sub DatumDashboard_EditValueChanged(sender As Object, e As EventArgs) Handles DatumDashboardVon.EditValueChanged, DatumDashboardBis.EditValueChanged
+        If lcgMainDashboardViewer.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always Then AuswertungAnpassen(DatumDashboardVon.DateTime, DatumDashboardBis.DateTime, If(selectedItem, CStr(aktiverBenutzer)))
+    End Sub
+#End Region
 
     Private Sub ResourceMapping(benutzer As String, gruppe As String)
         Dim ds As New DataSet()

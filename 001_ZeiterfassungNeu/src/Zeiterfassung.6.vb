@@ -456,6 +456,44 @@ Partial Public Class Zeiterfassung
 
         log.Debug("Ende Einstempeln")
     End Sub
+
+    Private Sub AktionenEintragen()
+        log.Debug("Start AktionenEintragen()")
+        ' "Actions" > "Action" holds one item per active reason, its Id being the reason's ID; 0 is
+        ' the plain clock in/out.
+        Dim dtGruende As DataTable = sql.SqlDt("SELECT ID, Bezeichnung FROM grund WHERE Aktiv = 1 ORDER BY ID;", constring, dbart)
+        BarSubItem9.ItemLinks.Clear()
+        Dim eintraege As New List(Of BarButtonItem) From {New BarButtonItem() With {.Caption = "Ein-/Ausgestempelt", .Id = 0}}
+        For Each dr As DataRow In dtGruende.Rows
+            eintraege.Add(New BarButtonItem() With {.Caption = CStr(dr("Bezeichnung")), .Id = CInt(dr("ID"))})
+        Next
+        For Each eintrag In eintraege
+            RibbonControl1.Items.Add(eintrag)
+            AddHandler eintrag.ItemClick, AddressOf Stempeln
+            BarSubItem9.ItemLinks.Add(eintrag)
+        Next
+        log.Debug("Ende AktionenEintragen()")
+    End Sub
+
+    Private Sub Stempeln(sender As Object, e As ItemClickEventArgs)
+        log.Debug("Start Stempeln()")
+        ' id is the open entry of the logged-in user; "Ein-/Ausgestempelt" on an open entry only
+        ' clocks out.
+        Dim dtOffen As DataTable = sql.SqlDt("SELECT TOP 1 ID FROM stempel WHERE BenutzerID = @id AND sichtbar = 1 AND Datum_End IS NULL ORDER BY Datum DESC;", constring, dbart, New SqlParameter("@id", angemeldeterBenutzer))
+        id = If(dtOffen.Rows.Count > 0, CInt(dtOffen.Rows(0)(0)), 0)
+        If e.Item.Id = 0 AndAlso id <> 0 Then Ausstempeln() Else Einstempeln(sender, e)
+        log.Debug("Ende Stempeln()")
+    End Sub
+
+    Private Function checkArbeitstag(tag As Date, benutzerID As Integer) As Boolean
+        log.Debug("Start checkArbeitstag()")
+        ' 0 stands for the logged-in user. An employee with time profiles works only on days that
+        ' have one assigned; without any profile every day is a working day.
+        Dim dt As DataTable = sql.SqlDt("SELECT COUNT(*) AS Gesamt, SUM(CASE WHEN Datum = @tag THEN 1 ELSE 0 END) AS Tag FROM Zeitprofil_zuordnung WHERE mitarbeiterID = @id;", constring, dbart,
+                                        New SqlParameter("@tag", tag.Date), New SqlParameter("@id", If(benutzerID = 0, angemeldeterBenutzer, benutzerID)))
+        log.Debug("Ende checkArbeitstag()")
+        Return CInt(dt.Rows(0)("Gesamt")) = 0 OrElse CInt(dt.Rows(0)("Tag")) > 0
+    End Function
 #End Region
 
 #End Region

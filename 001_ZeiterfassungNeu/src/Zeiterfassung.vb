@@ -114,8 +114,8 @@ Partial Public Class Zeiterfassung
     Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents lcgZeitinfo As DevExpress.XtraLayout.LayoutControlGroup
 
-    Private _constring As String
-    Private _dbart As String
+    Private constring As String
+    Private dbart As String
     ''' <summary>
     ''' _startdate and _enddate hold Date.MinValue (1 January 0001) until they are assigned. Code
     ''' that reads them earlier gets that date rather than an error.
@@ -126,10 +126,9 @@ Partial Public Class Zeiterfassung
     ''' This field, aktiverBenutzer, angemeldeterBenutzer and id all start at 0 until assigned, so 0
     ''' cannot be told apart from "not yet set" by the value alone.
     ''' </summary>
-    Private __eigeneGruppe As Integer
+    Private _eigeneGruppe As Integer
     ''' <summary>
-    ''' This field, selectedDateChanged, naviselcted, terminalconnection and boolStichtag all start
-    ''' as False.
+    ''' This field, selectedDateChanged, naviselcted and terminalconnection all start as False.
     ''' </summary>
     Private _viewsUnlocked As Boolean
     ''' <summary>
@@ -156,5 +155,5 @@ Partial Public Class Zeiterfassung
     Public Shared angemeldeterBenutzer As Integer
     Public id As Integer
     Public terminalconnection As Boolean
-    Public boolStichtag As Boolean
+    Public boolStichtag As Boolean = True
 End Class

@@ -7,13 +7,14 @@ Public Class sql
     ''' Runs a query and returns its rows. On any failure the error is only logged and Nothing is
     ''' returned, so callers must check for Nothing as well as for an empty table.
     ''' </summary>
-    Public Shared Function SqlDt(ByVal sqlquery As String, ByVal constring As String, dbart As String) As DataTable
+    Public Shared Function SqlDt(ByVal sqlquery As String, ByVal constring As String, dbart As String, ParamArray parameter As SqlParameter()) As DataTable
         Dim log = log4net.LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType)
         Try
             Dim sqlConnection1 As New SqlConnection(constring)
             Try
                 sqlConnection1.Open()
                 Dim cmd As New SqlCommand(sqlquery, sqlConnection1)
+                cmd.Parameters.AddRange(parameter)
                 Dim da As New SqlDataAdapter(cmd)
                 Dim dt As DataTable = New DataTable
                 ' Fill leaves an already open connection open, so the Finally below is what closes
@@ -36,13 +37,14 @@ Public Class sql
     ''' Runs a statement through Fill, so any rows it returns are read and discarded. Errors are
     ''' logged and swallowed, and the caller cannot tell success from failure.
     ''' </summary>
-    Public Shared Sub SqlSET(ByVal sqlquery As String, ByVal constring As String, dbart As String)
+    Public Shared Sub SqlSET(ByVal sqlquery As String, ByVal constring As String, dbart As String, ParamArray parameter As SqlParameter())
         Dim log = log4net.LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType)
         Try
             Dim sqlConnection1 As New SqlConnection(constring)
             Try
                 sqlConnection1.Open()
                 Dim cmd As New SqlCommand(sqlquery, sqlConnection1)
+                cmd.Parameters.AddRange(parameter)
                 Dim da As New SqlDataAdapter(cmd)
                 Dim dt As DataTable = New DataTable
                 da.Fill(dt)

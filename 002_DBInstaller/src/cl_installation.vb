@@ -117,7 +117,7 @@ Public Class cl_installation
             cl_datei.WriteFile(Date.Now & ":   " & "Codemeter konnte nicht installiert werden: " & ex.Message)
 
             label_ausgabe(sender, labeltext & "Installation Fehlgeschlagen", Color.Red)
-            sender.Controls.remove(labeltext)
+            sender.Controls.RemoveByKey(labeltext)
             label_ausgabe(sender, Dateiname, Color.Red)
         End Try
     End Sub
@@ -179,7 +179,7 @@ Public Class cl_installation
         Dim args() As String = DirectCast(e.Argument, String())
         Dim festpfad As String = args(2)
         Dim argumente As String = args(0)
-        Dim Dateiname As String = args(4)
+        Dim Dateiname As String = args(3)
         Dim sprache As String = args(1)
         Dim label_ausgabe1 As Boolean = CBool(args(5))
         Dim pfad As String
@@ -234,6 +234,7 @@ Public Class cl_installation
 
                 Dim benendet As Boolean = False
                 proz.WaitForExit()
+                If proz.ExitCode <> 0 Then Throw New Exception("Rückgabewert " & proz.ExitCode)
                 Application.DoEvents()
                 If label_ausgabe1 = True Then
                     bgw.ReportProgress(2, Dateiname)
@@ -258,8 +259,6 @@ Public Class cl_installation
                 bgw.ReportProgress(3, Dateiname)
 
             End If
-
-            label_ausgabe(sender, Dateiname & "Installation Fehlgeschlagen ", Color.Red)
 
             ' Any failure clears DB_Installer.reg.
             DB_Installer.reg = False

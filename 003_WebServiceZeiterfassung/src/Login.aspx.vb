@@ -40,7 +40,7 @@ Partial Public Class Login
             Dim userList As New List(Of String())
 
             For al As Integer = 0 To benutzerDt.Rows.Count - 1
-                userList.Add({Convert.ToString(benutzerDt.Rows(al)("winusername")), Entschlüsseln(Convert.ToString(benutzerDt.Rows(al)("passwort")), "DECRYPTION_PASSPHRASE")})
+                userList.Add({Convert.ToString(benutzerDt.Rows(al)("winusername")), Entschlüsseln(Convert.ToString(benutzerDt.Rows(al)("passwort")), "SYRINEX-Zeiterfassung")})
             Next
 
             For al As Integer = 0 To userList.Count - 1

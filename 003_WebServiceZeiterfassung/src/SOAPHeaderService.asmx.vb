@@ -162,7 +162,7 @@ Public Class SOAPHeaderService
         If query IsNot Nothing AndAlso query.Rows.Count > 0 Then
             If Not IsDBNull(query.Rows(0)(0)) Then
                 If query.Rows.Count = 1 Then
-                    If password.Equals(Entschlüsseln(query.Rows(0)("passwort"), "DECRYPTION_PASSPHRASE")) Then
+                    If password.Equals(Entschlüsseln(query.Rows(0)("passwort"), "SYRINEX-Zeiterfassung")) Then
 
                         Dim Mitarbeitergruppe = New Benutzergruppe() With {.Bezeichnung = CheckObject(query.Rows(0)("Gruppenbezeichnung")), .id = CheckObject(query.Rows(0)("gruppenid")), .color = CheckObject(query.Rows(0)("Farbe"))}
                         Dim Mitarbeiterrechte = New Rechte With {.id = CheckObject(query.Rows(0)("rechte")), .Bezeichnung = getRechteBezeichnung(CheckObject(query.Rows(0)("rechte")))}
@@ -1140,7 +1140,7 @@ FROM(
             If query.Rows.Count > 0 Then
                 Dim userliste As New List(Of String())
                 For i = 0 To query.Rows.Count - 1
-                    userliste.Add({CStr(query.Rows(i)("winusername")), Entschlüsseln(CStr(query.Rows(i)("passwort")), "DECRYPTION_PASSPHRASE")})
+                    userliste.Add({CStr(query.Rows(i)("winusername")), Entschlüsseln(CStr(query.Rows(i)("passwort")), "SYRINEX-Zeiterfassung")})
                 Next
 
                 For i = 0 To userliste.Count - 1

@@ -12,6 +12,9 @@ Partial Public Class Scheduler
     Protected Sub Page_Init(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Set on every request, so the view opens at the current server time.
         ASPxScheduler1.Start = Now
+        ' Termine des angemeldeten Mitarbeiters
+        CarsSchedulingDataSource.SelectParameters("BenutzerID").DefaultValue = SOAPHeaderService.Benutzerid
+        CarsSchedulingDataSource.InsertParameters("BenutzerID").DefaultValue = SOAPHeaderService.Benutzerid
     End Sub
 
     Protected Sub ASPxScheduler1_AppointmentRowInserted(ByVal sender As Object, ByVal e As DevExpress.Web.ASPxScheduler.ASPxSchedulerDataInsertedEventArgs)

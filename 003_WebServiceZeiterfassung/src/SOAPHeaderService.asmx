@@ -1,0 +1,1 @@
+<%@ WebService Language="VB" CodeBehind="SOAPHeaderService.asmx.vb" Class="WebServiceZeiterfassung.SOAPHeaderService" %>
