@@ -160,6 +160,11 @@ Namespace DevExpress.XtraEditors
 
     Public Class ListBoxControl
         Inherits ListBox
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
         Public Property StyleController As Object
         Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel
@@ -253,6 +258,7 @@ Namespace DevExpress.XtraEditors
 
     ''' Shows a WinForms MessageBox and returns the choice.
     Public NotInheritable Class XtraMessageBox
+        Public Shared Property AllowHtmlText As Boolean
         Public Shared Function Show(text As String) As DialogResult
             Return MessageBox.Show(text)
         End Function

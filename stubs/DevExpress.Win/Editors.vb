@@ -70,8 +70,7 @@ Namespace DevExpress.XtraEditors
         Private Sub SetValue(v As Object, push As Boolean)
             If Object.Equals(v, _value) AndAlso (v Is Nothing OrElse v.GetType() Is _value.GetType()) Then Return
             Dim e As New ChangingEventArgs(_value, v)
-            RaiseEvent EditValueChanging(Me, e)
-            repo.RaiseEditValueChanging(Me, e)
+            If Not repo.IsLoading Then RaiseEvent EditValueChanging(Me, e) : repo.RaiseEditValueChanging(Me, e)
             If e.Cancel Then push = True : v = _value Else v = e.NewValue : _value = v
             If push Then
                 syncing = True
@@ -81,7 +80,7 @@ Namespace DevExpress.XtraEditors
                     syncing = False
                 End Try
             End If
-            If Not e.Cancel Then OnEditValueChanged()
+            If Not e.Cancel AndAlso Not repo.IsLoading Then OnEditValueChanged()
         End Sub
         ''' The user changed the inner control.
         Protected Sub FromInner(v As Object)
@@ -117,6 +116,10 @@ Namespace DevExpress.XtraEditors
         End Sub
         Public Sub DoValidate()
             OnValidating(New CancelEventArgs)
+        End Sub
+        Protected Overrides Sub OnClick(e As EventArgs)
+            MyBase.OnClick(e)
+            repo.RaiseClick(Me, e)
         End Sub
         Protected Overrides Sub OnCreateControl()
             ApplyProperties()
@@ -196,6 +199,9 @@ Namespace DevExpress.XtraEditors
                 Box.SelectedText = value
             End Set
         End Property
+        Public Overloads Sub [Select](start As Integer, length As Integer)
+            Box.Select(start, length)
+        End Sub
         Public Sub ScrollToCaret()
             Box.ScrollToCaret()
         End Sub

@@ -203,6 +203,9 @@ Namespace DevExpress.XtraEditors.Controls
         Public Sub New(startDate As DateTime, endDate As DateTime)
             Me.StartDate = startDate : Me.EndDate = endDate
         End Sub
+        Public Function Contains(d As DateTime) As Boolean
+            Return d >= StartDate AndAlso d < EndDate
+        End Function
     End Class
     Public Class DateRangeCollection
         Inherits NotifyCollection(Of DateRange)
@@ -216,7 +219,7 @@ Namespace DevExpress.XtraEditors.Calendar
         Public ReadOnly Property [Date] As DateTime
         Public ReadOnly Property Bounds As Rectangle
         Public ReadOnly Property Graphics As Graphics
-        Public ReadOnly Property Cache As DevExpress.Utils.Drawing.GraphicsCache
+        Public ReadOnly Property Cache As GraphicsCache
         Public ReadOnly Property Style As AppearanceObject
         Public ReadOnly Property Selected As Boolean
         Public ReadOnly Property Inactive As Boolean
@@ -224,7 +227,7 @@ Namespace DevExpress.XtraEditors.Calendar
         Public Property Handled As Boolean
         Public Sub New(g As Graphics, d As DateTime, bounds As Rectangle, style As AppearanceObject, selected As Boolean, Optional inactive As Boolean = False)
             Graphics = g : [Date] = d : Me.Bounds = bounds : Me.Style = style : Me.Selected = selected : Me.Inactive = inactive
-            Cache = New DevExpress.Utils.Drawing.GraphicsCache(g) : Today = d.Date = DateTime.Today
+            Cache = New GraphicsCache(g) : Today = d.Date = DateTime.Today
         End Sub
     End Class
     Public Delegate Sub CustomDrawDayNumberCellEventHandler(sender As Object, e As CustomDrawDayNumberCellEventArgs)
@@ -267,6 +270,7 @@ Namespace DevExpress.XtraEditors.Repository
         Public Event Changed As EventHandler
         Public Event EditValueChanged As EventHandler
         Public Event EditValueChanging As ChangingEventHandler
+        Public Event Click As EventHandler
         Public Property Name As String
         Public Property AutoHeight As Boolean = True
         Public Property AllowFocused As Boolean = True
@@ -300,15 +304,22 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Sub ListChanged(sender As Object, e As EventArgs)
             OnChanged()
         End Sub
+        Public Sub RaiseClick(sender As Object, e As EventArgs)
+            RaiseEvent Click(sender, e)
+        End Sub
         Public Sub RaiseEditValueChanged(sender As Object, e As EventArgs)
             RaiseEvent EditValueChanged(sender, e)
         End Sub
         Public Sub RaiseEditValueChanging(sender As Object, e As ChangingEventArgs)
             RaiseEvent EditValueChanging(sender, e)
         End Sub
+        ''' Between the designer's BeginInit and EndInit the editor raises no value events.
+        Public ReadOnly Property IsLoading As Boolean
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            _IsLoading = True
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            _IsLoading = False
             OnChanged()
         End Sub
     End Class

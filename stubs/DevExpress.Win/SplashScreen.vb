@@ -14,9 +14,14 @@ Namespace DevExpress.XtraSplashScreen
         Inherits DevExpress.XtraEditors.XtraForm
         Public Sub New()
             FormBorderStyle = FormBorderStyle.None
+            BackColor = Color.White
             ShowInTaskbar = False
             StartPosition = FormStartPosition.Manual
             TopMost = True
+        End Sub
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            ControlPaint.DrawBorder(e.Graphics, ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
         End Sub
         Public Overridable Sub SetCaption(caption As String)
         End Sub
@@ -46,21 +51,28 @@ Namespace DevExpress.XtraSplashScreen
                 If throwExceptionIfAlreadyOpened Then Throw New InvalidOperationException("Splash Form has already been opened")
                 Return
             End If
-            current = CType(Activator.CreateInstance(splashFormType), Form)
             Dim area = If(parentForm IsNot Nothing AndAlso parentForm.Visible, parentForm.Bounds, Screen.PrimaryScreen.WorkingArea)
-            current.Location = New Point(area.X + (area.Width - current.Width) \ 2, area.Y + (area.Height - current.Height) \ 2)
             If parentFormState = ParentFormState.Locked AndAlso parentForm IsNot Nothing Then locked = parentForm : parentForm.Enabled = False
-            current.Show()
-            For i = 1 To 5 ' the program works on this thread next: let the form paint now
-                Application.DoEvents() : current.Refresh() : Threading.Thread.Sleep(20)
-            Next
+            ' Like the original, the form runs its own message loop on a second thread, so it paints while the caller works.
+            Dim ready As New Threading.ManualResetEvent(False)
+            Dim t As New Threading.Thread(Sub()
+                                              Dim f = CType(Activator.CreateInstance(splashFormType), Form)
+                                              f.Location = New Point(area.X + (area.Width - f.Width) \ 2, area.Y + (area.Height - f.Height) \ 2)
+                                              AddHandler f.Shown, Sub() ready.Set()
+                                              current = f
+                                              Application.Run(f)
+                                          End Sub) With {.IsBackground = True}
+            t.SetApartmentState(Threading.ApartmentState.STA)
+            t.Start()
+            ready.WaitOne(5000)
         End Sub
         Public Shared Sub CloseForm(Optional throwExceptionIfAlreadyClosed As Boolean = True)
             If current Is Nothing Then
                 If throwExceptionIfAlreadyClosed Then Throw New InvalidOperationException("Splash Form has already been closed")
                 Return
             End If
-            current.Close() : current.Dispose() : current = Nothing
+            Dim f = current : current = Nothing
+            f.Invoke(New MethodInvoker(AddressOf f.Close))
             If locked IsNot Nothing Then locked.Enabled = True : locked = Nothing
         End Sub
 
@@ -77,15 +89,17 @@ Namespace DevExpress.XtraSplashScreen
             CloseForm(False)
         End Sub
         Public Sub SetWaitFormCaption(caption As String)
-            TryCast(current, WaitForm)?.SetCaption(caption)
-            current?.Refresh()
+            OnForm(Sub(w) w.SetCaption(caption))
         End Sub
         Public Sub SetWaitFormDescription(description As String)
-            TryCast(current, WaitForm)?.SetDescription(description)
-            current?.Refresh()
+            OnForm(Sub(w) w.SetDescription(description))
         End Sub
         Public Sub SendCommand(cmd As [Enum], arg As Object)
-            TryCast(current, WaitForm)?.ProcessCommand(cmd, arg)
+            OnForm(Sub(w) w.ProcessCommand(cmd, arg))
+        End Sub
+        Private Shared Sub OnForm(a As Action(Of WaitForm))
+            Dim w = TryCast(current, WaitForm)
+            If w IsNot Nothing Then w.Invoke(a, w)
         End Sub
     End Class
 End Namespace

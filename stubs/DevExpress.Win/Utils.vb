@@ -72,7 +72,7 @@ Namespace DevExpress.Utils
         Public Property ImageAlign As ContentAlignment
         Public Property Options As New AppearanceOptions
         Public Property TextOptions As New TextOptions
-        Public Sub DrawString(cache As Drawing.GraphicsCache, text As String, bounds As Rectangle)
+        Public Sub DrawString(cache As GraphicsCache, text As String, bounds As Rectangle)
             Using b As New SolidBrush(If(ForeColor.IsEmpty, SystemColors.HighlightText, ForeColor))
                 cache.Graphics.DrawString(text, If(Font, Control.DefaultFont), b, bounds)
             End Using
@@ -146,7 +146,7 @@ Namespace DevExpress.Utils
     End Class
 End Namespace
 
-Namespace DevExpress.Utils.Drawing
+Namespace DevExpress.Utils
     Public Class GraphicsCache
         Public ReadOnly Property Graphics As Graphics
         Public Sub New(g As Graphics)

@@ -152,6 +152,7 @@ Namespace DevExpress.XtraBars
             t.Enabled = Enabled
             t.Visible = Visibility <> BarItemVisibility.Never AndAlso (link Is Nothing OrElse link.Visible)
             t.Image = If(large AndAlso ImageOptions.LargeImage IsNot Nothing, ImageOptions.LargeImage, ImageOptions.Image)
+            t.ImageScaling = If(t.Image Is ImageOptions.LargeImage, ToolStripItemImageScaling.SizeToFit, ToolStripItemImageScaling.None)
             t.DisplayStyle = If(t.Image Is Nothing, ToolStripItemDisplayStyle.Text, ToolStripItemDisplayStyle.ImageAndText)
         End Sub
         ''' Fills a ToolStrip item list with the links (separators for BeginGroup).
@@ -383,7 +384,7 @@ Namespace DevExpress.XtraBars
                 Add(i)
             Next
         End Sub
-        Public Overloads ReadOnly Property Item(name As String) As BarItem
+        Default Public Overloads ReadOnly Property Item(name As String) As BarItem
             Get
                 Return Me.FirstOrDefault(Function(i) i.Name = name)
             End Get

@@ -212,6 +212,14 @@ Namespace DevExpress.XtraLayout
                 _control = v : visibleState = -1 : ctlHeight = -1 : Changed()
             End Set
         End Property
+        Private Function LabelWidth(lc As LayoutControl) As Integer
+            Return TextRenderer.MeasureText(Text, If(AppearanceItemCaption.Font, lc.Font)).Width
+        End Function
+        Private ReadOnly Property IsLeft As Boolean
+            Get
+                Return TextLocation = DevExpress.Utils.Locations.Default OrElse TextLocation = DevExpress.Utils.Locations.Left
+            End Get
+        End Property
         Private ReadOnly Property HasLabel As Boolean
             Get
                 Return TextVisible AndAlso Not String.IsNullOrEmpty(Text)
@@ -231,9 +239,10 @@ Namespace DevExpress.XtraLayout
             LabelRect = Rectangle.Empty
             If HasLabel Then
                 Dim ts = TextSize
-                Dim ms = TextRenderer.MeasureText(Text, If(AppearanceItemCaption.Font, lc.Font))
-                If ts.Width <= 0 OrElse ts.Height <= 0 Then ts = ms
-                If TextAlignMode <> TextAlignModeItem.CustomSize Then ts = New Size(Math.Max(ts.Width, ms.Width), ts.Height)
+                If ts.Width <= 0 OrElse ts.Height <= 0 Then ts = New Size(LabelWidth(lc), TextRenderer.MeasureText(Text, lc.Font).Height)
+                If TextAlignMode = TextAlignModeItem.AutoSize Then ts.Width = LabelWidth(lc)
+                ' Labels on the left of one group share the widest width, as the designer aligned them.
+                If TextAlignMode = TextAlignModeItem.UseParentOptions AndAlso IsLeft Then ts.Width = Parent.Items.OfType(Of LayoutControlItem).Where(Function(i) i.HasLabel AndAlso i.IsLeft AndAlso i.TextAlignMode = TextAlignModeItem.UseParentOptions).Max(Function(i) Math.Max(i.TextSize.Width, i.LabelWidth(lc)))
                 Dim d = TextToControlDistance
                 Select Case TextLocation
                     Case DevExpress.Utils.Locations.Top
@@ -553,7 +562,6 @@ Namespace DevExpress.XtraLayout
             Dim extra = total - s.Sum()
             If extra > 0 Then
                 Dim grow = Enumerable.Range(0, n).Where(Function(k) bands(k).Any(Function(i) i.CanGrow(vert))).ToList()
-                If grow.Count = 0 Then grow = Enumerable.Range(0, n).ToList()
                 Dim gs = grow.Sum(Function(k) s(k))
                 For Each k In grow
                     s(k) += If(gs > 0, extra * s(k) / gs, extra / grow.Count)

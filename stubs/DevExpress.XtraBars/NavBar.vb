@@ -204,7 +204,7 @@ Namespace DevExpress.XtraNavBar
         Friend Sub New(o As NavBarControl)
             owner = o
         End Sub
-        Public Overloads ReadOnly Property Item(name As String) As NavBarItem
+        Default Public Overloads ReadOnly Property Item(name As String) As NavBarItem
             Get
                 Return Me.FirstOrDefault(Function(i) i.Name = name)
             End Get

@@ -19,18 +19,9 @@ Namespace DevExpress.XtraPrinting
         Public Property PrintingSystem As PrintingSystem
         Public Property Landscape As Boolean
         Public Property Margins As New Margins(100, 100, 100, 100)
-        ''' Shows the pages in a print preview; the pages come from DrawPages.
+        ''' Shows the pages in a print preview; the pages come from DrawPage.
         Public Sub ShowPreviewDialog()
-            Dim doc As New PrintDocument()
-            doc.DefaultPageSettings.Landscape = Landscape
-            doc.DefaultPageSettings.Margins = Margins
-            Dim page = 0
-            AddHandler doc.BeginPrint, Sub() page = 0
-            AddHandler doc.PrintPage, Sub(s, e)
-                                          e.HasMorePages = DrawPage(e.Graphics, e.MarginBounds, page)
-                                          page += 1
-                                      End Sub
-            PrintPreview.Show(doc)
+            PrintPreview.Show(Landscape, Margins, AddressOf DrawPage)
         End Sub
         Public Sub ShowPreview()
             ShowPreviewDialog()
@@ -115,12 +106,52 @@ Namespace DevExpress.XtraPrinting
         End Function
     End Class
 
-    ''' Shows a PrintDocument in the WinForms print preview.
+    ''' Print preview: the pages are drawn into A4 pictures (1/100 inch per pixel, as the printer
+    ''' units) and shown one below the other; "Drucken" sends the same pages to a printer.
     Friend NotInheritable Class PrintPreview
-        Public Shared Sub Show(doc As PrintDocument)
-            Using dlg As New PrintPreviewDialog() With {.Document = doc, .Width = 900, .Height = 700, .UseAntiAlias = True}
-                dlg.ShowDialog()
+        Public Shared Sub Show(landscape As Boolean, m As Margins, drawPage As Func(Of Graphics, Rectangle, Integer, Boolean))
+            Dim size = If(landscape, New Size(1169, 827), New Size(827, 1169))
+            Dim pages As New List(Of Bitmap)
+            Dim more = True
+            While more AndAlso pages.Count < 500
+                Dim bmp As New Bitmap(size.Width, size.Height)
+                bmp.SetResolution(100, 100)
+                Using g = Graphics.FromImage(bmp)
+                    g.Clear(Color.White)
+                    g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
+                    more = drawPage(g, New Rectangle(m.Left, m.Top, size.Width - m.Left - m.Right, size.Height - m.Top - m.Bottom), pages.Count)
+                End Using
+                pages.Add(bmp)
+            End While
+            Using f As New Form() With {.Text = "Druckvorschau", .Width = 900, .Height = 750, .StartPosition = FormStartPosition.CenterScreen}
+                Dim flow As New FlowLayoutPanel() With {.Dock = DockStyle.Fill, .AutoScroll = True, .FlowDirection = FlowDirection.TopDown, .WrapContents = False, .BackColor = Color.Gray}
+                For Each p In pages
+                    flow.Controls.Add(New PictureBox() With {.Image = p, .Size = p.Size, .Margin = New Padding(20)})
+                Next
+                Dim bar As New ToolStrip()
+                bar.Items.Add("Drucken", Nothing, Sub()
+                                                       Try
+                                                           Dim doc As New PrintDocument(), n = 0
+                                                           doc.DefaultPageSettings.Landscape = landscape
+                                                           AddHandler doc.PrintPage, Sub(s, e)
+                                                                                         e.Graphics.DrawImage(pages(n), 0, 0, size.Width, size.Height)
+                                                                                         n += 1 : e.HasMorePages = n < pages.Count
+                                                                                     End Sub
+                                                           Using dlg As New PrintDialog() With {.Document = doc}
+                                                               If dlg.ShowDialog(f) = DialogResult.OK Then doc.Print()
+                                                           End Using
+                                                       Catch ex As Exception
+                                                           MessageBox.Show(f, ex.Message, f.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                                       End Try
+                                                   End Sub)
+                bar.Items.Add("Schließen", Nothing, Sub() f.Close())
+                f.Controls.Add(flow)
+                f.Controls.Add(bar)
+                f.ShowDialog()
             End Using
+            For Each p In pages
+                p.Dispose()
+            Next
         End Sub
     End Class
 End Namespace
@@ -291,35 +322,32 @@ Namespace DevExpress.XtraRichEdit
             End Set
         End Property
         ''' Print preview of the text, line by line, with the inserted images at their places.
+        Private Shared Function Inch(px As Integer, dpi As Single) As Single
+            Return px * 100.0F / If(dpi > 1, dpi, 96)
+        End Function
         Public Sub ShowPrintPreview()
-            Dim doc As New PrintDocument()
             Dim lines = Text.Replace(vbCr, "").Split(ChrW(10))
             Dim imgs = Document.Images.List
             Dim li = 0
-            AddHandler doc.BeginPrint, Sub() li = 0
-            AddHandler doc.PrintPage, Sub(s, e)
-                                          Dim g = e.Graphics, b = e.MarginBounds, y = CSng(b.Y), start = 0
-                                          For k = 0 To li - 1
-                                              start += lines(k).Length + 1
-                                          Next
-                                          While li < lines.Length
-                                              Dim h = g.MeasureString(lines(li) & " ", Font, b.Width).Height
-                                              Dim ims = imgs.Where(Function(p) p.Key >= start AndAlso p.Key <= start + lines(li).Length).Select(Function(p) p.Value).ToList()
-                                              Dim need = h + ims.Sum(Function(im) CSng(im.Height * 100 / im.VerticalResolution))
-                                              If y + need > b.Bottom AndAlso y > b.Y Then Exit While
-                                              g.DrawString(lines(li), Font, Brushes.Black, New RectangleF(b.X, y, b.Width, h))
-                                              y += h
-                                              For Each im In ims
-                                                  Dim w = im.Width * 100.0F / im.HorizontalResolution, ih = im.Height * 100.0F / im.VerticalResolution
-                                                  g.DrawImage(im, b.X, y, w, ih)
-                                                  y += ih
-                                              Next
-                                              start += lines(li).Length + 1
-                                              li += 1
-                                          End While
-                                          e.HasMorePages = li < lines.Length
-                                      End Sub
-            XtraPrinting.PrintPreview.Show(doc)
+            XtraPrinting.PrintPreview.Show(False, New Margins(100, 100, 100, 100),
+                Function(g, b, n)
+                    Dim y = CSng(b.Y), start = lines.Take(li).Sum(Function(l) l.Length + 1)
+                    While li < lines.Length
+                        Dim h = g.MeasureString(lines(li) & " ", Font, b.Width).Height
+                        Dim ims = imgs.Where(Function(p) p.Key >= start AndAlso p.Key <= start + lines(li).Length).Select(Function(p) p.Value).ToList()
+                        If y + h + ims.Sum(Function(im) Inch(im.Height, im.VerticalResolution)) > b.Bottom AndAlso y > b.Y Then Exit While
+                        g.DrawString(lines(li), Font, Brushes.Black, New RectangleF(b.X, y, b.Width, h))
+                        y += h
+                        For Each im In ims
+                            Dim w = Inch(im.Width, im.HorizontalResolution), ih = Inch(im.Height, im.VerticalResolution)
+                            g.DrawImage(im, b.X, y, w, ih)
+                            y += ih
+                        Next
+                        start += lines(li).Length + 1
+                        li += 1
+                    End While
+                    Return li < lines.Length
+                End Function)
         End Sub
     End Class
 End Namespace

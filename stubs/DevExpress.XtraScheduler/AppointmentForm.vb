@@ -45,7 +45,7 @@ Namespace DevExpress.XtraScheduler.UI
             SelectedIndex = If(it Is Nothing, -1, list.IndexOf(it))
         End Sub
         Friend Function Key(list As AppointmentStatusCollection, old As Object) As Object
-            If SelectedIndex < 0 OrElse SelectedIndex >= list.Count Then Return old
+            If SelectedIndex < 0 OrElse SelectedIndex >= list.Count OrElse list.GetById(old) Is list(SelectedIndex) Then Return old
             Return If(list(SelectedIndex).Id, SelectedIndex)
         End Function
     End Class

@@ -134,7 +134,7 @@ Namespace DevExpress.XtraScheduler
             If _syncing > 0 Then Return
             Dim iv = _scheduler.ActiveView.GetVisibleIntervals()
             _syncing += 1
-            _first = New Date(iv.Start.Year, iv.Start.Month, 1)
+            _first = New Date(_scheduler.Start.Year, _scheduler.Start.Month, 1)
             SetSelection(iv.Start, iv.End.AddDays(-1))
             _syncing -= 1
         End Sub

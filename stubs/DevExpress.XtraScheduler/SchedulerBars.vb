@@ -187,13 +187,13 @@ Namespace DevExpress.XtraScheduler.UI
     Public Class ViewZoomInItem
         Inherits BarButtonItem
         Public Sub New()
-            Init(Me, "Vergrößern", Sub(c, i) c.ShowDays(c.Start, c.Views.DayView.DayCount - 1))
+            Init(Me, "Vergrößern", Sub(c, i) c.Zoom(-1))
         End Sub
     End Class
     Public Class ViewZoomOutItem
         Inherits BarButtonItem
         Public Sub New()
-            Init(Me, "Verkleinern", Sub(c, i) c.ShowDays(c.Start, c.Views.DayView.DayCount + 1))
+            Init(Me, "Verkleinern", Sub(c, i) c.Zoom(1))
         End Sub
     End Class
 

@@ -150,8 +150,12 @@ Namespace DevExpress.XtraScheduler
         Friend Sub Navigate(dir As Integer)
             Start = ActiveView.Move(_start, dir)
         End Sub
+        Friend Sub Zoom(delta As Integer)
+            Views.DayView.DayCount = Math.Min(Math.Max(Views.DayView.DayCount + delta, 1), 14)
+            ShowDays(_start, 0)
+        End Sub
         Friend Sub ShowDays(first As Date, count As Integer)
-            If _type = SchedulerViewType.Day Then Views.DayView.DayCount = Math.Min(Math.Max(count, 1), 14)
+            If _type = SchedulerViewType.Day AndAlso count > 1 Then Views.DayView.DayCount = Math.Min(count, 14)
             _start = Date.MinValue
             Start = first
         End Sub
@@ -395,8 +399,9 @@ Namespace DevExpress.XtraScheduler
             Dim days = ActiveView.GetVisibleIntervals()
             r.Add($"#{ActiveView.Caption}: {days.Start:dd.MM.yyyy} - {days.End.AddDays(-1):dd.MM.yyyy}")
             For Each d In days
-                r.Add("=" & d.Start.ToString("dddd, dd.MM.yyyy"))
-                For Each a In AppointmentsOf(d.Start, d.End)
+                Dim apts = AppointmentsOf(d.Start, d.End)
+                If apts.Count > 0 Then r.Add("=" & d.Start.ToString("dddd, dd.MM.yyyy"))
+                For Each a In apts
                     Dim te As New AppointmentDisplayTextEventArgs(a)
                     RaiseEvent InitAppointmentDisplayText(Me, te)
                     r.Add($"   {a.Start:HH:mm} - {a.End:HH:mm}   {te.Text}   {StatusOf(a)?.DisplayName}")
@@ -418,25 +423,54 @@ Namespace DevExpress.XtraScheduler
             End Using
             e.HasMorePages = _printQueue.Count > 0
         End Sub
+        ''' <summary>Pages rendered as A4 images (the preview needs no installed printer).</summary>
+        Private Function RenderPages() As List(Of Bitmap)
+            Dim pages As New List(Of Bitmap)
+            _printQueue = PrintLines()
+            Do
+                Dim bmp As New Bitmap(827, 1169)
+                Dim e As PrintPageEventArgs
+                Using g = Graphics.FromImage(bmp)
+                    g.Clear(Color.White)
+                    e = New PrintPageEventArgs(g, New Rectangle(80, 80, 667, 1009), New Rectangle(0, 0, 827, 1169), Nothing)
+                    PrintPage(Me, e)
+                End Using
+                pages.Add(bmp)
+                If Not e.HasMorePages Then Return pages
+            Loop
+        End Function
         Public Sub ShowPrintPreview()
-            Using d As New PrintPreviewDialog With {.Document = _doc, .Width = 800, .Height = 900}
-                d.ShowDialog(FindForm())
+            Using f As New Form With {.Text = "Druckvorschau", .Width = 560, .Height = 760, .StartPosition = FormStartPosition.CenterParent, .KeyPreview = True}
+                AddHandler f.KeyDown, Sub(o, k) If k.KeyCode = Keys.Escape Then f.Close()
+                Dim flow As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True, .FlowDirection = FlowDirection.TopDown, .WrapContents = False, .BackColor = Color.DimGray}
+                For Each p In RenderPages()
+                    flow.Controls.Add(New PictureBox With {.Image = p, .SizeMode = PictureBoxSizeMode.Zoom, .Size = New Size(496, 701), .Margin = New Padding(10)})
+                Next
+                Dim bar As New ToolStrip
+                bar.Items.Add("Drucken...", Nothing, Sub() ShowPrintDialog())
+                bar.Items.Add("Seite einrichten...", Nothing, Sub() ShowPageSetupDialog())
+                bar.Items.Add("Schließen", Nothing, Sub() f.Close())
+                f.Controls.Add(flow) : f.Controls.Add(bar)
+                f.ShowDialog(FindForm())
             End Using
         End Sub
         Public Sub ShowPrintDialog()
-            Using d As New PrintDialog With {.Document = _doc, .UseEXDialog = True}
-                If d.ShowDialog(FindForm()) <> DialogResult.OK Then Return
-                Try
-                    _doc.Print()
-                Catch ex As Exception
-                    MessageBox.Show(ex.Message, "Drucken", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                End Try
-            End Using
+            Try
+                Using d As New PrintDialog With {.Document = _doc, .UseEXDialog = True}
+                    If d.ShowDialog(FindForm()) = DialogResult.OK Then _doc.Print()
+                End Using
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Drucken", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
         End Sub
         Public Sub ShowPageSetupDialog()
-            Using d As New PageSetupDialog With {.Document = _doc}
-                d.ShowDialog(FindForm())
-            End Using
+            Try
+                Using d As New PageSetupDialog With {.Document = _doc}
+                    d.ShowDialog(FindForm())
+                End Using
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Seite einrichten", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
         End Sub
         Friend Sub ExportICalendar()
             Using d As New SaveFileDialog With {.Filter = "iCalendar (*.ics)|*.ics", .DefaultExt = "ics", .FileName = "Kalender.ics"}

@@ -44,7 +44,9 @@ DECLARE s text; v bigint; BEGIN
  v := pg_sequence_last_value(s::regclass);
  RETURN coalesce(v, 1);
 END $$;
-CREATE OR REPLACE FUNCTION mssql_standin_ready() RETURNS int LANGUAGE sql AS 'SELECT 1';
+CREATE OR REPLACE FUNCTION object_id(n text, t text DEFAULT NULL) RETURNS int LANGUAGE sql AS
+ $$ SELECT to_regclass(lower(regexp_replace(replace(replace(n, '[', ''), ']', ''), '^.*\.', '')))::oid::int $$;
+CREATE OR REPLACE FUNCTION mssql_standin_2() RETURNS int LANGUAGE sql AS 'SELECT 1';
 "
 
         Public Sub New(db As String)
@@ -65,7 +67,7 @@ CREATE OR REPLACE FUNCTION mssql_standin_ready() RETURNS int LANGUAGE sql AS 'SE
             End Using
             SyncLock Prepared
                 If Not Prepared.Contains(PgName(db)) Then
-                    Using cmd As New NpgsqlCommand("SELECT to_regproc('mssql_standin_ready') IS NULL", c)
+                    Using cmd As New NpgsqlCommand("SELECT to_regproc('mssql_standin_2') IS NULL", c)
                         If CBool(cmd.ExecuteScalar()) Then
                             Using s As New NpgsqlCommand(Setup, c) : s.ExecuteNonQuery() : End Using
                             c.ReloadTypes()
@@ -112,6 +114,7 @@ CREATE OR REPLACE FUNCTION mssql_standin_ready() RETURNS int LANGUAGE sql AS 'SE
                 Dim pe = TryCast(ex, PostgresException)
                 Dim codes As New Dictionary(Of String, Integer) From {{"42P01", 208}, {"42703", 207}, {"23505", 2627}, {"42P04", 1801}, {"23502", 515},
                     {"22007", 241}, {"22008", 242}, {"22P02", 245}, {"42601", 102}, {"3D000", 911}, {"42P07", 2714}, {"42701", 2705}}
+                If Environment.GetEnvironmentVariable("SQLSTUB_DEBUG") IsNot Nothing Then Console.WriteLine("ERROR " & ex.Message & vbLf & "  T-SQL: " & text & vbLf & "  PG: " & lastPg)
                 Dim num = If(pe IsNot Nothing AndAlso codes.ContainsKey(pe.SqlState), codes(pe.SqlState), 50000)
                 w.ErrorToken(num, 16, If(pe IsNot Nothing, pe.MessageText, ex.Message))
                 If inProc Then w.ReturnStatus(0)
@@ -122,12 +125,14 @@ CREATE OR REPLACE FUNCTION mssql_standin_ready() RETURNS int LANGUAGE sql AS 'SE
 
         ' Statement boundaries: ';', or a new statement keyword at depth 0.
         Private Shared Function StatementEnd(t As List(Of Tok), s As Integer) As Integer
-            Dim d = 0, first = t(s).Up()
+            Dim d = 0, cases = 0, first = t(s).Up()
             For i = s To t.Count - 1
                 Dim k = t(i)
                 If k.Kind = "("c Then d += 1
                 If k.Kind = ")"c Then d -= 1
-                If d <> 0 OrElse i = s Then Continue For
+                If IsKw(k, "CASE") Then cases += 1
+                If IsKw(k, "END") AndAlso cases > 0 Then cases -= 1 : Continue For
+                If d <> 0 OrElse cases > 0 OrElse i = s Then Continue For
                 If k.Kind = ";"c OrElse IsKw(k, "INSERT", "DELETE", "CREATE", "ALTER", "DROP", "IF", "USE", "DECLARE", "END", "ELSE", "BEGIN") Then Return i
                 If IsKw(k, "UPDATE") AndAlso Not IsKw(t(i - 1), "FOR") Then Return i
                 If IsKw(k, "SET") AndAlso first <> "UPDATE" Then Return i
@@ -153,6 +158,7 @@ CREATE OR REPLACE FUNCTION mssql_standin_ready() RETURNS int LANGUAGE sql AS 'SE
                     Dim elseBody As List(Of Tok) = Nothing
                     If i < t.Count AndAlso IsKw(t(i), "ELSE") Then i = Block(t, i + 1, elseBody)
                     Dim ok As Boolean
+                    lastPg = cond
                     Using cmd As New NpgsqlCommand(cond, pg) : ok = CBool(cmd.ExecuteScalar()) : End Using
                     If ok Then Run(body, w) Else If elseBody IsNot Nothing Then Run(elseBody, w)
                     Continue While
@@ -226,7 +232,10 @@ CREATE OR REPLACE FUNCTION mssql_standin_ready() RETURNS int LANGUAGE sql AS 'SE
             Public Rows As New List(Of Object())
         End Class
 
+        Private lastPg As String
+
         Private Sub RunPg(sqlText As String, curCmd As Integer, w As Tokens, doneTok As Byte)
+            lastPg = sqlText
             Dim sets As New List(Of ResultSet)
             Dim affected As Integer
             Using cmd As New NpgsqlCommand(sqlText, pg)
@@ -315,7 +324,7 @@ CREATE OR REPLACE FUNCTION mssql_standin_ready() RETURNS int LANGUAGE sql AS 'SE
             w.W.Write(CByte(&H81)) : w.W.Write(CUShort(n))
             For i = 0 To n - 1
                 Dim o = origins(i)
-                Dim flags = If(o Is Nothing, 1, If(CBool(o(2)), &H10, 8) Or If(CBool(o(4)), 0, 1))
+                Dim flags = If(o Is Nothing, 1, If(CBool(o(2)), &H11, 9))
                 w.W.Write(0) : w.W.Write(CUShort(flags))
                 Select Case kinds(i)
                     Case "int", "smallint", "bigint" : w.W.Write(New Byte() {&H26, CByte(If(kinds(i) = "int", 4, If(kinds(i) = "smallint", 2, 8)))})

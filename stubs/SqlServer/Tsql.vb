@@ -163,7 +163,7 @@ Namespace SqlServerStandIn
                 r.AddRange(Comments(tbl, defs))
                 Return r
             End If
-            Return New List(Of String) From {Join(Xl(t))}
+            Return New List(Of String) From {Join(Xl(t, True))}
         End Function
 
         Private Function Comments(tbl As String, defs As List(Of List(Of Tok))) As IEnumerable(Of String)
@@ -214,7 +214,7 @@ Namespace SqlServerStandIn
 
         ' ---------- expressions ----------
         ''' <summary>Translates one query level; parenthesised groups become raw tokens.</summary>
-        Private Function Xl(t As List(Of Tok)) As List(Of Tok)
+        Private Function Xl(t As List(Of Tok), Optional top As Boolean = False) As List(Of Tok)
             Dim o As New List(Of Tok), i = 0
             While i < t.Count
                 Dim k = t(i)
@@ -247,7 +247,7 @@ Namespace SqlServerStandIn
                 o.Add(k)
                 i += 1
             End While
-            Return Level(o)
+            Return Level(o, top)
         End Function
 
         Private Function Args(inner As List(Of Tok)) As List(Of String)
@@ -294,12 +294,15 @@ Namespace SqlServerStandIn
             End Select
         End Function
 
-        Private Function QuotedAlias(k As Tok) As Tok
-            Return Raw("""" & If(k.Kind = "s"c OrElse k.Kind = "i"c, k.Orig, k.Text).Replace("""", """""") & """")
+        ' Result names keep their spelling at the top level; inner aliases are matched case-insensitively.
+        Private Function QuotedAlias(k As Tok, top As Boolean) As Tok
+            Dim n = If(k.Kind = "s"c OrElse k.Kind = "i"c, k.Orig, k.Text)
+            If Not top AndAlso Regex.IsMatch(n, "^[A-Za-z_][A-Za-z0-9_]*$") Then Return Raw(n.ToLowerInvariant())
+            Return Raw("""" & n.Replace("""", """""") & """")
         End Function
 
         ''' <summary>Clause rewrites on one level (groups are raw tokens here).</summary>
-        Private Function Level(o As List(Of Tok)) As List(Of Tok)
+        Private Function Level(o As List(Of Tok), top As Boolean) As List(Of Tok)
             ' derived tables need an alias in PostgreSQL
             For i = o.Count - 1 To 0 Step -1
                 If o(i).NeedsAlias IsNot Nothing AndAlso Not (i + 1 < o.Count AndAlso o(i + 1).Kind = "i"c AndAlso (Not IsKw(o(i + 1)) OrElse IsKw(o(i + 1), "AS"))) Then o.Insert(i + 1, Raw(o(i).NeedsAlias))
@@ -320,6 +323,7 @@ Namespace SqlServerStandIn
             ' select list aliases keep the spelling of the query
             Dim sel = o.FindIndex(Function(x) IsKw(x, "SELECT"))
             Dim limit As String = Nothing
+            Dim aliases As New Dictionary(Of String, String)
             If sel >= 0 Then
                 Dim p = sel + 1
                 If p < o.Count AndAlso IsKw(o(p), "DISTINCT") Then p += 1
@@ -334,23 +338,27 @@ Namespace SqlServerStandIn
                 For Each it In items
                     Dim n = it.Count
                     If n >= 2 AndAlso IsKw(it(n - 2), "AS") Then
-                        it(n - 1) = QuotedAlias(it(n - 1))
+                        it(n - 1) = QuotedAlias(it(n - 1), top)
                     ElseIf n > 2 AndAlso (it(0).Kind = "i"c OrElse it(0).Kind = "s"c) AndAlso it(1).Text = "=" AndAlso Not IsKw(it(0)) Then
-                        it = it.Skip(2).Concat({Raw("AS"), QuotedAlias(it(0))}).ToList()
+                        it = it.Skip(2).Concat({Raw("AS"), QuotedAlias(it(0), top)}).ToList()
                     ElseIf n >= 2 AndAlso it(n - 1).Kind = "i"c AndAlso Not IsKw(it(n - 1)) AndAlso it(n - 2).Kind <> "o"c AndAlso Not IsKw(it(n - 2)) Then
-                        it(n - 1) = QuotedAlias(it(n - 1))
-                    ElseIf n = 1 AndAlso it(0).Kind = "i"c AndAlso Not it(0).Text.EndsWith("*") AndAlso Not IsKw(it(0)) Then
-                        it.Add(Raw("AS")) : it.Add(QuotedAlias(it(0)))
+                        it(n - 1) = QuotedAlias(it(n - 1), top)
+                    ElseIf top AndAlso n = 1 AndAlso it(0).Kind = "i"c AndAlso Not it(0).Text.EndsWith("*") AndAlso Not IsKw(it(0)) Then
+                        it.Add(Raw("AS")) : it.Add(QuotedAlias(it(0), top))
                     End If
                     If nl.Count > 0 Then nl.Add(New Tok With {.Kind = ","c, .Text = ","})
                     nl.AddRange(it)
                 Next
                 o.RemoveRange(p, e - p) : o.InsertRange(p, nl)
+                For Each k In nl.Where(Function(x) x.Kind = "r"c AndAlso x.Text.StartsWith(""""))
+                    aliases(k.Text.Trim(""""c).ToLowerInvariant()) = k.Text
+                Next
             End If
             ' ORDER BY: SQL Server sorts NULLs first
             Dim ob = o.FindIndex(Function(x) IsKw(x, "ORDER"))
             If ob >= 0 AndAlso ob + 1 < o.Count AndAlso IsKw(o(ob + 1), "BY") Then
                 For i = o.Count - 1 To ob + 2 Step -1
+                    If top AndAlso o(i).Kind = "i"c AndAlso aliases.ContainsKey(o(i).Text) Then o(i) = Raw(aliases(o(i).Text))
                     If i = o.Count - 1 OrElse o(i + 1).Kind = ","c Then
                         If IsKw(o(i), "DESC") Then
                             o.Insert(i + 1, Raw("NULLS LAST"))
