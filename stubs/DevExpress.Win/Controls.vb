@@ -40,22 +40,10 @@ Namespace DevExpress.XtraEditors
         Horizontal
         Vertical
     End Enum
-    Public Interface IStyleController
-    End Interface
 
     Public Class XtraForm
         Inherits Form
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel
-        Public ReadOnly Property Appearance As New AppearanceObject
-        Public Property AllowFormSkin As Boolean = True
-        Public Property ShowMdiChildCaptionInParentTitle As Boolean
-        Public ReadOnly Property IconOptions As New ImageOptions
-    End Class
-
-    Public Class XtraUserControl
-        Inherits UserControl
-        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
-        Public ReadOnly Property Appearance As New AppearanceObject
     End Class
 
     Public Class LabelControl
@@ -65,8 +53,6 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property Appearance As New AppearanceObject
         Public Property AllowHtmlString As Boolean
         Public Property ImageAlignToText As ImageAlignToText
-        Public Property LineVisible As Boolean
-        Public ReadOnly Property ImageOptions As New ImageOptions
         Public Sub New()
             AutoSize = True
         End Sub
@@ -82,20 +68,11 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub OnCreateControl()
             Appearance.ApplyTo(Me)
             If Appearance.Image IsNot Nothing Then Image = Appearance.Image
-            If ImageOptions.Image IsNot Nothing Then Image = ImageOptions.Image
             If Image IsNot Nothing Then ImageAlign = If(ImageAlignToText >= ImageAlignToText.RightTop AndAlso ImageAlignToText <= ImageAlignToText.RightBottom, ContentAlignment.MiddleRight, ContentAlignment.MiddleLeft)
             If Image IsNot Nothing AndAlso AutoSize Then AutoSize = False : Width += Image.Width + 4 : Height = Math.Max(Height, Image.Height)
             Dim h = Appearance.TextOptions.HAlignment, v = Appearance.TextOptions.VAlignment
             TextAlign = CType(If(v = VertAlignment.Center, 16, If(v = VertAlignment.Bottom, 256, 1)) * If(h = HorzAlignment.Center, 2, If(h = HorzAlignment.Far, 4, 1)), ContentAlignment)
             MyBase.OnCreateControl()
-        End Sub
-        ''' With AllowHtmlString the text's tags are dropped (no formatting here).
-        Protected Overrides Sub OnPaint(e As PaintEventArgs)
-            If AllowHtmlString AndAlso Text.Contains("<") Then
-                Dim t = Text
-                Text = System.Text.RegularExpressions.Regex.Replace(t.Replace("<br>", vbLf), "<[^>]*>", "")
-            End If
-            MyBase.OnPaint(e)
         End Sub
     End Class
 
@@ -121,11 +98,7 @@ Namespace DevExpress.XtraEditors
         Public Property StyleController As Object
         Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property ImageOptions As New ImageOptions
-        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
         Public Property ImageLocation As ImageLocation
-        Public Property AllowFocus As Boolean = True
-        Public Property PaintStyle As Object
-        Public Property ButtonStyle As BorderStyles
         Public Sub New()
             UseVisualStyleBackColor = True
         End Sub
@@ -141,14 +114,6 @@ Namespace DevExpress.XtraEditors
             End If
             MyBase.OnCreateControl()
         End Sub
-    End Class
-
-    Public Class GroupControl
-        Inherits GroupBox
-        Public ReadOnly Property Appearance As New AppearanceObject
-        Public ReadOnly Property AppearanceCaption As New AppearanceObject
-        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
-        Public Property ShowCaption As Boolean = True
     End Class
 
     Public Class PanelControl
@@ -167,9 +132,6 @@ Namespace DevExpress.XtraEditors
         End Sub
         Public Property StyleController As Object
         Public ReadOnly Property Appearance As New AppearanceObject
-        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
-        Public Property HotTrackItems As Boolean
-        Public Property HighlightedItemStyle As Object
         Public ReadOnly Property ItemCount As Integer
             Get
                 Return Items.Count
@@ -189,8 +151,6 @@ Namespace DevExpress.XtraEditors
         Inherits CheckedListBox
         Implements ISupportInitialize
         Public Property StyleController As Object
-        Public ReadOnly Property Appearance As New AppearanceObject
-        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
         Public Property ItemAutoHeight As Boolean
         Public Shadows Property SelectionMode As SelectionMode
         Public Shadows ReadOnly Property Items As New NotifyCollection(Of CheckedListBoxItem)
@@ -217,11 +177,6 @@ Namespace DevExpress.XtraEditors
                 Return CheckedItems.Count
             End Get
         End Property
-        Public Sub CheckAll()
-            For i = 0 To Items.Count - 1
-                SetItemChecked(i, True)
-            Next
-        End Sub
         Public Sub UnCheckAll()
             For i = 0 To Items.Count - 1
                 SetItemChecked(i, False)
@@ -248,11 +203,10 @@ Namespace DevExpress.XtraEditors
         Inherits Panel
         Public Property SourceControl As Object
         Public Property ShowOperandTypeIcon As Boolean
-        Public Property FilterString As String = ""
         Public ReadOnly Property FilterColumns As New FilterColumnCollection
-        Public Property DefaultColumn As FilterColumn
+        Private defaultColumn As FilterColumn
         Public Sub SetDefaultColumn(c As FilterColumn)
-            DefaultColumn = c
+            defaultColumn = c
         End Sub
     End Class
 

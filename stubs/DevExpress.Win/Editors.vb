@@ -19,10 +19,6 @@ Namespace DevExpress.XtraEditors
         Public Event EditValueChanged As EventHandler
         Public Event EditValueChanging As ChangingEventHandler
         Public Property StyleController As Object
-        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
-        Public Property EnterMoveNextControl As Boolean
-        Public Property ToolTip As String
-        Public Property SuperTip As SuperToolTip
 
         Public Sub New(r As RepositoryItem)
             repo = r
@@ -45,10 +41,7 @@ Namespace DevExpress.XtraEditors
         End Function
         ''' Re-reads Properties into the inner control.
         Protected Overridable Sub ApplyProperties()
-            ApplyAppearance()
-        End Sub
-        Protected Sub ApplyAppearance()
-            If repo.Appearance.Options.UseFont OrElse repo.Appearance.Font IsNot Nothing Then repo.Appearance.ApplyTo(Inner)
+            repo.Appearance.ApplyTo(Inner)
         End Sub
         ''' Shows a value in the inner control.
         Protected Overridable Sub ValueToInner(v As Object)
@@ -86,6 +79,16 @@ Namespace DevExpress.XtraEditors
         Protected Sub FromInner(v As Object)
             If Not syncing Then SetValue(v, False)
         End Sub
+        ''' Runs a change of the inner control that must not count as user input.
+        Protected Sub Sync(a As Action)
+            Dim was = syncing
+            syncing = True
+            Try
+                a()
+            Finally
+                syncing = was
+            End Try
+        End Sub
         Protected ReadOnly Property IsSyncing As Boolean
             Get
                 Return syncing
@@ -106,17 +109,6 @@ Namespace DevExpress.XtraEditors
                 If Inner Is Nothing Then MyBase.Text = value Else EditValue = value
             End Set
         End Property
-        Public Overridable ReadOnly Property IsEditorActive As Boolean
-            Get
-                Return ContainsFocus
-            End Get
-        End Property
-        Public Overridable Sub Reset()
-            EditValue = Nothing
-        End Sub
-        Public Sub DoValidate()
-            OnValidating(New CancelEventArgs)
-        End Sub
         Protected Overrides Sub OnClick(e As EventArgs)
             MyBase.OnClick(e)
             repo.RaiseClick(Me, e)
@@ -172,8 +164,6 @@ Namespace DevExpress.XtraEditors
             If Box Is Nothing OrElse r Is Nothing Then Return
             Box.ReadOnly = r.ReadOnly
             Box.UseSystemPasswordChar = r.UseSystemPasswordChar
-            Box.PasswordChar = r.PasswordChar
-            If r.MaxLength > 0 Then Box.MaxLength = r.MaxLength
         End Sub
         Public Property SelectionStart As Integer
             Get
@@ -191,25 +181,11 @@ Namespace DevExpress.XtraEditors
                 Box.SelectionLength = value
             End Set
         End Property
-        Public Property SelectedText As String
-            Get
-                Return Box.SelectedText
-            End Get
-            Set(value As String)
-                Box.SelectedText = value
-            End Set
-        End Property
         Public Overloads Sub [Select](start As Integer, length As Integer)
             Box.Select(start, length)
         End Sub
         Public Sub ScrollToCaret()
             Box.ScrollToCaret()
-        End Sub
-        Public Sub SelectAll()
-            Box?.SelectAll()
-        End Sub
-        Public Sub DeselectAll()
-            Box?.DeselectAll()
         End Sub
     End Class
 
@@ -262,7 +238,7 @@ Namespace DevExpress.XtraEditors
             Next
             shown.Clear()
             For Each b In r.Buttons.Where(Function(x) x.Visible).Reverse()
-                Dim img = If(b.Image, b.ImageOptions.Image)
+                Dim img = b.Image
                 Dim btn As New Button With {.Dock = If(b.IsLeft, DockStyle.Left, DockStyle.Right), .Width = If(b.Width > 0, b.Width, 22),
                     .Text = If(img Is Nothing, b.DisplayText(), ""), .Image = img, .Enabled = b.Enabled, .TabStop = False, .FlatStyle = FlatStyle.Flat}
                 Dim eb = b
@@ -300,32 +276,43 @@ Namespace DevExpress.XtraEditors
                 Return Inner
             End Get
         End Property
+        Private lastIdx As Integer, reloading As Boolean ' lastIdx: index + 1 of the last reported selection
         Protected Overrides Function CreateInner() As Control
             Dim cb As New ComboBox
             AddHandler cb.SelectedIndexChanged, Sub()
                                                     If cb.SelectedIndex >= 0 Then FromInner(cb.SelectedItem)
-                                                    If Not IsSyncing Then RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
+                                                    ReportIndex()
                                                 End Sub
             AddHandler cb.TextUpdate, Sub() FromInner(cb.Text)
             Return cb
         End Function
+        Private Sub ReportIndex()
+            If reloading OrElse Combo.SelectedIndex + 1 = lastIdx Then Return
+            lastIdx = Combo.SelectedIndex + 1
+            If Not repo.IsLoading Then RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
+        End Sub
         Protected Overrides Sub ApplyProperties()
             MyBase.ApplyProperties()
             Dim r = TryCast(repo, RepositoryItemComboBox)
             If r Is Nothing Then Return
             Combo.DropDownStyle = If(r.TextEditStyle = TextEditStyles.Standard, ComboBoxStyle.DropDown, ComboBoxStyle.DropDownList)
             Combo.Enabled = Not r.ReadOnly
-            Combo.Items.Clear()
-            Combo.Items.AddRange(r.Items.ToArray())
-            ValueToInner(EditValue)
+            Dim items = r.Items.ToArray()
+            If items.SequenceEqual(Combo.Items.Cast(Of Object)()) Then Return
+            reloading = True
+            Sync(Sub()
+                     Combo.Items.Clear()
+                     Combo.Items.AddRange(items)
+                     ValueToInner(EditValue)
+                 End Sub)
+            reloading = False
+            ReportIndex()
         End Sub
         Protected Overrides Sub ValueToInner(v As Object)
             Dim i = If(v Is Nothing, -1, Combo.Items.IndexOf(v))
             If i < 0 AndAlso v IsNot Nothing Then i = Combo.FindStringExact(v.ToString())
-            Dim old = Combo.SelectedIndex
             Combo.SelectedIndex = i
             If i < 0 AndAlso Combo.DropDownStyle = ComboBoxStyle.DropDown Then Combo.Text = DisplayOf(v)
-            If old <> i AndAlso IsSyncing Then RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
         End Sub
         Public Property SelectedIndex As Integer
             Get
@@ -343,9 +330,6 @@ Namespace DevExpress.XtraEditors
                 EditValue = value
             End Set
         End Property
-        Public Sub ShowPopup()
-            Combo.DroppedDown = True
-        End Sub
     End Class
 
     ''' Drop-down list of the rows of Properties.DataSource; EditValue is the ValueMember of the chosen row.
@@ -390,7 +374,7 @@ Namespace DevExpress.XtraEditors
             Combo.DisplayMember = dm
             If r.DataSource IsNot Nothing Then Combo.DataSource = r.DataSource
             Combo.Enabled = Not r.ReadOnly
-            ValueToInner(EditValue)
+            Sync(Sub() ValueToInner(EditValue))
         End Sub
         Protected Overrides Sub ValueToInner(v As Object)
             Dim l = Rows(), idx = -1
@@ -408,15 +392,6 @@ Namespace DevExpress.XtraEditors
                 EditValue = ValueAt(value)
             End Set
         End Property
-        Public Function GetSelectedDataRow() As Object
-            Return Properties.GetDataSourceRowByKeyValue(EditValue)
-        End Function
-        Public Function GetColumnValue(fieldName As String) As Object
-            Return RepositoryItemLookUpEdit.GetMember(GetSelectedDataRow(), fieldName)
-        End Function
-        Public Sub ShowPopup()
-            Combo.DroppedDown = True
-        End Sub
     End Class
 
     ''' Date picker; an empty EditValue shows a blank field.
@@ -442,6 +417,7 @@ Namespace DevExpress.XtraEditors
             Dim p As New DateTimePicker With {.Format = DateTimePickerFormat.Custom}
             AddHandler p.ValueChanged, Sub() FromInner(PickerToValue())
             AddHandler p.CloseUp, Sub() FromInner(PickerToValue())
+            AddHandler p.DropDown, Sub() Sync(Sub() ApplyRange(ToDate(EditValue)))
             AddHandler p.KeyDown, Sub(s, e)
                                       If e.KeyCode = Keys.Delete AndAlso Not TryCast(repo, RepositoryItemTextEdit).ReadOnly Then EditValue = Nothing
                                   End Sub
@@ -465,19 +441,26 @@ Namespace DevExpress.XtraEditors
         End Function
         Protected Overrides Sub ApplyProperties()
             MyBase.ApplyProperties()
-            Dim r = TryCast(repo, RepositoryItemDateEdit)
             Picker.Enabled = Not CType(repo, RepositoryItemTextEdit).ReadOnly
-            If r IsNot Nothing Then
-                Picker.MinDate = If(r.MinValue > DateTimePicker.MinimumDateTime, r.MinValue, DateTimePicker.MinimumDateTime)
-                Picker.MaxDate = If(r.MaxValue > DateTimePicker.MinimumDateTime, r.MaxValue, DateTimePicker.MaximumDateTime)
-            End If
-            ValueToInner(EditValue)
+            Sync(Sub() ValueToInner(EditValue))
+        End Sub
+        ' The user picks within Properties.MinValue..MaxValue; a value set by code is shown even outside.
+        Private Sub ApplyRange(d As DateTime?)
+            Dim r = TryCast(repo, RepositoryItemDateEdit), lo = DateTimePicker.MinimumDateTime, hi = DateTimePicker.MaximumDateTime
+            If r IsNot Nothing AndAlso r.MinValue > lo Then lo = r.MinValue
+            If r IsNot Nothing AndAlso r.MaxValue > lo Then hi = r.MaxValue
+            If d.HasValue AndAlso d.Value < lo Then lo = d.Value
+            If d.HasValue AndAlso d.Value > hi Then hi = d.Value
+            Picker.MinDate = DateTimePicker.MinimumDateTime : Picker.MaxDate = DateTimePicker.MaximumDateTime
+            Picker.MinDate = lo : Picker.MaxDate = If(hi < lo, lo, hi)
         End Sub
         Protected Overrides Sub ValueToInner(v As Object)
             Dim d = ToDate(v)
+            If d.HasValue AndAlso (d.Value < DateTimePicker.MinimumDateTime OrElse d.Value > DateTimePicker.MaximumDateTime) Then d = Nothing
+            Sync(Sub() ApplyRange(d))
             If d.HasValue Then
                 Picker.CustomFormat = DisplayFormat()
-                If d.Value >= Picker.MinDate AndAlso d.Value <= Picker.MaxDate Then Picker.Value = d.Value
+                Picker.Value = d.Value
             Else
                 Picker.CustomFormat = " "
             End If
@@ -526,7 +509,8 @@ Namespace DevExpress.XtraEditors
         End Function
         Protected Overrides Function ToDate(v As Object) As DateTime?
             If TypeOf v Is TimeSpan Then Return Date.Today.Add(CType(v, TimeSpan))
-            Return MyBase.ToDate(v)
+            Dim d = MyBase.ToDate(v)
+            Return If(d.HasValue AndAlso d.Value < DateTimePicker.MinimumDateTime, Date.Today.Add(d.Value.TimeOfDay), d)
         End Function
         Protected Overrides Function PickerToValue() As Object
             Dim t = Picker.Value.TimeOfDay
@@ -575,7 +559,6 @@ Namespace DevExpress.XtraEditors
             Dim noLimit = r.MinValue = 0 AndAlso r.MaxValue = 0
             Spin.Minimum = If(noLimit, -1000000000D, r.MinValue)
             Spin.Maximum = If(noLimit, 1000000000D, Math.Max(r.MinValue, r.MaxValue))
-            Spin.Increment = r.Increment
             Spin.ReadOnly = r.ReadOnly
             Dim m = System.Text.RegularExpressions.Regex.Match(r.Mask.EditMask, "^[nNfF](\d*)$")
             Spin.DecimalPlaces = If(m.Success, If(m.Groups(1).Value = "", 2, CInt(m.Groups(1).Value)), 0)
@@ -659,7 +642,6 @@ Namespace DevExpress.XtraEditors
     Public Class CheckEdit
         Inherits BaseEdit
         Public Event CheckedChanged As EventHandler
-        Public Event CheckStateChanged As EventHandler
         Public Sub New()
             Me.New(New RepositoryItemCheckEdit)
         End Sub
@@ -696,7 +678,6 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub OnEditValueChanged()
             MyBase.OnEditValueChanged()
             RaiseEvent CheckedChanged(Me, EventArgs.Empty)
-            RaiseEvent CheckStateChanged(Me, EventArgs.Empty)
         End Sub
         Public Overrides Property Text As String
             Get
@@ -709,18 +690,10 @@ Namespace DevExpress.XtraEditors
         Public Property Checked As Boolean
             Get
                 Dim v = EditValue
-                Return v IsNot Nothing AndAlso Not IsDBNull(v) AndAlso (Object.Equals(v, Properties.ValueChecked) OrElse (TypeOf v IsNot String AndAlso CBool(v)))
+                Return v IsNot Nothing AndAlso Not IsDBNull(v) AndAlso TypeOf v IsNot String AndAlso CBool(v)
             End Get
             Set(value As Boolean)
                 EditValue = value
-            End Set
-        End Property
-        Public Property CheckState As CheckState
-            Get
-                Return If(Checked, CheckState.Checked, CheckState.Unchecked)
-            End Get
-            Set(value As CheckState)
-                Checked = value = CheckState.Checked
             End Set
         End Property
     End Class
@@ -757,9 +730,6 @@ Namespace DevExpress.XtraEditors
                 Checked = value
             End Set
         End Property
-        Public Sub Toggle()
-            IsOn = Not IsOn
-        End Sub
     End Class
 
     ''' Radio buttons for Properties.Items side by side; EditValue is the Value of the chosen item.
@@ -793,7 +763,7 @@ Namespace DevExpress.XtraEditors
                                               End Sub
                 t.Controls.Add(rb, i, 0)
             Next
-            ValueToInner(EditValue)
+            Sync(Sub() ValueToInner(EditValue))
         End Sub
         Protected Overrides Sub ValueToInner(v As Object)
             Dim i = SelectedIndex

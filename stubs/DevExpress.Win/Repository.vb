@@ -90,13 +90,10 @@ Namespace DevExpress.XtraEditors.Controls
         Public Property Kind As ButtonPredefines = ButtonPredefines.Ellipsis
         Public Property Caption As String
         Public Property Image As Image
-        Public Property Tag As Object
         Public Property Visible As Boolean = True
         Public Property Enabled As Boolean = True
         Public Property IsLeft As Boolean
         Public Property Width As Integer = -1
-        Public Property ToolTip As String
-        Public ReadOnly Property ImageOptions As New ImageOptions
         Public Sub New()
         End Sub
         Public Sub New(kind As ButtonPredefines)
@@ -222,12 +219,10 @@ Namespace DevExpress.XtraEditors.Calendar
         Public ReadOnly Property Cache As GraphicsCache
         Public ReadOnly Property Style As AppearanceObject
         Public ReadOnly Property Selected As Boolean
-        Public ReadOnly Property Inactive As Boolean
-        Public ReadOnly Property Today As Boolean
         Public Property Handled As Boolean
-        Public Sub New(g As Graphics, d As DateTime, bounds As Rectangle, style As AppearanceObject, selected As Boolean, Optional inactive As Boolean = False)
-            Graphics = g : [Date] = d : Me.Bounds = bounds : Me.Style = style : Me.Selected = selected : Me.Inactive = inactive
-            Cache = New GraphicsCache(g) : Today = d.Date = DateTime.Today
+        Public Sub New(g As Graphics, d As DateTime, bounds As Rectangle, style As AppearanceObject, selected As Boolean)
+            Graphics = g : [Date] = d : Me.Bounds = bounds : Me.Style = style : Me.Selected = selected
+            Cache = New GraphicsCache(g)
         End Sub
     End Class
     Public Delegate Sub CustomDrawDayNumberCellEventHandler(sender As Object, e As CustomDrawDayNumberCellEventArgs)
@@ -250,10 +245,6 @@ Namespace DevExpress.XtraEditors.Mask
         Public Property MaskType As MaskType
         Public Property IgnoreMaskBlank As Boolean = True
         Public Property ShowPlaceHolders As Boolean = True
-        Public Property UseMaskAsDisplayFormat As Boolean
-        Public Property SaveLiteral As Boolean = True
-        Public Property PlaceHolder As Char = "_"c
-        Public Property AutoComplete As Object
     End Class
 End Namespace
 
@@ -273,13 +264,8 @@ Namespace DevExpress.XtraEditors.Repository
         Public Event Click As EventHandler
         Public Property Name As String
         Public Property AutoHeight As Boolean = True
-        Public Property AllowFocused As Boolean = True
         Public Property AllowNullInput As DefaultBoolean = DefaultBoolean.Default
-        Public Property NullText As String = ""
         Public Property BorderStyle As BorderStyles
-        Public Property DisplayFormat As New FormatInfo
-        Public Property EditFormat As New FormatInfo
-        Public Property Tag As Object
         Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property AppearanceDisabled As New AppearanceObject
         Public ReadOnly Property AppearanceFocused As New AppearanceObject
@@ -324,17 +310,10 @@ Namespace DevExpress.XtraEditors.Repository
         End Sub
     End Class
 
-    Public Class FormatInfo
-        Public Property FormatString As String = ""
-        Public Property FormatType As DevExpress.Utils.FormatType
-    End Class
 
     Public Class RepositoryItemTextEdit
         Inherits RepositoryItem
         Public ReadOnly Property Mask As New DevExpress.XtraEditors.Mask.MaskProperties
-        Public Property MaxLength As Integer
-        Public Property CharacterCasing As CharacterCasing
-        Public Property NullValuePrompt As String
         Public Property EditValueChangedFiringMode As EditValueChangedFiringMode
         Private _pw As Boolean
         Public Property UseSystemPasswordChar As Boolean
@@ -343,15 +322,6 @@ Namespace DevExpress.XtraEditors.Repository
             End Get
             Set(value As Boolean)
                 _pw = value : OnChanged()
-            End Set
-        End Property
-        Private _pwc As Char
-        Public Property PasswordChar As Char
-            Get
-                Return _pwc
-            End Get
-            Set(value As Char)
-                _pwc = value : OnChanged()
             End Set
         End Property
         Public Overrides Function CreateEditor() As BaseEdit
@@ -396,8 +366,6 @@ Namespace DevExpress.XtraEditors.Repository
     Public Class RepositoryItemComboBox
         Inherits RepositoryItemButtonEdit
         Public ReadOnly Property Items As New ComboBoxItemCollection
-        Public Property DropDownRows As Integer = 7
-        Public Property Sorted As Boolean
         Public Sub New()
             Buttons(0).Kind = ButtonPredefines.Combo
             AddHandler Items.Changed, AddressOf ListChanged
@@ -410,10 +378,6 @@ Namespace DevExpress.XtraEditors.Repository
     Public Class RepositoryItemDateEdit
         Inherits RepositoryItemButtonEdit
         Public ReadOnly Property CalendarTimeProperties As New RepositoryItemTimeEdit
-        Public Property CalendarTimeEditing As DefaultBoolean
-        Public Property VistaDisplayMode As DefaultBoolean
-        Public Property VistaEditTime As DefaultBoolean
-        Public Property ShowToday As Boolean = True
         Public Property MinValue As DateTime
         Public Property MaxValue As DateTime
         Public Sub New()
@@ -426,7 +390,6 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class RepositoryItemTimeEdit
         Inherits RepositoryItemButtonEdit
-        Public Property TimeEditStyle As Object
         Public Overrides Function CreateEditor() As BaseEdit
             Return New TimeEdit(Me)
         End Function
@@ -435,8 +398,6 @@ Namespace DevExpress.XtraEditors.Repository
     Public Class RepositoryItemSpinEdit
         Inherits RepositoryItemButtonEdit
         Private _min, _max As Decimal
-        Public Property Increment As Decimal = 1
-        Public Property IsFloatValue As Boolean = True
         Public Property MinValue As Decimal
             Get
                 Return _min
@@ -461,11 +422,6 @@ Namespace DevExpress.XtraEditors.Repository
     Public Class RepositoryItemLookUpEdit
         Inherits RepositoryItemButtonEdit
         Public ReadOnly Property Columns As New LookUpColumnInfoCollection
-        Public Property ShowHeader As Boolean = True
-        Public Property ShowFooter As Boolean = True
-        Public Property DropDownRows As Integer = 7
-        Public Property BestFitMode As Object
-        Public Property SearchMode As Object
         Private _ds As Object, _dm As String = "", _vm As String = ""
         Public Sub New()
             Buttons(0).Kind = ButtonPredefines.Combo
@@ -504,9 +460,6 @@ Namespace DevExpress.XtraEditors.Repository
             End If
             Return Nothing
         End Function
-        Public Function GetDisplayValueByKeyValue(key As Object) As Object
-            Return GetMember(GetDataSourceRowByKeyValue(key), DisplayMember)
-        End Function
         Friend Shared Function GetMember(row As Object, member As String) As Object
             If row Is Nothing Then Return Nothing
             If String.IsNullOrEmpty(member) Then Return row
@@ -522,8 +475,6 @@ Namespace DevExpress.XtraEditors.Repository
         Inherits RepositoryItemButtonEdit
         Public Property StoreColorAsInteger As Boolean
         Public Property AutomaticColor As Color = Color.Black
-        Public Property ShowWebColors As Boolean = True
-        Public Property ShowSystemColors As Boolean = True
         Public Sub New()
             Buttons(0).Kind = ButtonPredefines.Combo
         End Sub
@@ -539,9 +490,6 @@ Namespace DevExpress.XtraEditors.Repository
         Inherits RepositoryItem
         Private _caption As String = ""
         Public Property GlyphAlignment As HorzAlignment
-        Public Property CheckStyle As Object
-        Public Property ValueChecked As Object = True
-        Public Property ValueUnchecked As Object = False
         Public Property Caption As String
             Get
                 Return _caption
@@ -574,7 +522,6 @@ Namespace DevExpress.XtraEditors.Repository
                 _off = value : OnChanged()
             End Set
         End Property
-        Public Property ShowText As Boolean = True
         Public Overrides Function CreateEditor() As BaseEdit
             Return New ToggleSwitch(Me)
         End Function
@@ -596,8 +543,6 @@ Namespace DevExpress.XtraEditors.Repository
         Inherits RepositoryItem
         Private _mode As PictureSizeMode
         Public Property ZoomAccelerationFactor As Double = 1
-        Public Property ShowMenu As Boolean = True
-        Public Property PictureStoreMode As Object
         Public Property SizeMode As PictureSizeMode
             Get
                 Return _mode
@@ -616,11 +561,3 @@ Namespace DevExpress.XtraEditors.Repository
     End Class
 End Namespace
 
-Namespace DevExpress.Utils
-    Public Enum FormatType
-        None
-        Numeric
-        DateTime
-        Custom
-    End Enum
-End Namespace

@@ -1,4 +1,4 @@
-' Stand-in for DevExpress.XtraSplashScreen (WinForms suite): shows and closes a wait form on the calling (UI) thread; called members only.
+' Stand-in for DevExpress.XtraSplashScreen (WinForms suite): shows and closes a wait form (on its own UI thread); called members only.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
@@ -9,7 +9,7 @@ Namespace DevExpress.XtraSplashScreen
         Locked
     End Enum
 
-    ''' Borderless form shown while the program works; SetCaption/SetDescription are for the derived form to show.
+    ''' Borderless form shown while the program works.
     Public Class WaitForm
         Inherits DevExpress.XtraEditors.XtraForm
         Public Sub New()
@@ -19,28 +19,14 @@ Namespace DevExpress.XtraSplashScreen
             StartPosition = FormStartPosition.Manual
             TopMost = True
         End Sub
-        Protected Overrides Sub OnPaint(e As PaintEventArgs)
-            MyBase.OnPaint(e)
-            ControlPaint.DrawBorder(e.Graphics, ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
-        End Sub
-        Public Overridable Sub SetCaption(caption As String)
-        End Sub
-        Public Overridable Sub SetDescription(description As String)
-        End Sub
-        Public Overridable Sub ProcessCommand(cmd As [Enum], arg As Object)
-        End Sub
     End Class
 
     Public Class SplashScreenManager
         Inherits Component
         Private Shared current As Form, locked As Form
-        Private ReadOnly parent As Form, formType As Type
-        Public Property ClosingDelay As Integer
-        Public Shared Property [Default] As SplashScreenManager
         Public Sub New()
         End Sub
         Public Sub New(parentForm As Form, splashFormType As Type, useFadeIn As Boolean, useFadeOut As Boolean)
-            parent = parentForm : formType = splashFormType
         End Sub
 
         Public Shared Sub ShowForm(splashFormType As Type)
@@ -76,30 +62,5 @@ Namespace DevExpress.XtraSplashScreen
             If locked IsNot Nothing Then locked.Enabled = True : locked = Nothing
         End Sub
 
-        Public ReadOnly Property IsSplashFormVisible As Boolean
-            Get
-                Return current IsNot Nothing
-            End Get
-        End Property
-        Public Sub ShowWaitForm()
-            [Default] = Me
-            ShowForm(parent, formType, False, False, False)
-        End Sub
-        Public Sub CloseWaitForm()
-            CloseForm(False)
-        End Sub
-        Public Sub SetWaitFormCaption(caption As String)
-            OnForm(Sub(w) w.SetCaption(caption))
-        End Sub
-        Public Sub SetWaitFormDescription(description As String)
-            OnForm(Sub(w) w.SetDescription(description))
-        End Sub
-        Public Sub SendCommand(cmd As [Enum], arg As Object)
-            OnForm(Sub(w) w.ProcessCommand(cmd, arg))
-        End Sub
-        Private Shared Sub OnForm(a As Action(Of WaitForm))
-            Dim w = TryCast(current, WaitForm)
-            If w IsNot Nothing Then w.Invoke(a, w)
-        End Sub
     End Class
 End Namespace

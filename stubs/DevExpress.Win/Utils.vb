@@ -90,21 +90,7 @@ Namespace DevExpress.Utils
 
     Public Class ImageOptions
         Public Property Image As Image
-        Public Property ImageList As Object
-        Public Property ImageIndex As Integer = -1
         Public Property Location As Object
-        Public Property ImageToTextAlignment As Object
-        Public Property SvgImage As Object
-    End Class
-
-    Public Class SuperToolTip
-        Public ReadOnly Property Items As New List(Of Object)
-    End Class
-    Public Class ToolTipItem
-        Public Property Text As String
-    End Class
-    Public Class ToolTipTitleItem
-        Inherits ToolTipItem
     End Class
 
     <Serializable>
@@ -136,9 +122,6 @@ Namespace DevExpress.Utils
         End Property
         ''' The designer's serialized stream; a placeholder resource here, so it adds no images.
         Public Property ImageStream As Object
-        Public Sub AddImage(img As Image)
-            list.Images.Add(img)
-        End Sub
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
@@ -165,7 +148,6 @@ Namespace DevExpress.Utils.Menu
         Public Property Visible As Boolean = True
         Public Property Image As Image
         Public Property BeginGroup As Boolean
-        Public Property Tag As Object
         Public Event Click As EventHandler
         Public Sub New()
         End Sub
@@ -181,47 +163,19 @@ Namespace DevExpress.Utils.Menu
         Inherits DXMenuItem
         Public ReadOnly Property Items As New List(Of DXMenuItem)
     End Class
-    ''' A menu of DXMenuItems; ShowPopup shows it as a ContextMenuStrip.
     Public Class DXPopupMenu
         Inherits DXSubMenuItem
-        Public Function ToContextMenu() As ContextMenuStrip
-            Dim m As New ContextMenuStrip
-            For Each it In Items.Where(Function(i) i.Visible)
-                Dim mi = New ToolStripMenuItem(it.Caption, it.Image)
-                mi.Enabled = it.Enabled
-                Dim cur = it
-                AddHandler mi.Click, Sub() cur.OnClick()
-                If it.BeginGroup AndAlso m.Items.Count > 0 Then m.Items.Add(New ToolStripSeparator)
-                m.Items.Add(mi)
-            Next
-            Return m
-        End Function
-        Public Sub ShowPopup(c As Control, p As Point)
-            ToContextMenu().Show(c, p)
-        End Sub
     End Class
 End Namespace
 
 Namespace DevExpress.LookAndFeel
-    Public Enum LookAndFeelStyle
-        Flat
-        UltraFlat
-        Style3D
-        Office2003
-        Skin
-    End Enum
     Public Class UserLookAndFeel
         Public Property SkinName As String
         Public Property UseDefaultLookAndFeel As Boolean = True
-        Public Property UseWindowsXPTheme As Boolean
-        Public Property Style As LookAndFeelStyle = LookAndFeelStyle.Skin
         Public Property SkinMaskColor As Color
         Public Property SkinMaskColor2 As Color
         Public Property ParentLookAndFeel As UserLookAndFeel
         Public Shared ReadOnly Property [Default] As New UserLookAndFeel
-        Public Sub SetSkinStyle(name As String)
-            SkinName = name
-        End Sub
     End Class
     Public Class DefaultLookAndFeel
         Inherits Component
@@ -284,13 +238,11 @@ Namespace DevExpress.Data
         Inherits EventArgs
         Public Property SummaryProcess As CustomSummaryProcess
         Public Property TotalValue As Object
-        Public Property TotalValueReady As Boolean
         Public Property FieldValue As Object
         Public Property RowHandle As Integer
         Public Property Item As Object
         Public Property IsTotalSummary As Boolean
         Public Property IsGroupSummary As Boolean
         Public Property GroupRowHandle As Integer
-        Public Property GroupLevel As Integer
     End Class
 End Namespace

@@ -53,6 +53,11 @@ Namespace DevExpress.XtraScheduler
 
     Public Class SchedulerControl
         Inherits Control
+        Implements System.ComponentModel.ISupportInitialize
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
         Public Event EditAppointmentFormShowing As EventHandler(Of AppointmentFormEventArgs)
         Public Event PopupMenuShowing As EventHandler(Of PopupMenuShowingEventArgs)
         Public Event InitAppointmentImages As EventHandler(Of AppointmentImagesEventArgs)

@@ -152,7 +152,7 @@ CREATE OR REPLACE FUNCTION mssql_standin_2() RETURNS int LANGUAGE sql AS 'SELECT
                         If t(c).Kind = "("c Then c = Match(t, c)
                         c += 1
                     End While
-                    Dim cond = Join(Translate(New List(Of Tok) From {New Tok With {.Kind = "i"c, .Text = "select"}}.Concat(t.GetRange(i + 1, c - i - 1)).ToList()))
+                    Dim cond = Translate(New List(Of Tok) From {New Tok With {.Kind = "i"c, .Text = "select"}}.Concat(t.GetRange(i + 1, c - i - 1)).ToList())(0)
                     Dim body As List(Of Tok) = Nothing
                     i = Block(t, c, body)
                     Dim elseBody As List(Of Tok) = Nothing
@@ -215,6 +215,7 @@ CREATE OR REPLACE FUNCTION mssql_standin_2() RETURNS int LANGUAGE sql AS 'SELECT
             Else
                 Dim pgSql = Translate(st)
                 Dim curCmd = If(kw = "SELECT", &HC1, If(kw = "INSERT", &HC3, If(kw = "DELETE", &HC4, If(kw = "UPDATE", &HC5, 0))))
+                restoreNames = Regex.IsMatch(pgSql(0), "(^select|,)\s+(distinct\s+)?(\w+\.)?\*", RegexOptions.IgnoreCase)
                 RunPg(pgSql(0), curCmd, w, doneTok)
                 For Each extra In pgSql.Skip(1) : RunQuiet(extra) : Next
                 If kw = "CREATE" OrElse kw = "ALTER" OrElse kw = "DROP" Then cols.Clear()
@@ -233,6 +234,7 @@ CREATE OR REPLACE FUNCTION mssql_standin_2() RETURNS int LANGUAGE sql AS 'SELECT
         End Class
 
         Private lastPg As String
+        Private restoreNames As Boolean
 
         Private Sub RunPg(sqlText As String, curCmd As Integer, w As Tokens, doneTok As Byte)
             lastPg = sqlText
@@ -316,7 +318,7 @@ CREATE OR REPLACE FUNCTION mssql_standin_2() RETURNS int LANGUAGE sql AS 'SELECT
                 If kinds(i) = "decimal" Then scales(i) = rs.Rows.Select(Function(r) If(TypeOf r(c) Is Decimal, (Decimal.GetBits(CDec(r(c)))(3) >> 16) And 255, 0)).DefaultIfEmpty(0).Max()
                 origins(i) = Origin(rs.Origins(i))
                 If origins(i) IsNot Nothing Then
-                    If rs.Names(i) = CStr(origins(i)(5)) Then rs.Names(i) = CStr(origins(i)(1))
+                    If restoreNames AndAlso rs.Names(i) = CStr(origins(i)(5)) Then rs.Names(i) = CStr(origins(i)(1))
                     If Not tables.Contains(CStr(origins(i)(0))) Then tables.Add(CStr(origins(i)(0)))
                 End If
             Next
@@ -337,7 +339,7 @@ CREATE OR REPLACE FUNCTION mssql_standin_2() RETURNS int LANGUAGE sql AS 'SELECT
                     Case "varbinary" : w.W.Write(CByte(&HA5)) : w.W.Write(UShort.MaxValue)
                     Case Else : w.W.Write(CByte(&HE7)) : w.W.Write(UShort.MaxValue) : w.W.Write(Tokens.Collation)
                 End Select
-                w.BStr(rs.Names(i))
+                w.BStr(If(rs.Names(i).StartsWith(NoName), "", rs.Names(i)))
             Next
             If browse Then
                 Dim t As New Tokens

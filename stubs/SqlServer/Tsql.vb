@@ -21,6 +21,7 @@ Namespace SqlServerStandIn
             "BETWEEN INTO TOP BY OVER LIKE IS NULL SET UPDATE INSERT DELETE GROUP ORDER HAVING UNION ALL DISTINCT LEFT RIGHT INNER OUTER CROSS FULL " &
             "ASC DESC OUTPUT IF BEGIN TABLE CREATE ALTER DROP ADD PRIMARY KEY DEFAULT IDENTITY CONSTRAINT UNIQUE CLUSTERED NONCLUSTERED WITH RETURNING LIMIT").Split(" "c))
         Private Const Date0 As String = "'1900-01-01'::timestamp"
+        Public Const NoName As String = "__noname"
 
         Public Function IsKw(t As Tok, ParamArray kws() As String) As Boolean
             Dim u = t.Up()
@@ -341,10 +342,12 @@ Namespace SqlServerStandIn
                         it(n - 1) = QuotedAlias(it(n - 1), top)
                     ElseIf n > 2 AndAlso (it(0).Kind = "i"c OrElse it(0).Kind = "s"c) AndAlso it(1).Text = "=" AndAlso Not IsKw(it(0)) Then
                         it = it.Skip(2).Concat({Raw("AS"), QuotedAlias(it(0), top)}).ToList()
-                    ElseIf n >= 2 AndAlso it(n - 1).Kind = "i"c AndAlso Not IsKw(it(n - 1)) AndAlso it(n - 2).Kind <> "o"c AndAlso Not IsKw(it(n - 2)) Then
+                    ElseIf n >= 2 AndAlso it(n - 1).Kind = "i"c AndAlso Not IsKw(it(n - 1)) AndAlso it(n - 2).Kind <> "o"c AndAlso (Not IsKw(it(n - 2)) OrElse IsKw(it(n - 2), "END")) Then
                         it(n - 1) = QuotedAlias(it(n - 1), top)
                     ElseIf top AndAlso n = 1 AndAlso it(0).Kind = "i"c AndAlso Not it(0).Text.EndsWith("*") AndAlso Not IsKw(it(0)) Then
                         it.Add(Raw("AS")) : it.Add(QuotedAlias(it(0), top))
+                    ElseIf top AndAlso n > 0 AndAlso Not (n = 1 AndAlso it(0).Text.EndsWith("*")) Then
+                        it.Add(Raw($"AS {NoName}{nl.Count}"))
                     End If
                     If nl.Count > 0 Then nl.Add(New Tok With {.Kind = ","c, .Text = ","})
                     nl.AddRange(it)

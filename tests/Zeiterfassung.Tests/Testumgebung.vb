@@ -31,8 +31,17 @@ Public Class Testdatenbank
         Next
         cfg.AppSettings.Settings("DB_Connectionstring").Value = Verbindung
         cfg.Save()
+        p1.AppSettings.Settings("DB_Connectionstring").Value = Verbindung
+        p1.Save()
         ConfigurationManager.RefreshSection("appSettings")
+        ' Unter dem Testhost zeigt Application.StartupPath nicht auf die Testausgabe; die Dateien,
+        ' die das Programm neben seiner exe erwartet, kommen für den Lauf dorthin.
+        For Each datei In Programmdateien
+            File.Copy(Pfad(datei), Path.Combine(Application.StartupPath, datei), True)
+        Next
     End Sub
+
+    Private Shared ReadOnly Programmdateien As String() = {"SYRINEX_ZeiterfassungCreateScript.sql", "SYRINEX-Zeiterfassung_Drop.sql", "Urlaubsantrag.docx", "einfache Stempelauswertung.xml"}
 
     Public Shared Function Pfad(datei As String) As String
         Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, datei)
@@ -89,7 +98,7 @@ Public Class Dialoge
     Public Sub New(behandeln As Action(Of Form))
         AddHandler uhr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If Not f.Visible Then Continue For
+                                     If f.InvokeRequired OrElse Not f.Visible Then Continue For
                                      Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                      If text IsNot Nothing Then Meldungen.Add(CStr(text.GetValue(f)))
                                      behandeln(f)
