@@ -1,6 +1,3 @@
-Imports System.Data.SqlClient
-Imports DevExpress.XtraEditors
-
 Public Class NeuerTermin
 
     Private ReadOnly log As log4net.ILog = log4net.LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType)

@@ -1,5 +1,3 @@
-Imports DevExpress.XtraEditors
-
 Public Class Urlaubszettel_bearbeiten
 
     Private ReadOnly log As log4net.ILog = log4net.LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType)

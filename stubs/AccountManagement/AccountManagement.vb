@@ -2,8 +2,6 @@
 ' sign-in service; its accounts here are those of the domain stand-in's account file
 ' stubs/Ldap/accounts.txt ("Benutzername;Passwort;Anzeigename" per line, # starts a comment),
 ' which the build copies beside this assembly as accounts.txt.
-Imports System.IO
-
 Namespace System.DirectoryServices.AccountManagement
     Public Enum ContextType
         Domain = 1

@@ -1,9 +1,5 @@
 ' Stellvertreter für den Datenteil von DevExpress.DashboardCommon (DevExpress): lädt eine Dashboard-Datei und führt
 ' die SQL ihrer Datenquellen (DataSource/DataProvider/@Sql) über System.Data.SqlClient aus.
-Imports System.Configuration
-Imports System.Data.SqlClient
-Imports DevExpress.DataAccess.ConnectionParameters
-
 Namespace DevExpress.DashboardCommon
     Friend Module DashboardDaten
         ' konfigurieren bekommt Verbindungsname und -parameter (Ereignis ConfigureDataConnection des Viewers). Sind danach

@@ -1,11 +1,6 @@
 ' Stellvertreter für DevExpress.DashboardWeb.ASPxDashboardViewer (DevExpress ASP.NET): zeigt die Zeilen der
 ' Datenquellen der Dashboard-Datei als Tabellen. Wie das Original holt er seinen Inhalt nach dem Laden der Seite per
 ' Callback, also nachdem die Seite Load und ihre Änderungsereignisse mit den gesendeten Werten durchlaufen hat.
-Imports System.Web
-Imports System.Web.UI
-Imports System.Web.UI.WebControls
-Imports DevExpress.DataAccess.ConnectionParameters
-
 Namespace DevExpress.DashboardWeb
     Public Class ConfigureDataConnectionWebEventArgs
         Inherits DevExpress.DataAccess.Sql.ConfigureDataConnectionEventArgs

@@ -1,12 +1,8 @@
 ' Stellvertreter für DevExpress.DashboardWin.DashboardViewer (DevExpress WinForms): zeigt die Zeilen jeder Datenquelle
 ' der geladenen Dashboard-Datei in einem Reiter mit DataGridView.
-Imports System.ComponentModel
-Imports System.Windows.Forms
-Imports DevExpress.LookAndFeel
-
 Namespace DevExpress.DashboardWin
     Public Class DashboardViewer
-        Inherits UserControl
+        Inherits System.Windows.Forms.UserControl
         Implements ISupportInitialize
 
         Private ReadOnly reiter As New TabControl With {.Dock = DockStyle.Fill}

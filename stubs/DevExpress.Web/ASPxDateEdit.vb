@@ -1,9 +1,4 @@
 ' Stellvertreter für DevExpress.Web.ASPxDateEdit (DevExpress ASP.NET): Datumsfeld als HTML-Eingabe vom Typ "date".
-Imports System.Collections.Specialized
-Imports System.Globalization
-Imports System.Web.UI
-Imports System.Web.UI.WebControls
-
 Namespace DevExpress.Web
     Public Class ASPxDateEdit
         Inherits WebControl

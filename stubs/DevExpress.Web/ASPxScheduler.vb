@@ -1,12 +1,5 @@
 ' Stellvertreter für DevExpress.Web.ASPxScheduler (DevExpress ASP.NET): zeigt die Termine seiner Datenquelle
 ' (über die Mappings) für die Woche von Start und legt neue Termine über die Insert-Anweisung der Datenquelle an.
-Imports System.Collections.Specialized
-Imports System.ComponentModel
-Imports System.Globalization
-Imports System.Web
-Imports System.Web.UI
-Imports System.Web.UI.WebControls
-
 Namespace DevExpress.Web.ASPxScheduler
     Public Class ASPxAppointmentMappingInfo
         Public Property AppointmentId As String

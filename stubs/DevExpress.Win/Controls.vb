@@ -1,11 +1,4 @@
 ' Stand-in for the DevExpress.XtraEditors forms, labels, buttons, lists and XtraMessageBox (WinForms suite): derived from the nearest WinForms control; called members only.
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Windows.Forms
-Imports DevExpress.Utils
-Imports DevExpress.LookAndFeel
-Imports DevExpress.XtraEditors.Controls
-
 Namespace DevExpress.XtraEditors
     Public Enum ImageLocation
         [Default]

@@ -1,12 +1,4 @@
 ' Stand-in for the DevExpress.XtraEditors editors (WinForms suite): each editor hosts the nearest WinForms control; called members only.
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Globalization
-Imports System.Windows.Forms
-Imports DevExpress.Utils
-Imports DevExpress.XtraEditors.Controls
-Imports DevExpress.XtraEditors.Repository
-
 Namespace DevExpress.XtraEditors
     ''' An editor: its settings (Properties) and value (EditValue); Inner is the WinForms control that shows and edits it.
     Public Class BaseEdit

@@ -1,11 +1,4 @@
 ' Stand-in for DevExpress.XtraEditors.Repository, .Controls, .Mask and .Calendar (WinForms suite): the settings objects of the editors; called members only.
-Imports System.Collections.ObjectModel
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Windows.Forms
-Imports DevExpress.Utils
-Imports DevExpress.XtraEditors.Controls
-
 Namespace DevExpress.XtraEditors.Controls
     Public Enum ButtonPredefines
         Glyph

@@ -1,8 +1,4 @@
 ' Stand-in for DevExpress.XtraSplashScreen (WinForms suite): shows and closes a wait form (on its own UI thread); called members only.
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Windows.Forms
-
 Namespace DevExpress.XtraSplashScreen
     Public Enum ParentFormState
         Unlocked

@@ -1,8 +1,4 @@
 ' Stand-in for DevExpress.Utils, DevExpress.Utils.Menu, DevExpress.LookAndFeel, DevExpress.Skins and DevExpress.Data (WinForms suite): called members only.
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Windows.Forms
-
 Namespace DevExpress.Utils
     Public Enum DefaultBoolean
         [True]

@@ -1,8 +1,4 @@
 ' Stand-in for DevExpress.XtraGrid.Columns (grid columns): called members only.
-Imports System.Collections.ObjectModel
-Imports DevExpress.Data
-Imports DevExpress.XtraGrid.Views.Grid
-
 Namespace DevExpress.XtraGrid.Columns
     Public Class OptionsColumn
         Public Property AllowEdit As Boolean = True

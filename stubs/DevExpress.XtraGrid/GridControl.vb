@@ -1,10 +1,5 @@
 ' Stand-in for DevExpress.XtraGrid (WinForms grid control): called members only. The grid is a
 ' DataGridView in virtual mode; its MainView (GridView) supplies rows, columns, text and styles.
-Imports System.Drawing
-Imports System.Windows.Forms
-Imports DevExpress.XtraGrid.Views.Base
-Imports DevExpress.XtraGrid.Views.Grid
-
 Namespace DevExpress.XtraGrid
     Public Class GridControl
         Inherits DataGridView

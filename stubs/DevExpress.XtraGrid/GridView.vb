@@ -2,16 +2,6 @@
 ' A GridView reads its rows from the data source list, sorts and groups them and feeds the
 ' GridControl (a virtual-mode DataGridView). Row handles: 0..n-1 data rows in view order, -1,-2,..
 ' group rows. Edits are written to the list item (DataRowView -> DataRow) at once.
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Reflection
-Imports System.Windows.Forms
-Imports DevExpress.Data
-Imports DevExpress.Utils
-Imports DevExpress.XtraEditors.Repository
-Imports DevExpress.XtraGrid.Columns
-Imports DevExpress.XtraGrid.Views.Base
-
 Namespace DevExpress.XtraGrid.Views.Base
     Public Enum ScrollVisibility
         Never

@@ -1,11 +1,6 @@
 ' Stand-in for the DevExpress XtraScheduler appointment edit form (UI.AppointmentForm) and its
 ' editors: the members P1's CustomAppointmentForm uses. The form edits a copy of the appointment
 ' and applies it on OK.
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Windows.Forms
-Imports DevExpress.XtraEditors
-
 Namespace DevExpress.XtraScheduler.UI
 
     Public Class AppointmentFormController

@@ -1,11 +1,6 @@
 ' Stand-in for the DevExpress XtraScheduler DateNavigator: a month calendar control drawn here
 ' (as many months as fit), with range / multi-day selection, custom day-cell drawing and an
 ' optional link to a SchedulerControl (the selection sets the days the scheduler shows).
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Windows.Forms
-Imports DevExpress.XtraEditors.Controls
-
 Namespace DevExpress.XtraScheduler
 
     Public Class DateNavigatorHitInfo

@@ -1,9 +1,6 @@
 ' Stand-in for the DevExpress XtraScheduler bar/ribbon command items (DevExpress.XtraScheduler.UI)
 ' and their SchedulerBarController: each item runs its command on the controller's
 ' SchedulerControl when clicked.
-Imports System.ComponentModel
-Imports DevExpress.XtraBars
-
 Namespace DevExpress.XtraScheduler.UI
 
     Friend Module Cmd

@@ -1,11 +1,6 @@
 ' Stand-in for the DevExpress XtraScheduler SchedulerControl: a WinForms control that draws the
 ' appointments of its storage for the visible days (one list per day), raises the events P1
 ' handles (edit form, popup menu, images, display text) and prints / exports them.
-Imports System.Drawing
-Imports System.Drawing.Printing
-Imports System.Windows.Forms
-Imports DevExpress.Utils.Menu
-
 Namespace DevExpress.XtraScheduler
     Public Class AppointmentImageInfo
         Public Property Image As Image

@@ -1,8 +1,5 @@
 ' Stand-in for the DevExpress XtraScheduler data layer (SchedulerStorage, appointments, labels,
 ' statuses, resources, mappings): the members P1 calls, written from its callers.
-Imports System.ComponentModel
-Imports System.Drawing
-
 Namespace DevExpress.XtraScheduler
 
     Public Enum AppointmentType

@@ -1,8 +1,6 @@
 ' Stand-in for the DevExpress XtraScheduler views, intervals and option classes: the members P1
 ' calls or sets. The views compute which days the SchedulerControl shows; display options are
 ' stored only.
-Imports System.Drawing
-
 Namespace DevExpress.XtraScheduler
 
     Public Enum SchedulerViewType

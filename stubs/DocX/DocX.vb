@@ -1,10 +1,5 @@
 ' Stand-in for Novacode DocX (the members the code calls), handing on to DocumentFormat.OpenXml.
 ' The document is loaded into memory, so the file it came from is only read.
-Imports System.IO
-Imports DocumentFormat.OpenXml.Packaging
-Imports DocumentFormat.OpenXml.Wordprocessing
-Imports W = DocumentFormat.OpenXml.Wordprocessing
-
 Namespace Novacode
     Public Class DocX
         Private ReadOnly _daten As New MemoryStream

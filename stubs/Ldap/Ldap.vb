@@ -2,12 +2,6 @@
 ' (port 389, or the port given as first argument): a simple bind is accepted for the accounts of
 ' accounts.txt (read through the AccountManagement stand-in, whose build puts the file beside this
 ' exe), searches are answered with those accounts, unbind ends the connection.
-Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Text
-Imports System.DirectoryServices.AccountManagement
-
 Module Ldap
     Private ReadOnly Domaene As New PrincipalContext(ContextType.Domain)
     Private ReadOnly DomaeneDN As String = "DC=" & Environment.UserDomainName

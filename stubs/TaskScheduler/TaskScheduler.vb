@@ -1,8 +1,6 @@
 ' Stand-in for the Task Scheduler 1.0 API (namespace TaskScheduler). Windows' task scheduler is a
 ' host that is not here: each task is kept as an XML file "<name>.job" in the folder
 ' <LocalApplicationData>/TaskScheduler. Running the tasks is the host's part, not done here.
-Imports System.IO
-
 Namespace TaskScheduler
     <Flags> Public Enum DaysOfTheWeek As Short
         Sunday = 1
