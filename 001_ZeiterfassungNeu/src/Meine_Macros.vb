@@ -118,7 +118,7 @@ Public Class Meine_Macros
                 End If
                 ' The clock-out option is not stored separately. It is recovered from the
                 ' ausstempeln prefix that is written into Parameters when CheckEdit1 is checked.
-                If task.ToString.Contains("-SQL: ausstempeln") Then
+                If task.ToString.Contains("-SQL:ausstempeln") Then
                     CheckEdit1.Checked = True
                 Else
                     CheckEdit1.Checked = False

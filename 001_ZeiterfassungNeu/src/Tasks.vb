@@ -88,7 +88,7 @@ Public Class Tasks
 
 
             If chkCloseLastEntry.Checked = True Then
-                _task.Parameters = String.Format("-SQL:ausstempeln# {1} # -SQL:{0}", _task.Comment, angemeldeterBenutzer)
+                _task.Parameters = String.Format("-SQL:ausstempeln#{1}# -SQL:{0}", _task.Comment, angemeldeterBenutzer)
             Else
                 _task.Parameters = String.Format("-SQL:{0}", _task.Comment)
             End If

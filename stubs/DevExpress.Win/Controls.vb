@@ -160,11 +160,12 @@ Namespace DevExpress.XtraEditors
                                           MyBase.Items.Clear()
                                           For Each it In Items
                                               MyBase.Items.Add(it, it.CheckState)
+                                              it.Owner = Me
                                           Next
                                       End Sub
         End Sub
         Protected Overrides Sub OnItemCheck(e As ItemCheckEventArgs)
-            Items(e.Index).CheckState = e.NewValue
+            Items(e.Index).Zustand = e.NewValue
             MyBase.OnItemCheck(e)
         End Sub
         Public ReadOnly Property ItemCount As Integer

@@ -161,7 +161,19 @@ Namespace DevExpress.XtraEditors.Controls
     Public Class CheckedListBoxItem
         Public Property Value As Object
         Public Property Description As String
+        Friend Zustand As CheckState
+        Friend Owner As CheckedListBox
+        ''' Setting it checks the item in its list, as the list box shows it.
         Public Property CheckState As CheckState
+            Get
+                Return Zustand
+            End Get
+            Set(value As CheckState)
+                Zustand = value
+                Dim i = If(Owner Is Nothing, -1, Owner.Items.IndexOf(Me))
+                If i >= 0 AndAlso Owner.GetItemCheckState(i) <> value Then Owner.SetItemCheckState(i, value)
+            End Set
+        End Property
         Public Property Enabled As Boolean = True
         Public Sub New()
         End Sub
