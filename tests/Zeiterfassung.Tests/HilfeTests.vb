@@ -1,0 +1,62 @@
+Imports System.Configuration
+Imports System.IO
+Imports Microsoft.Win32
+
+''' <summary>J21: Info und Update-Prüfung; J22: Webdienst bereitstellen (WSMessagebox).</summary>
+<Collection("Datenbank")>
+Public Class HilfeTests
+
+    <Fact>
+    Public Sub InfoZeigtVersionUndRestlicheTesteintraegeUpdatePruefungEndetOhneServerStill()
+        Testdatenbank.Ausfuehren("DELETE FROM stempel; INSERT INTO stempel (BenutzerID, Datum) VALUES (1, GETDATE()), (1, GETDATE()), (2, GETDATE());", Nothing)
+        Using d As New Dialoge(Dialoge.Antwort(DialogResult.OK))
+            Using i As New Info
+                i.Show()
+                Assert.Equal("Version: " & i.ProductVersion, i.LabelControl1.Text)
+                Assert.Equal("97", i.LabelControl3.Text)
+            End Using
+            ' Kein Update-Server erreichbar: keine Meldung, kein Fehler.
+            Using z As New ZeiterfassungNeu.Zeiterfassung
+                Aufrufen(z, "CheckForUpdateAndUpdate")
+            End Using
+            Assert.False(ZeiterfassungNeu.Zeiterfassung.IsConnectionAvailable())
+            Application.DoEvents()
+            Assert.Empty(d.Meldungen)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WebdienstSchreibtVerbindungInWebConfig()
+        Const schluessel = "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\InetStp\"
+        Dim vorher = Registry.GetValue(schluessel, "PathWWWRoot", Nothing)
+        Dim wwwroot = Path.Combine(Path.GetTempPath(), "wwwroot_" & Testdatenbank.Name)
+        Dim webConfig = Path.Combine(wwwroot, "SYRINEX-Zeiterfassung", "Web.config")
+        Dim endpunkt = Path.Combine(Application.StartupPath, "EndpointUrl.txt")
+        File.Delete(endpunkt)
+        File.Copy(Testdatenbank.Pfad("setup_syrinex-zeiterfassung_webservice.exe"), Path.Combine(Application.StartupPath, "setup_syrinex-zeiterfassung_webservice.exe"), True)
+        ' Antworten: Meldungen mit Nein (keine zweite Einrichtung), die Frage nach dem Endpunkt abbrechen.
+        Using d As New Dialoge(Dialoge.Antwort(DialogResult.No, Sub(f) If TypeOf f IsNot WSMessagebox Then f.DialogResult = DialogResult.Cancel))
+            If vorher Is Nothing Then
+                Using ohneIis As New WSMessagebox
+                    ohneIis.Show()
+                    ohneIis.SimpleButton1.PerformClick()
+                End Using
+                Assert.Contains(d.Meldungen, Function(m) m.StartsWith("IIS-Verzeichnis wurde nicht gefunden."))
+            End If
+            Try
+                Directory.CreateDirectory(Path.GetDirectoryName(webConfig))
+                File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "003_WebServiceZeiterfassung", "src", "Web.config"), webConfig)
+                Registry.SetValue(schluessel, "PathWWWRoot", wwwroot)
+                Using ws As New WSMessagebox
+                    ws.Show()
+                    ws.SimpleButton1.PerformClick()
+                End Using
+                Assert.Equal(Testdatenbank.Verbindung, ConfigurationManager.OpenMappedExeConfiguration(New ExeConfigurationFileMap With {.ExeConfigFilename = webConfig}, ConfigurationUserLevel.None).ConnectionStrings.ConnectionStrings("dbconnection").ConnectionString)
+            Finally
+                If vorher Is Nothing Then Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft\InetStp", False) Else Registry.SetValue(schluessel, "PathWWWRoot", vorher)
+                Directory.Delete(wwwroot, True)
+                File.Delete(endpunkt)
+            End Try
+        End Using
+    End Sub
+End Class
