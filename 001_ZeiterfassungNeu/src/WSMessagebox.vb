@@ -269,8 +269,12 @@ Public Class WSMessagebox
             Return
         End If
 
-        ' Zum Schluss als Test die URL aufrufen:
-        Process.Start("http://localhost/WSZeit/Default.aspx")
+        ' Zum Schluss als Test die URL aufrufen (ohne Browser auf dem Rechner geht das nicht):
+        Try
+            Process.Start("http://localhost/WSZeit/Default.aspx")
+        Catch ex As Exception
+            log.Error(ex.Message, ex)
+        End Try
 
         log.Debug("Ende Sub SetWebconfig()")
     End Sub

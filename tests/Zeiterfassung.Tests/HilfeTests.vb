@@ -52,6 +52,7 @@ Public Class HilfeTests
                     ws.SimpleButton1.PerformClick()
                 End Using
                 Assert.Equal(Testdatenbank.Verbindung, ConfigurationManager.OpenMappedExeConfiguration(New ExeConfigurationFileMap With {.ExeConfigFilename = webConfig}, ConfigurationUserLevel.None).ConnectionStrings.ConnectionStrings("dbconnection").ConnectionString)
+                Assert.StartsWith("http", File.ReadAllText(endpunkt))
             Finally
                 If vorher Is Nothing Then Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft\InetStp", False) Else Registry.SetValue(schluessel, "PathWWWRoot", vorher)
                 Directory.Delete(wwwroot, True)
