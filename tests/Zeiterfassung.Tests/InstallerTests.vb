@@ -1,0 +1,34 @@
+Imports System.Collections.ObjectModel
+Imports System.IO
+
+''' <summary>
+''' J24: das Installationsfenster mit dem Ordner von P1 als Argument, wie P1 es startet; msiexec ist
+''' der Stellvertreter aus stubs/Hosts (PATH über stubs/Hosts/path.sh, so wie .ci/run die Tests startet).
+''' </summary>
+Public Class InstallerTests
+
+    <Fact>
+    Public Sub EineZeileJeSchrittGruenWennInstalliertRotWennPaketFehlt()
+        Dim ordner = Path.Combine(Path.GetTempPath(), "zt_p1_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(ordner, "Wibu"))
+        File.WriteAllText(Path.Combine(ordner, "Wibu", "CodeMeterRuntime64.msi"), "")
+        ' SQL\SQLServer2012.msi fehlt: msiexec endet mit einem Fehler.
+        Dim log = Path.Combine(Application.StartupPath, "DBInstaller.log")
+        File.Delete(log)
+        Aufrufen(Global.DBInstaller.My.MyProject.Application, "set_InternalCommandLine", New ReadOnlyCollection(Of String)({ordner}))
+        Dim fenster = Global.DBInstaller.My.MyProject.Forms.DB_Installer
+        fenster.Show()
+        Dim ende = Date.Now.AddSeconds(60)
+        Do Until fenster.Label1.Text = "Die Installation ist beendet." OrElse Date.Now > ende
+            Application.DoEvents()
+        Loop
+        Dim zeilen = fenster.FunktionsFenster.Controls.OfType(Of Label).OrderBy(Function(l) l.Top).Select(Function(l) l.Text & "|" & l.ForeColor.Name).ToList()
+        fenster.Close()
+        Assert.Equal({"Installation von CodeMeter Runtime  war erfolgreich|Green", "Microsoft SQL Server Installation Fehlgeschlagen|Red"}, zeilen)
+        Dim text = File.ReadAllText(log)
+        Assert.Contains("Installation Codemeter war erfolgreich", text)
+        Assert.Contains("SQL Server  Installation ist fehlgeschlagen", text)
+        Assert.Contains("Installation beendet", text)
+        Directory.Delete(ordner, True)
+    End Sub
+End Class
