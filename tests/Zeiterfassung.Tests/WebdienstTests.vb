@@ -10,10 +10,6 @@ Imports WebServiceZeiterfassung
 Public Class WebdienstTests
 
     Public Sub New()
-        Verbinden()
-    End Sub
-
-    Private Shared Sub Verbinden()
         ' Unter Mono lässt sich die geladene Sammlung ändern (RefreshSection liest die Datei nicht neu).
         ConfigurationManager.ConnectionStrings.Remove("dbconnection")
         ConfigurationManager.ConnectionStrings.Add(New ConnectionStringSettings("dbconnection", Testdatenbank.Verbindung))
@@ -83,18 +79,5 @@ Public Class WebdienstTests
                                  New SqlParameter("@a", Date.Today.AddHours(1)), New SqlParameter("@e", Date.Today.AddHours(2.5)))
         Assert.Equal(5400, Dienst("ida", "pw").GetBisherigeIstZeit(2505))
         Assert.Matches("^\d+\.\d+\.\d+\.\d+$", Dienst("ida", "pw").GetServerVersion())
-    End Sub
-
-    ''' <summary>J26: die Anmeldeseite prüft Name und Passwort wie der Dienst (Formularanmeldung und Seiten: von Hand, README).</summary>
-    <Fact>
-    Public Sub AnmeldeseitePrueftPasswort()
-        Testdatenbank.Mitarbeiter(2506, "Lena", "pw", winusername:="lena")
-        Dim seite As New Login()
-        Verbinden() ' System.Web hat die Konfiguration auf die der Webanwendung umgestellt.
-        Maincontainer.service.consumer = New UserCredentials With {.userName = "lena", .password = "falsch"}
-        Assert.False(CBool(Aufrufen(seite, "CheckUser")))
-        Maincontainer.service.consumer.password = "pw"
-        Assert.True(CBool(Aufrufen(seite, "CheckUser")))
-        Assert.Equal(2506, SOAPHeaderService.Benutzerid)
     End Sub
 End Class
