@@ -1,0 +1,92 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Text.RegularExpressions
+Imports System.Xml.Linq
+
+''' <summary>
+''' J26: die Seiten im Host der Webanwendung (start.sh) als eigener Prozess, auf einer Kopie der
+''' Seite, deren dbconnection auf die Testdatenbank zeigt (eine Seite im Testprozess stellt dessen
+''' Konfiguration auf die der Webanwendung um).
+''' </summary>
+<Collection("Datenbank")>
+Public Class WebseitenTests
+
+    Private Shared Function FreierPort() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        FreierPort = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+    End Function
+
+    Private Shared Function Abrufen(url As String, cookies As CookieContainer, Optional formular As String = Nothing) As HttpWebResponse
+        Dim anfrage = CType(WebRequest.Create(url), HttpWebRequest)
+        anfrage.CookieContainer = cookies
+        anfrage.AllowAutoRedirect = False
+        If formular IsNot Nothing Then
+            anfrage.Method = "POST"
+            anfrage.ContentType = "application/x-www-form-urlencoded"
+            Using s As New StreamWriter(anfrage.GetRequestStream()) : s.Write(formular) : End Using
+        End If
+        Return CType(anfrage.GetResponse(), HttpWebResponse)
+    End Function
+
+    Private Shared Function Text(antwort As HttpWebResponse) As String
+        Using r As New StreamReader(antwort.GetResponseStream()) : Return r.ReadToEnd() : End Using
+    End Function
+
+    ''' <summary>Das Anmeldeformular wie ein Browser absenden: versteckte Felder der Seite, Name, Passwort, Knopf.</summary>
+    Private Shared Function Anmelden(basis As String, cookies As CookieContainer, benutzer As String, passwort As String) As HttpWebResponse
+        Dim seite = Text(Abrufen(basis & "Login.aspx", cookies))
+        Dim felder = Regex.Matches(seite, "<input type=""hidden"" name=""([^""]+)"" id=""[^""]*"" value=""([^""]*)""").Cast(Of Match).ToDictionary(Function(m) m.Groups(1).Value, Function(m) WebUtility.HtmlDecode(m.Groups(2).Value))
+        For Each feld In {"UserName=" & benutzer, "Password=" & passwort, "LoginButton=Anmelden"}
+            felder(Regex.Match(seite, "name=""([^""]*\$" & feld.Split("="c)(0) & ")""").Groups(1).Value) = feld.Split("="c)(1)
+        Next
+        Return Abrufen(basis & "Login.aspx", cookies, String.Join("&", felder.Select(Function(f) f.Key & "=" & Uri.EscapeDataString(f.Value))))
+    End Function
+
+    <Fact>
+    Public Sub AnmeldungFuehrtZumKalenderMitDenEigenenEintraegen()
+        Testdatenbank.Mitarbeiter(2601, "Wiebke", "pw", winusername:="wiebke")
+        Testdatenbank.Ausfuehren("INSERT INTO stempel (BenutzerID, Datum, Datum_End, Grund, sichtbar, notiz) VALUES (2601, @a, @e, 0, 1, 'Webtermin');", Nothing,
+                                 New SqlParameter("@a", Date.Today.AddHours(8)), New SqlParameter("@e", Date.Today.AddHours(9)))
+        Dim p3 = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "003_WebServiceZeiterfassung"))
+        Dim ordner = Path.Combine(Path.GetTempPath(), "zt_web_" & Testdatenbank.Name), seite = Path.Combine(ordner, "site")
+        For Each datei In Directory.GetFiles(Path.Combine(p3, "src"), "*", SearchOption.AllDirectories)
+            Dim ziel = seite & datei.Substring(Path.Combine(p3, "src").Length)
+            Directory.CreateDirectory(Path.GetDirectoryName(ziel))
+            File.Copy(datei, ziel)
+        Next
+        Dim config = XDocument.Load(Path.Combine(seite, "Web.config"))
+        config.Descendants("add").Single(Function(a) a.@name = "dbconnection").@connectionString = Testdatenbank.Verbindung
+        config.Save(Path.Combine(seite, "Web.config"))
+        Dim port = FreierPort(), basis = $"http://127.0.0.1:{port}/"
+        Dim start As New ProcessStartInfo("sh", $"start.sh {seite} {port} {FreierPort()}") With {.WorkingDirectory = p3, .UseShellExecute = False}
+        start.EnvironmentVariables("TMPDIR") = Directory.CreateDirectory(Path.Combine(ordner, "tmp")).FullName ' übersetzte Seiten, Schattenkopien
+        Dim host = Process.Start(start)
+        Try
+            Dim frist = Date.Now.AddMinutes(2) ' bis nginx und der ASP.NET-Host antworten
+            Do
+                Try
+                    Abrufen(basis & "Login.aspx", New CookieContainer).Close()
+                    Exit Do
+                Catch ex As WebException When Date.Now < frist AndAlso (ex.Response Is Nothing OrElse CType(ex.Response, HttpWebResponse).StatusCode = HttpStatusCode.BadGateway)
+                    Threading.Thread.Sleep(500)
+                End Try
+            Loop
+            Assert.Contains("Benutzername oder Passwort ist falsch.", Text(Anmelden(basis, New CookieContainer, "wiebke", "falsch")))
+            Dim cookies As New CookieContainer
+            Dim antwort = Anmelden(basis, cookies, "wiebke", "pw")
+            Assert.Equal(HttpStatusCode.Found, antwort.StatusCode)
+            Assert.EndsWith("/Default.aspx", antwort.Headers("Location"))
+            Assert.Contains("<td>Webtermin</td>", Text(Abrufen(basis & "Scheduler.aspx", cookies)))
+        Finally
+            ' start.sh wird zu nginx; dessen Kinder sind fastcgi-mono-server4 und die nginx-Arbeiter.
+            Dim kinder = Process.Start(New ProcessStartInfo("pgrep", $"-P {host.Id}") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+            Process.Start("kill", host.Id & " " & kinder.Replace(vbLf, " ")).WaitForExit()
+            host.WaitForExit()
+            File.Delete($"/tmp/zeiterfassung-web-{port}.conf")
+            Directory.Delete(ordner, True)
+        End Try
+    End Sub
+End Class
