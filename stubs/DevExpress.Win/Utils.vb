@@ -97,29 +97,26 @@ Namespace DevExpress.Utils
     Public Class ImageCollectionStreamer
     End Class
 
+    ''' The images of an ImageCollection. SetKeyName names an image of the designer's stream; as that stream is a
+    ''' placeholder here, a blank image stands in for it.
+    Public Class ImageCollectionImages
+        Inherits List(Of Image)
+        Public Sub SetKeyName(index As Integer, name As String)
+            While Count <= index : Add(New Bitmap(16, 16)) : End While
+        End Sub
+    End Class
+
     ''' Holds images like an ImageList (Images.SetKeyName, indexer).
     Public Class ImageCollection
         Inherits Component
         Implements ISupportInitialize
-        Private ReadOnly list As New ImageList
         Public Sub New()
         End Sub
         Public Sub New(container As IContainer)
             container.Add(Me)
         End Sub
-        Public ReadOnly Property Images As ImageList.ImageCollection
-            Get
-                Return list.Images
-            End Get
-        End Property
-        Public Property ImageSize As Size
-            Get
-                Return list.ImageSize
-            End Get
-            Set(value As Size)
-                list.ImageSize = value
-            End Set
-        End Property
+        Public ReadOnly Property Images As New ImageCollectionImages
+        Public Property ImageSize As New Size(16, 16)
         ''' The designer's serialized stream; a placeholder resource here, so it adds no images.
         Public Property ImageStream As Object
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
