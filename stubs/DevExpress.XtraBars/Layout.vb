@@ -244,6 +244,9 @@ Namespace DevExpress.XtraLayout
                 ' Labels on the left of one group share the widest width, as the designer aligned them.
                 If TextAlignMode = TextAlignModeItem.UseParentOptions AndAlso IsLeft Then ts.Width = Parent.Items.OfType(Of LayoutControlItem).Where(Function(i) i.HasLabel AndAlso i.IsLeft AndAlso i.TextAlignMode = TextAlignModeItem.UseParentOptions).Max(Function(i) Math.Max(i.TextSize.Width, i.LabelWidth(lc)))
                 Dim d = TextToControlDistance
+                ' A label above or below its control is one line high; the designer's TextSize of a form laid out at a
+                ' larger font (AutoScaleMode.Font scales the items, not TextSize) would cover the control.
+                If Not IsLeft AndAlso TextLocation <> DevExpress.Utils.Locations.Right Then ts.Height = Math.Min(ts.Height, TextRenderer.MeasureText(Text, lc.Font).Height)
                 Select Case TextLocation
                     Case DevExpress.Utils.Locations.Top
                         LabelRect = New Rectangle(c.X, c.Y, c.Width, ts.Height) : c = New Rectangle(c.X, c.Y + ts.Height + d, c.Width, Math.Max(0, c.Height - ts.Height - d))

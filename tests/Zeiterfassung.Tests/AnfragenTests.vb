@@ -21,7 +21,7 @@ Public Class AnfragenTests
     ''' <summary>Öffnet das Hauptfenster als benutzer, wählt die Anfrage von name und klickt den Menüpunkt.</summary>
     Private Shared Function Aktion(benutzer As Integer, name As String, punkt As String, pruefen As Action(Of ZeiterfassungNeu.Zeiterfassung)) As List(Of String)
         Anmeldung.aktiveBenutzerID = benutzer
-        Using d As New Dialoge(Dialoge.Antwort(DialogResult.OK)), f As New ZeiterfassungNeu.Zeiterfassung()
+        Using d As New Dialoge(Dialoge.Antwort(DialogResult.OK, Sub(e) If TypeOf e Is Einführung Then e.Close())), f As New ZeiterfassungNeu.Zeiterfassung()
             f.Show()
             Dim zeile = Enumerable.Range(0, f.GridView1.RowCount).First(Function(h) CStr(f.GridView1.GetRowCellValue(h, "Name")).StartsWith(name))
             f.GridView1.FocusedRowHandle = zeile
