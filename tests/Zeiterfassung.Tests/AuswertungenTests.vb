@@ -69,6 +69,7 @@ Public Class AuswertungenTests
         Stempel(341, Today.AddDays(-40).AddHours(8), Today.AddDays(-40).AddHours(9))
         Stempel(342, Today.AddHours(8), Today.AddHours(9))
         Dim datei = Path.Combine(Path.GetTempPath(), "zt_kalender.ics")
+        File.Delete(datei)
         Anmeldung.aktiveBenutzerID = 341
         Using d As New Dialoge(Dialoge.Antwort(DialogResult.OK, Speichern(datei))), f As New ZeiterfassungNeu.Zeiterfassung()
             f.Show()
