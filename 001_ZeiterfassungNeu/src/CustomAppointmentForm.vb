@@ -268,7 +268,7 @@ Public Class CustomAppointmentForm
 
     Private Sub SimpleButton2_Click(sender As Object, e As EventArgs) Handles SimpleButton2.Click
         If XtraMessageBox.Show("Mit dem Abschließen des Datensatzes, ist der Mitarbeiter ausgestempelt und die weitere Zeit wird nicht mitprotokolliert! Wollen Sie wirklich den Datensatz abschließen ?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.Yes Then
-            sql.SqlSET(String.Format("UPDATE stempel SET Datum_End ='" & edtEndDate.DateTime.ToString("yyyyMMdd") & " " & CType(edtEndTime.Text, Date) & "' WHERE ID = {0};", id), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
+            sql.SqlSET(String.Format("UPDATE stempel SET Datum_End ='" & edtEndDate.DateTime.ToString("yyyyMMdd") & " " & CType(edtEndTime.Text, Date).ToString("HH:mm:ss") & "' WHERE ID = {0};", id), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
         End If
     End Sub
 

@@ -34,10 +34,16 @@ Public Class NeuerTermin
 
         Dim grund As Integer = CInt(LookUpEdit1.EditValue)
         Dim anfrage As Boolean = False
+        Dim dokument As Object = DBNull.Value
         If grund > 0 Then
             ' Gründe mit Bestätigung werden zur Anfrage, außer ein Admin trägt sie ein.
-            Dim dt As DataTable = sql.SqlDt("SELECT bestaetigung FROM grund WHERE ID = @id;", constring, dbart, New SqlParameter("@id", grund))
+            Dim dt As DataTable = sql.SqlDt("SELECT bestaetigung, Bezeichnung FROM grund WHERE ID = @id;", constring, dbart, New SqlParameter("@id", grund))
             anfrage = recht <> 0 AndAlso dt.Rows.Count > 0 AndAlso CBool(dt.Rows(0)("bestaetigung"))
+            ' Urlaub hält die Werte für den Urlaubsantrag (CustomAppointmentForm): Name;von;bis;Anspruch;genommen;beantragt;Vorjahr.
+            If dt.Rows.Count > 0 AndAlso CStr(dt.Rows(0)("Bezeichnung")) = "Urlaub" Then
+                dokument = String.Join(";", ZeiterfassungBase.GetEmployeeNameByID(aktiverBenutzer), von.ToString("dd.MM.yyyy"), bis.ToString("dd.MM.yyyy"), Zeiterfassung.GetTotalHolidaysThisYear(aktiverBenutzer),
+                                       Zeiterfassung.GetClaimedHolidayAmount(aktiverBenutzer, New Date(von.Year, 1, 1).ToString(), New Date(von.Year, 12, 31).ToString()), (bis - von).Days + 1, Zeiterfassung.GetResturlaubVorjahr(CStr(aktiverBenutzer)))
+            End If
         End If
 
         ' Mehrere Tage bilden eine Kette mit gemeinsamer Verkettungsnummer.
@@ -47,7 +53,7 @@ Public Class NeuerTermin
         Dim tag As Date = von
         While tag <= bis
             ' @s ist sichtbar und Status zugleich: 0 für eine Anfrage, sonst 1.
-            sql.SqlSET("INSERT INTO stempel (BenutzerID, Datum, Datum_End, Grund, sichtbar, Status, zeitprofil, notiz, verkettung) VALUES (@id, @von, @bis, @grund, @s, @s, @profil, @notiz, @verkettung);", constring, dbart,
+            sql.SqlSET("INSERT INTO stempel (BenutzerID, Datum, Datum_End, Grund, sichtbar, Status, zeitprofil, notiz, verkettung, dokument) VALUES (@id, @von, @bis, @grund, @s, @s, @profil, @notiz, @verkettung, @dokument);", constring, dbart,
                        New SqlParameter("@id", aktiverBenutzer),
                        New SqlParameter("@von", tag + teStart.Time.TimeOfDay),
                        New SqlParameter("@bis", tag + teEnd.Time.TimeOfDay),
@@ -55,7 +61,7 @@ Public Class NeuerTermin
                        New SqlParameter("@s", If(anfrage, 0, 1)),
                        New SqlParameter("@profil", ZeiterfassungBase.GetTimeProfilIDByDate(tag, aktiverBenutzer)),
                        New SqlParameter("@notiz", If(String.IsNullOrEmpty(MemoEdit1.Text), CObj(DBNull.Value), MemoEdit1.Text)),
-                       New SqlParameter("@verkettung", verkettung))
+                       New SqlParameter("@verkettung", verkettung), New SqlParameter("@dokument", dokument))
             tag = tag.AddDays(1)
         End While
 

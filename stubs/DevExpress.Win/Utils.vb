@@ -107,11 +107,15 @@ Namespace DevExpress.Utils
         Public Sub New(container As IContainer)
             container.Add(Me)
         End Sub
-        Public ReadOnly Property Images As ImageList.ImageCollection
-            Get
-                Return list.Images
-            End Get
-        End Property
+        Public ReadOnly Property Images As New ImageItems
+        ''' The designer names the images of its stream by index; the stream is a blank
+        ''' placeholder here, so naming an index adds a blank image for it.
+        Public Class ImageItems
+            Inherits List(Of Image)
+            Public Sub SetKeyName(index As Integer, name As String)
+                While Count <= index : Add(New Bitmap(16, 16)) : End While
+            End Sub
+        End Class
         Public Property ImageSize As Size
             Get
                 Return list.ImageSize
