@@ -40,7 +40,7 @@ Namespace DevExpress.XtraScheduler.UI
         Inherits ComboBoxEdit
         Friend Sub Fill(list As AppointmentStatusCollection, key As Object)
             Properties.Items.Clear()
-            For Each s In list : Properties.Items.Add(s.DisplayName) : Next
+            For Each s In list : Properties.Items.Add(If(If(s.DisplayName, s.MenuCaption), "")) : Next
             Dim it = list.GetById(key)
             SelectedIndex = If(it Is Nothing, -1, list.IndexOf(it))
         End Sub

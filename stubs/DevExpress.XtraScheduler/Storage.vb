@@ -83,6 +83,8 @@ Namespace DevExpress.XtraScheduler
             Return v
         End Function
         Private Sub S(n As String, v As Object)
+            ' An empty text counts as no text, so an edit form that changes nothing raises no change.
+            If TypeOf v Is String AndAlso CStr(v) = "" Then v = Nothing
             Dim old = G(n)
             If Equals(old, v) Then Return
             _f(n) = v
