@@ -257,7 +257,7 @@ Public Class Datenbank
         ' Closing the dialog any other way than after a successful test ends the whole
         ' application. boolweiter is Shared, so once set it stays True for later instances of this
         ' dialog.
-        If boolweiter = False Then
+        If boolweiter = False AndAlso e.CloseReason <> CloseReason.ApplicationExitCall Then
             Application.Exit()
         End If
     End Sub

@@ -10,7 +10,7 @@ Public Class CodemeterHelper
 
 
 	Private Const SyrinexDongleId As Integer = 1354144
-	Private Const FirmenCode As String = "YOUR_FIRM_CODE"
+	Private Const FirmenCode As String = "100000"
 
 	Private _productCodeIsValid As Boolean
 
