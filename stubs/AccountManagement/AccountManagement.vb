@@ -15,7 +15,7 @@ Namespace System.DirectoryServices.AccountManagement
 
         ''' <summary>The fields of each account line of the account file.</summary>
         Friend Function Konten() As IEnumerable(Of String())
-            Dim datei = Path.Combine(Path.GetDirectoryName(GetType(PrincipalContext).Assembly.Location), "accounts.txt")
+            Dim datei = Path.Combine(Path.GetDirectoryName(New Uri(GetType(PrincipalContext).Assembly.CodeBase).LocalPath), "accounts.txt")
             Return File.ReadAllLines(datei).Where(Function(z) z.Trim() <> "" AndAlso Not z.StartsWith("#")).Select(Function(z) z.Split(";"c))
         End Function
 

@@ -1,0 +1,74 @@
+''' <summary>
+''' J3, J4, J5: Anmeldung über das Anmeldeformular bis zum Hauptfenster, hinter der Lizenzprüfung
+''' (ohne CodeMeter wird die Installationsfrage mit Nein beantwortet: Testversion).
+''' </summary>
+<Collection("Datenbank")>
+Public Class AnmeldungTests
+
+    ''' <summary>Meldungen mit Nein beantworten, die Einführung schließen, ein neues Passwort setzen.</summary>
+    Private Shared ReadOnly Behandeln As Action(Of Form) = Dialoge.Antwort(DialogResult.No,
+        Sub(f)
+            If TypeOf f Is Einführung Then f.Close()
+            Dim p = TryCast(f, Passwort)
+            If p IsNot Nothing AndAlso p.TextEdit2.Text = "" Then
+                p.TextEdit2.Text = "neu"
+                p.TextEdit3.Text = "neu"
+                p.SimpleButton1.PerformClick()
+            End If
+        End Sub)
+
+    ''' <summary>Meldet sich an wie der Knopf "Anmelden"; gibt den Titel des geöffneten Hauptfensters zurück.</summary>
+    Friend Shared Function Anmelden(benutzer As String, passwort As String, meldungen As List(Of String), Optional domaene As Boolean = False, Optional formular As Action(Of Anmeldung) = Nothing) As String
+        Using d As New Dialoge(Behandeln), frm As New Anmeldung()
+            frm.Show()
+            frm.CheckEdit1.Checked = domaene
+            frm.ComboBoxEdit1.SelectedItem = benutzer
+            frm.TextEdit2.Text = passwort
+            frm.SimpleButton1.PerformClick()
+            meldungen.AddRange(d.Meldungen)
+            formular?.Invoke(frm)
+            Dim haupt = Application.OpenForms.OfType(Of ZeiterfassungNeu.Zeiterfassung)().FirstOrDefault(Function(z) z.Visible)
+            If haupt Is Nothing Then Return Nothing
+            haupt.Close()
+            haupt.Dispose()
+            Return haupt.Text
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub RichtigesPasswortOeffnetDasHauptfensterAlsTestversion()
+        Testdatenbank.Mitarbeiter(11, "Anna", "geheim")
+        Dim meldungen As New List(Of String)
+        Assert.Contains("Anna", ZeiterfassungNeu.Zeiterfassung.HoleDBBenutzer())
+        Assert.EndsWith(" *** TESTVERSION ***", Anmelden("Anna", "geheim", meldungen))
+        Assert.Contains(meldungen, Function(m) m.StartsWith("Es wurd keine installierte Codemeter-Software"))
+        Assert.Equal(11, Anmeldung.aktiveBenutzerID)
+    End Sub
+
+    <Fact>
+    Public Sub FalschesPasswortMeldetDenFehlerUndMarkiertDasPasswort()
+        Testdatenbank.Mitarbeiter(12, "Bernd", "geheim")
+        Dim meldungen As New List(Of String)
+        Assert.Null(Anmelden("Bernd", "falsch", meldungen, formular:=Sub(frm) Assert.Equal(6, frm.TextEdit2.SelectionLength)))
+        Assert.Contains("Fehler bei der Eingabe. Bitte wiederholen Sie den Anmeldevorgang.", meldungen)
+    End Sub
+
+    <Fact>
+    Public Sub OhnePasswortWirdEinsGesetztUndDannAngemeldet()
+        Testdatenbank.Mitarbeiter(13, "Carla", Nothing)
+        Dim meldungen As New List(Of String)
+        Assert.EndsWith(" *** TESTVERSION ***", Anmelden("Carla", "", meldungen))
+        Assert.Contains("Das Passwort wurde erfolgreich geändert.", meldungen)
+        Assert.Equal("neu", Crypting.Entschlüsseln(CStr(Testdatenbank.Wert("SELECT passwort FROM Mitarbeiter WHERE BenutzerID = 13;")), "SYRINEX-Zeiterfassung"))
+    End Sub
+
+    <Fact>
+    Public Sub DomaenenkontoMeldetSichUeberLdapAn()
+        Testdatenbank.Mitarbeiter(14, "Max", Nothing, winusername:="mmuster")
+        Dim meldungen As New List(Of String)
+        Assert.Null(Anmelden("mmuster", "falsch", meldungen, True))
+        Assert.Contains("Der Benutzer oder das Passwort ist nicht korrekt.", meldungen)
+        Assert.EndsWith(" *** TESTVERSION ***", Anmelden("mmuster", "Passwort1", meldungen, True, Sub(frm) Assert.True(frm.ComboBoxEdit1.Properties.Items.Contains("mmuster"))))
+        Assert.Equal(14, Anmeldung.aktiveBenutzerID)
+    End Sub
+End Class
