@@ -13,7 +13,7 @@ Public Class AnmeldungTests
             If p IsNot Nothing AndAlso p.TextEdit2.Text = "" Then
                 p.TextEdit2.Text = "neu"
                 p.TextEdit3.Text = "neu"
-                p.SimpleButton1.PerformClick()
+                p.BeginInvoke(New Action(AddressOf p.SimpleButton1.PerformClick))
             End If
         End Sub)
 
@@ -70,5 +70,27 @@ Public Class AnmeldungTests
         Assert.Contains("Der Benutzer oder das Passwort ist nicht korrekt.", meldungen)
         Assert.EndsWith(" *** TESTVERSION ***", Anmelden("mmuster", "Passwort1", meldungen, True, Sub(frm) Assert.True(frm.ComboBoxEdit1.Properties.Items.Contains("mmuster"))))
         Assert.Equal(14, Anmeldung.aktiveBenutzerID)
+    End Sub
+
+    ''' <summary>Anmeldung in einer eigenen AppDomain: das Application.Exit der Sperre trifft nur deren Fenster.</summary>
+    Private Shared Sub AnmeldenInEigenerDomaene()
+        Dim meldungen As New List(Of String)
+        AppDomain.CurrentDomain.SetData("Titel", Anmelden("Emil", "geheim", meldungen))
+        AppDomain.CurrentDomain.SetData("Meldungen", meldungen.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub TestversionVerweigertDenStartAb100Stempeln()
+        Testdatenbank.Mitarbeiter(15, "Emil", "geheim")
+        Testdatenbank.Ausfuehren("INSERT INTO stempel (BenutzerID, Datum) VALUES " & String.Join(", ", Enumerable.Repeat("(15, GETDATE())", 100)) & ";", Nothing)
+        Dim domaene = AppDomain.CreateDomain("Lizenz", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Try
+            domaene.DoCallBack(AddressOf AnmeldenInEigenerDomaene)
+            Assert.Null(domaene.GetData("Titel"))
+            Assert.Contains(CType(domaene.GetData("Meldungen"), String()), Function(m) m.StartsWith("Sie haben die 100 Testeinträge ausgeschöfpt."))
+        Finally
+            AppDomain.Unload(domaene)
+            Testdatenbank.Ausfuehren("DELETE FROM stempel WHERE BenutzerID = 15;", Nothing)
+        End Try
     End Sub
 End Class

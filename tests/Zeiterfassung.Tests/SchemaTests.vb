@@ -1,13 +1,13 @@
-''' <summary>J23: Start mit "update" gleicht das Schema mit der Ressource dbinfoschema ab.</summary>
+''' <summary>J23: Start mit "update" legt fehlende Tabellen und Spalten aus der Ressource dbinfoschema an.</summary>
 <Collection("Datenbank")>
 Public Class SchemaTests
 
     <Fact>
-    Public Sub UpdateFuegtEineFehlendeSpalteWiederHinzu()
-        Testdatenbank.Ausfuehren("ALTER TABLE stempel DROP COLUMN dokument;", Nothing)
+    Public Sub UpdateLegtFehlendeTabelleUndSpaltenWiederAn()
+        Testdatenbank.Ausfuehren("DROP TABLE stichtage;", Nothing)
         Using frm As New ZeiterfassungNeu.Zeiterfassung()
             Aufrufen(frm, "UpdateDBSchema2")
         End Using
-        Assert.Equal(1, CInt(Testdatenbank.Wert("SELECT COUNT(*) FROM information_schema.columns WHERE table_name = 'stempel' AND column_name = 'dokument';")))
+        Assert.Equal(2, CInt(Testdatenbank.Wert("SELECT COUNT(*) FROM information_schema.columns WHERE table_name = 'stichtage' AND column_name IN ('benutzerid', 'datum');")))
     End Sub
 End Class
