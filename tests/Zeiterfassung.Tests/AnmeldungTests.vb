@@ -90,6 +90,7 @@ Public Class AnmeldungTests
             Assert.Contains(CType(domaene.GetData("Meldungen"), String()), Function(m) m.StartsWith("Sie haben die 100 Testeinträge ausgeschöfpt."))
         Finally
             AppDomain.Unload(domaene)
+            Application.DoEvents() ' die Quit-Nachricht des Application.Exit abholen, bevor ein späterer Dialog sie bekommt
             Testdatenbank.Ausfuehren("DELETE FROM stempel WHERE BenutzerID = 15;", Nothing)
         End Try
     End Sub
