@@ -35,6 +35,7 @@ Public Class Einstellungen
         chkAktivitaet.DataBindings.Clear()
         chklistBerechtigung.DataBindings.Clear()
         txtUrlaubGesamt.DataBindings.Clear()
+        txtUrlaubLetztesJahrGesamt2.DataBindings.Clear()
         PictureEdit1.DataBindings.Clear()
         LookUpEdit1.DataBindings.Clear()
 

@@ -246,7 +246,7 @@ Partial Public Class Zeiterfassung
                 btnConfigStatus.Enabled = False
                 BarButtonItem25.Enabled = False
                 btnConfigDB.Enabled = False
-                BarButtonItem12.Enabled = True
+                BarButtonItem12.Enabled = False
                 BarButtonItem50.Enabled = False
                 BarButtonItem30.Enabled = False
                 If CodemeterHelper.isSYRINEXDongle Then

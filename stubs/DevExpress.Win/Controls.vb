@@ -140,6 +140,29 @@ Namespace DevExpress.XtraEditors
         Public Function GetItemValue(index As Integer) As Object
             Return FilterItemOnProperty(Items(index), ValueMember)
         End Function
+        ''' Setting the same source again reads its rows again (Items.Clear() before it emptied the list).
+        Public Shadows Property DataSource As Object
+            Get
+                Return MyBase.DataSource
+            End Get
+            Set(value As Object)
+                If value IsNot Nothing AndAlso value Is MyBase.DataSource Then
+                    Dim anzeige = DisplayMember, wert = ValueMember
+                    MyBase.DataSource = Nothing
+                    DisplayMember = anzeige : ValueMember = wert
+                End If
+                MyBase.DataSource = value
+            End Set
+        End Property
+        ''' A bound list emptied by Items.Clear() ignores the source's position until it is bound again.
+        Public Overrides Property SelectedIndex As Integer
+            Get
+                Return MyBase.SelectedIndex
+            End Get
+            Set(value As Integer)
+                If value < Items.Count Then MyBase.SelectedIndex = value
+            End Set
+        End Property
         Protected Overrides Sub OnCreateControl()
             Appearance.ApplyTo(Me)
             MyBase.OnCreateControl()
