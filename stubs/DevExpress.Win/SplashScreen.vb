@@ -1,4 +1,4 @@
-' Stand-in for DevExpress.XtraSplashScreen (WinForms suite): shows and closes a wait form (on its own UI thread); called members only.
+' Stand-in for DevExpress.XtraSplashScreen (WinForms suite): shows and closes a wait form; called members only.
 Namespace DevExpress.XtraSplashScreen
     Public Enum ParentFormState
         Unlocked
@@ -35,26 +35,20 @@ Namespace DevExpress.XtraSplashScreen
             End If
             Dim area = If(parentForm IsNot Nothing AndAlso parentForm.Visible, parentForm.Bounds, Screen.PrimaryScreen.WorkingArea)
             If parentFormState = ParentFormState.Locked AndAlso parentForm IsNot Nothing Then locked = parentForm : parentForm.Enabled = False
-            ' Like the original, the form runs its own message loop on a second thread, so it paints while the caller works.
-            Dim ready As New Threading.ManualResetEvent(False)
-            Dim t As New Threading.Thread(Sub()
-                                              Dim f = CType(Activator.CreateInstance(splashFormType), Form)
-                                              f.Location = New Point(area.X + (area.Width - f.Width) \ 2, area.Y + (area.Height - f.Height) \ 2)
-                                              AddHandler f.Shown, Sub() ready.Set()
-                                              current = f
-                                              Application.Run(f)
-                                          End Sub) With {.IsBackground = True}
-            t.SetApartmentState(Threading.ApartmentState.STA)
-            t.Start()
-            ready.WaitOne(5000)
+            ' Shown on the caller's thread (Mono's WinForms does not take a second UI thread reliably).
+            current = CType(Activator.CreateInstance(splashFormType), Form)
+            current.Location = New Point(area.X + (area.Width - current.Width) \ 2, area.Y + (area.Height - current.Height) \ 2)
+            current.Show()
+            current.Refresh()
         End Sub
         Public Shared Sub CloseForm(Optional throwExceptionIfAlreadyClosed As Boolean = True)
             If current Is Nothing Then
                 If throwExceptionIfAlreadyClosed Then Throw New InvalidOperationException("Splash Form has already been closed")
                 Return
             End If
-            Dim f = current : current = Nothing
-            f.Invoke(New MethodInvoker(AddressOf f.Close))
+            current.Close()
+            current.Dispose()
+            current = Nothing
             If locked IsNot Nothing Then locked.Enabled = True : locked = Nothing
         End Sub
 

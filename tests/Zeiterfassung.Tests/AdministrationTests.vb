@@ -4,6 +4,7 @@ Imports System.IO
 ''' <summary>J12 bis J15: Mitarbeiter, Benutzergruppen, Gründe und Zeitprofile über ihre Fenster.</summary>
 <Collection("Datenbank")>
 Public Class AdministrationTests
+    Implements IClassFixture(Of Testdatenbank)
 
     Private Shared Function Zahl(abfrage As String) As Integer
         Return CInt(Testdatenbank.Wert(abfrage))

@@ -1,6 +1,7 @@
 ''' <summary>J11: Reiter Terminanfragen, Anträge bestätigen, ablehnen und zurückziehen.</summary>
 <Collection("Datenbank")>
 Public Class AnfragenTests
+    Implements IClassFixture(Of Testdatenbank)
 
     ''' <summary>Mitarbeiter mit Zeitprofil 8-16 Uhr an drei Tagen und sein dreitägiger Urlaubsantrag über NeuerTermin.</summary>
     Friend Shared Sub Antrag(benutzer As Integer, name As String, tag As Date, Optional gruppe As Integer = 0)

@@ -4,6 +4,7 @@
 ''' </summary>
 <Collection("Datenbank")>
 Public Class AnmeldungTests
+    Implements IClassFixture(Of Testdatenbank)
 
     ''' <summary>Meldungen mit Nein beantworten, die Einführung schließen, ein neues Passwort setzen.</summary>
     Private Shared ReadOnly Behandeln As Action(Of Form) = Dialoge.Antwort(DialogResult.No,

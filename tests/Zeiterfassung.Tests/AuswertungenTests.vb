@@ -5,6 +5,7 @@ Imports System.Reflection
 ''' <summary>J18 Übersicht Arbeitszeiten, J19 Ressourcenverwaltung, J20 Diagrammansicht und Kalenderexport.</summary>
 <Collection("Datenbank")>
 Public Class AuswertungenTests
+    Implements IClassFixture(Of Testdatenbank)
 
     Private Shared Sub Profil(benutzer As Integer, tag As Date)
         Testdatenbank.Ausfuehren("INSERT INTO Zeitprofile (Bezeichnung, von, bis, farbe) VALUES ('Tag', '19000101 08:00:00', '19000101 16:00:00', 0); INSERT INTO Zeitprofil_zuordnung (zeitprofilID, mitarbeiterID, Datum) VALUES (IDENT_CURRENT('Zeitprofile'), @b, @d);", Nothing, New SqlParameter("@b", benutzer), New SqlParameter("@d", tag))

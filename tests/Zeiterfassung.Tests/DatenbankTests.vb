@@ -1,6 +1,7 @@
 ''' <summary>J2: Erster Start, Datenbank anlegen und Einstellungen schreiben.</summary>
 <Collection("Datenbank")>
 Public Class DatenbankTests
+    Implements IClassFixture(Of Testdatenbank)
 
     <Fact>
     Public Sub DatenbankformularLegtDieDatenbankAnUndSchreibtDieVerbindung()

@@ -3,6 +3,7 @@ Imports DevExpress.XtraScheduler
 ''' <summary>J6-J10: Hauptfenster, Stempeln, neuer Eintrag, Eintrag bearbeiten, ändern und löschen.</summary>
 <Collection("Datenbank")>
 Public Class HauptfensterTests
+    Implements IClassFixture(Of Testdatenbank)
     Private Shared ReadOnly Heute As Date = Date.Today
 
     ''' <summary>Öffnet die Standardinstanz des Hauptfensters wie nach der Anmeldung.</summary>

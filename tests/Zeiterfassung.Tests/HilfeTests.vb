@@ -5,6 +5,7 @@ Imports Microsoft.Win32
 ''' <summary>J21: Info und Update-Prüfung; J22: Webdienst bereitstellen (WSMessagebox).</summary>
 <Collection("Datenbank")>
 Public Class HilfeTests
+    Implements IClassFixture(Of Testdatenbank)
 
     <Fact>
     Public Sub InfoZeigtVersionUndRestlicheTesteintraegeUpdatePruefungEndetOhneServerStill()

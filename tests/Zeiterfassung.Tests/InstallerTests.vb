@@ -6,6 +6,7 @@ Imports System.IO
 ''' der Stellvertreter aus stubs/Hosts (PATH über stubs/Hosts/path.sh, so wie .ci/run die Tests startet).
 ''' </summary>
 Public Class InstallerTests
+    Implements IClassFixture(Of Testdatenbank)
 
     <Fact>
     Public Sub EineZeileJeSchrittGruenWennInstalliertRotWennPaketFehlt()

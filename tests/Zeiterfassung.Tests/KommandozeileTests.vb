@@ -1,6 +1,7 @@
 ''' <summary>J1: Start mit -SQL:, so wie ein Macro das Programm aufruft.</summary>
 <Collection("Datenbank")>
 Public Class KommandozeileTests
+    Implements IClassFixture(Of Testdatenbank)
 
     Private Shared Sub Starten(argumente As String)
         Using p = Process.Start(New ProcessStartInfo("mono", $"ZeiterfassungNeu.exe {argumente}") With {.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory, .UseShellExecute = False})

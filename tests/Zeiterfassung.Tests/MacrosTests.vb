@@ -1,6 +1,7 @@
 ''' <summary>J17: Macro anlegen (Tasks), unter "Meine Macros" zeigen, ändern, ausführen und löschen.</summary>
 <Collection("Datenbank")>
 Public Class MacrosTests
+    Implements IClassFixture(Of Testdatenbank)
 
     <Fact>
     Public Sub MacroAnlegenZeigenAendernAusfuehrenLoeschen()

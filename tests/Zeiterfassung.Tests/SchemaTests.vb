@@ -1,6 +1,7 @@
 ''' <summary>J23: Start mit "update" legt fehlende Tabellen und Spalten aus der Ressource dbinfoschema an.</summary>
 <Collection("Datenbank")>
 Public Class SchemaTests
+    Implements IClassFixture(Of Testdatenbank)
 
     <Fact>
     Public Sub UpdateLegtFehlendeTabelleUndSpaltenWiederAn()

@@ -6,7 +6,7 @@ Imports Microsoft.SqlServer.Management.Common
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Eigene Datenbank je Testlauf über den SQL-Server-Stellvertreter (stubs/SqlServer), aus dem
+''' Eigene Datenbank je Testklasse über den SQL-Server-Stellvertreter (stubs/SqlServer), aus dem
 ''' Skript der Zeiterfassung angelegt und danach wieder entfernt. Die Einstellungen der
 ''' Zeiterfassung kommen in die Konfiguration des Testprozesses, wo AppconfigHelper sie liest.
 ''' </summary>
@@ -14,10 +14,16 @@ Public Class Testdatenbank
     Implements IDisposable
 
     Public Shared ReadOnly Server As String = If(Environment.GetEnvironmentVariable("ZT_SQLSERVER"), "127.0.0.1,1433")
-    Public Shared ReadOnly Name As String = "zt_" & Guid.NewGuid().ToString("N").Substring(0, 8)
-    Public Shared ReadOnly Verbindung As String = $"Data Source={Server};Initial Catalog={Name};User Id=sa;Password=sa"
+    Public Shared Property Name As String
+
+    Public Shared ReadOnly Property Verbindung As String
+        Get
+            Return $"Data Source={Server};Initial Catalog={Name};User Id=sa;Password=sa"
+        End Get
+    End Property
 
     Public Sub New()
+        Name = "zt_" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Ausfuehren($"CREATE DATABASE [{Name}];", $"Data Source={Server};User Id=sa;Password=sa")
         Using con As New SqlConnection(Verbindung)
             Dim svr As New Microsoft.SqlServer.Management.Smo.Server(New ServerConnection(con))
@@ -82,7 +88,6 @@ End Class
 
 <CollectionDefinition("Datenbank")>
 Public Class DatenbankSammlung
-    Implements ICollectionFixture(Of Testdatenbank)
 End Class
 
 ''' <summary>

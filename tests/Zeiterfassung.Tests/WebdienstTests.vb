@@ -8,6 +8,7 @@ Imports WebServiceZeiterfassung
 ''' </summary>
 <Collection("Datenbank")>
 Public Class WebdienstTests
+    Implements IClassFixture(Of Testdatenbank)
 
     Public Sub New()
         ' Unter Mono lässt sich die geladene Sammlung ändern (RefreshSection liest die Datei nicht neu).

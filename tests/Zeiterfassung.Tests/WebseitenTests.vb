@@ -11,6 +11,7 @@ Imports System.Xml.Linq
 ''' </summary>
 <Collection("Datenbank")>
 Public Class WebseitenTests
+    Implements IClassFixture(Of Testdatenbank)
 
     Private Shared Function FreierPort() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
