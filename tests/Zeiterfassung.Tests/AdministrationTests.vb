@@ -1,6 +1,3 @@
-Imports System.Drawing
-Imports System.IO
-
 ''' <summary>J12 bis J15: Mitarbeiter, Benutzergruppen, Gründe und Zeitprofile über ihre Fenster.</summary>
 <Collection("Datenbank")>
 Public Class AdministrationTests

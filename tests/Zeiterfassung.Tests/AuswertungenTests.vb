@@ -1,7 +1,3 @@
-Imports System.Drawing
-Imports System.IO
-Imports System.Reflection
-
 ''' <summary>J18 Übersicht Arbeitszeiten, J19 Ressourcenverwaltung, J20 Diagrammansicht und Kalenderexport.</summary>
 <Collection("Datenbank")>
 Public Class AuswertungenTests

@@ -1,5 +1,3 @@
-Imports DevExpress.XtraScheduler
-
 ''' <summary>J6-J10: Hauptfenster, Stempeln, neuer Eintrag, Eintrag bearbeiten, ändern und löschen.</summary>
 <Collection("Datenbank")>
 Public Class HauptfensterTests

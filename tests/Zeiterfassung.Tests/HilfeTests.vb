@@ -1,7 +1,3 @@
-Imports System.Configuration
-Imports System.IO
-Imports Microsoft.Win32
-
 ''' <summary>J21: Info und Update-Prüfung; J22: Webdienst bereitstellen (WSMessagebox).</summary>
 <Collection("Datenbank")>
 Public Class HilfeTests
@@ -29,7 +25,7 @@ Public Class HilfeTests
     <Fact>
     Public Sub WebdienstSchreibtVerbindungInWebConfig()
         Const schluessel = "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\InetStp\"
-        Dim vorher = Registry.GetValue(schluessel, "PathWWWRoot", Nothing)
+        Dim vorher = Microsoft.Win32.Registry.GetValue(schluessel, "PathWWWRoot", Nothing)
         Dim wwwroot = Path.Combine(Path.GetTempPath(), "wwwroot_" & Testdatenbank.Name)
         Dim webConfig = Path.Combine(wwwroot, "SYRINEX-Zeiterfassung", "Web.config")
         Dim endpunkt = Path.Combine(Application.StartupPath, "EndpointUrl.txt")
@@ -47,7 +43,7 @@ Public Class HilfeTests
             Try
                 Directory.CreateDirectory(Path.GetDirectoryName(webConfig))
                 File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "003_WebServiceZeiterfassung", "src", "Web.config"), webConfig)
-                Registry.SetValue(schluessel, "PathWWWRoot", wwwroot)
+                Microsoft.Win32.Registry.SetValue(schluessel, "PathWWWRoot", wwwroot)
                 Using ws As New WSMessagebox
                     ws.Show()
                     ws.SimpleButton1.PerformClick()
@@ -55,7 +51,7 @@ Public Class HilfeTests
                 Assert.Equal(Testdatenbank.Verbindung, ConfigurationManager.OpenMappedExeConfiguration(New ExeConfigurationFileMap With {.ExeConfigFilename = webConfig}, ConfigurationUserLevel.None).ConnectionStrings.ConnectionStrings("dbconnection").ConnectionString)
                 Assert.StartsWith("http", File.ReadAllText(endpunkt))
             Finally
-                If vorher Is Nothing Then Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft\InetStp", False) Else Registry.SetValue(schluessel, "PathWWWRoot", vorher)
+                If vorher Is Nothing Then Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft\InetStp", False) Else Microsoft.Win32.Registry.SetValue(schluessel, "PathWWWRoot", vorher)
                 Directory.Delete(wwwroot, True)
                 File.Delete(endpunkt)
             End Try

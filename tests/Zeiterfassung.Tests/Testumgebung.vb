@@ -1,8 +1,3 @@
-Imports System.Configuration
-Imports System.IO
-Imports System.Reflection
-Imports Microsoft.SqlServer.Management.Common
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>

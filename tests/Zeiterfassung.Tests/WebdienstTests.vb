@@ -1,6 +1,3 @@
-Imports System.Configuration
-Imports WebServiceZeiterfassung
-
 ''' <summary>
 ''' J25: der SOAP-Dienst, so aufgerufen wie ASP.NET ihn aufruft: neue Instanz je Aufruf, der Kopf
 ''' UserCredentials im Feld consumer, dann die Webmethode. Die Verbindung dbconnection kommt in die
@@ -16,8 +13,8 @@ Public Class WebdienstTests
         ConfigurationManager.ConnectionStrings.Add(New ConnectionStringSettings("dbconnection", Testdatenbank.Verbindung))
     End Sub
 
-    Private Shared Function Dienst(benutzer As String, passwort As String) As SOAPHeaderService
-        Return New SOAPHeaderService With {.consumer = New UserCredentials With {.userName = benutzer, .password = passwort}}
+    Private Shared Function Dienst(benutzer As String, passwort As String) As WebServiceZeiterfassung.SOAPHeaderService
+        Return New WebServiceZeiterfassung.SOAPHeaderService With {.consumer = New WebServiceZeiterfassung.UserCredentials With {.userName = benutzer, .password = passwort}}
     End Function
 
     Private Shared Function Offen(id As Integer) As Integer
@@ -43,7 +40,7 @@ Public Class WebdienstTests
         Assert.True(Dienst("stefan", "pw").GetMitarbeiter(2502).Stempel.geschlossen)
         ' Die älteren Formen: Mitarbeiter- und Status-Objekt, Schließen mit Zeitpunkt bzw. ohne Prüfung.
         Dim m = Dienst("stefan", "pw").GetMitarbeiter(2502)
-        Assert.True(Dienst("stefan", "pw").SetStempelEintrag(m, New SOAPHeaderService.Status With {.StatusID = 3}, Nothing))
+        Assert.True(Dienst("stefan", "pw").SetStempelEintrag(m, New WebServiceZeiterfassung.SOAPHeaderService.Status With {.StatusID = 3}, Nothing))
         Assert.Equal(1, Offen(2502))
         Assert.True(Dienst("stefan", "pw").SetCloseLastEintrag3(2502, Date.Now.AddMinutes(1).ToString("yyyyMMdd HH:mm:ss")))
         Assert.Equal(0, Offen(2502))
@@ -56,8 +53,8 @@ Public Class WebdienstTests
     Public Sub ImportCacheLegtOfflineStempelAn()
         Testdatenbank.Mitarbeiter(2503, "Olaf", "pw", winusername:="olaf")
         Dim zeit = Function(stunden As Integer) Date.Today.AddHours(stunden).ToUniversalTime().ToString("yyyyMMdd HH:mm:ss")
-        Assert.True(Dienst("olaf", "pw").ImportCache({New SOAPHeaderService.UserStempel With {.Userid = 2503, .statusid = 0, .zeit = zeit(8)},
-                                                      New SOAPHeaderService.UserStempel With {.Userid = 2503, .statusid = 3, .zeit = zeit(12)}}))
+        Assert.True(Dienst("olaf", "pw").ImportCache({New WebServiceZeiterfassung.SOAPHeaderService.UserStempel With {.Userid = 2503, .statusid = 0, .zeit = zeit(8)},
+                                                      New WebServiceZeiterfassung.SOAPHeaderService.UserStempel With {.Userid = 2503, .statusid = 3, .zeit = zeit(12)}}))
         Assert.Equal(2, CInt(Testdatenbank.Wert("SELECT COUNT(*) FROM stempel WHERE BenutzerID = 2503 AND notiz LIKE '%offline angelegt%';")))
         ' Der erste Eintrag endet, wo der zweite beginnt.
         Assert.Equal(Date.Today.AddHours(12), CDate(Testdatenbank.Wert("SELECT Datum_End FROM stempel WHERE BenutzerID = 2503 AND Grund = 0;")))

@@ -1,9 +1,3 @@
-Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Text.RegularExpressions
-Imports System.Xml.Linq
-
 ''' <summary>
 ''' J26: die Seiten im Host der Webanwendung (start.sh) als eigener Prozess, auf einer Kopie der
 ''' Seite, deren dbconnection auf die Testdatenbank zeigt (eine Seite im Testprozess stellt dessen
