@@ -30,10 +30,12 @@ Public Class Testdatenbank
             cfg.AppSettings.Settings.Remove(schluessel)
             cfg.AppSettings.Settings.Add(schluessel, p1.AppSettings.Settings(schluessel).Value)
         Next
-        cfg.AppSettings.Settings("DB_Connectionstring").Value = Verbindung
-        cfg.Save()
-        p1.AppSettings.Settings("DB_Connectionstring").Value = Verbindung
-        p1.Save()
+        ' Was das Datenbankformular nach einem erfolgreichen Test schreibt.
+        For Each c In {cfg, p1}
+            c.AppSettings.Settings("DB_Connectionstring").Value = Verbindung
+            c.AppSettings.Settings("DB_Art").Value = "MSSQL"
+            c.Save()
+        Next
         ConfigurationManager.RefreshSection("appSettings")
         ' Unter dem Testhost zeigt Application.StartupPath nicht auf die Testausgabe; die Dateien,
         ' die das Programm neben seiner exe erwartet, kommen für den Lauf dorthin.
