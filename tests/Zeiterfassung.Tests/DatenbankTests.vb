@@ -6,6 +6,8 @@ Public Class DatenbankTests
     <Fact>
     Public Sub DatenbankformularLegtDieDatenbankAnUndSchreibtDieVerbindung()
         Dim vorher = AppconfigHelper.ReadConfigValue("DB_Connectionstring")
+        ' Erster Start: noch keine Datenbankart eingetragen, das Formular zeigt seine Vorgaben.
+        AppconfigHelper.WriteConfigValue("DB_Art", "")
         Try
             Using d As New Dialoge(Dialoge.Antwort(DialogResult.Yes)), frm As New Datenbank()
                 frm.Show()
@@ -21,6 +23,7 @@ Public Class DatenbankTests
             Assert.Equal(3, sql.SqlDt("SELECT * FROM grund;", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), "MSSQL").Rows.Count)
         Finally
             AppconfigHelper.WriteConfigValue("DB_Connectionstring", vorher)
+            AppconfigHelper.WriteConfigValue("DB_Art", "MSSQL")
             SqlConnection.ClearAllPools()
             If sql.MsDatabases($"Data Source={Testdatenbank.Server};User Id=sa;Password=sa").Contains("SYRINEX_Zeiterfassung") Then Testdatenbank.Ausfuehren("DROP DATABASE [SYRINEX_Zeiterfassung];", $"Data Source={Testdatenbank.Server};User Id=sa;Password=sa")
         End Try
