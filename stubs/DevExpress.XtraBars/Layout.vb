@@ -241,8 +241,8 @@ Namespace DevExpress.XtraLayout
                 Dim ts = TextSize
                 If ts.Width <= 0 OrElse ts.Height <= 0 Then ts = New Size(LabelWidth(lc), TextRenderer.MeasureText(Text, lc.Font).Height)
                 If TextAlignMode = TextAlignModeItem.AutoSize Then ts.Width = LabelWidth(lc)
-                ' Labels on the left of one group share the widest width, as the designer aligned them.
-                If TextAlignMode = TextAlignModeItem.UseParentOptions AndAlso IsLeft Then ts.Width = Parent.Items.OfType(Of LayoutControlItem).Where(Function(i) i.HasLabel AndAlso i.IsLeft AndAlso i.TextAlignMode = TextAlignModeItem.UseParentOptions).Max(Function(i) Math.Max(i.TextSize.Width, i.LabelWidth(lc)))
+                ' Labels on the left of one group share the width of the widest caption.
+                If TextAlignMode = TextAlignModeItem.UseParentOptions AndAlso IsLeft Then ts.Width = Parent.Items.OfType(Of LayoutControlItem).Where(Function(i) i.HasLabel AndAlso i.IsLeft AndAlso i.TextAlignMode = TextAlignModeItem.UseParentOptions).Max(Function(i) i.LabelWidth(lc))
                 Dim d = TextToControlDistance
                 ' A label above or below its control is one line high; the designer's TextSize of a form laid out at a
                 ' larger font (AutoScaleMode.Font scales the items, not TextSize) would cover the control.

@@ -19,6 +19,8 @@ Public Class Testdatenbank
 
     Public Sub New()
         Name = "zt_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        ' Monos Dateidialoge öffnen im zuletzt benutzten Ordner oder sonst im Desktop-Ordner.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         Ausfuehren($"CREATE DATABASE [{Name}];", $"Data Source={Server};User Id=sa;Password=sa")
         Using con As New SqlConnection(Verbindung)
             Dim svr As New Microsoft.SqlServer.Management.Smo.Server(New ServerConnection(con))
@@ -103,7 +105,11 @@ Public Class Dialoge
                                      If f.InvokeRequired OrElse Not f.Visible Then Continue For
                                      Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                      If text IsNot Nothing Then Meldungen.Add(CStr(text.GetValue(f)))
-                                     behandeln(f)
+                                     ' Ein Fenster, das noch nicht bereit ist, hält die anderen nicht auf.
+                                     Try
+                                         behandeln(f)
+                                     Catch ex As Exception
+                                     End Try
                                  Next
                              End Sub
         uhr.Start()
