@@ -28,9 +28,9 @@ Namespace DevExpress.XtraBars.Ribbon
             Dock = DockStyle.Top
             Height = 118
             ExpandCollapseItem = New BarButtonItem() With {.Visibility = BarItemVisibility.Never}
-            Pages = New RibbonPageCollection(Me)
+            Pages = New RibbonCollection(Of RibbonPage)(Sub(p) p.Ribbon = Me, AddressOf ShowPages)
         End Sub
-        Public ReadOnly Property Pages As RibbonPageCollection
+        Public ReadOnly Property Pages As RibbonCollection(Of RibbonPage)
         Public ReadOnly Property Items As New BarItems
         Public ReadOnly Property RepositoryItems As New List(Of DevExpress.XtraEditors.Repository.RepositoryItem)
         Public ReadOnly Property ExpandCollapseItem As BarButtonItem
@@ -72,25 +72,26 @@ Namespace DevExpress.XtraBars.Ribbon
         End Sub
     End Class
 
-    Public Class RibbonPageCollection
-        Inherits Collection(Of RibbonPage)
-        Private ReadOnly owner As RibbonControl
-        Friend Sub New(o As RibbonControl)
-            owner = o
+    ''' Pages of a ribbon or groups of a page: a change shows them again.
+    Public Class RibbonCollection(Of T)
+        Inherits Collection(Of T)
+        Private ReadOnly attach As Action(Of T), changed As Action
+        Friend Sub New(onAttach As Action(Of T), onChanged As Action)
+            attach = onAttach : changed = onChanged
         End Sub
-        Public Sub AddRange(pages As RibbonPage())
-            For Each p In pages
-                Add(p)
+        Public Sub AddRange(items As T())
+            For Each i In items
+                Add(i)
             Next
         End Sub
-        Protected Overrides Sub InsertItem(index As Integer, item As RibbonPage)
-            MyBase.InsertItem(index, item) : item.Ribbon = owner : owner.ShowPages()
+        Protected Overrides Sub InsertItem(index As Integer, item As T)
+            MyBase.InsertItem(index, item) : attach(item) : changed()
         End Sub
         Protected Overrides Sub RemoveItem(index As Integer)
-            MyBase.RemoveItem(index) : owner.ShowPages()
+            MyBase.RemoveItem(index) : changed()
         End Sub
         Protected Overrides Sub ClearItems()
-            MyBase.ClearItems() : owner.ShowPages()
+            MyBase.ClearItems() : changed()
         End Sub
     End Class
 
@@ -101,14 +102,14 @@ Namespace DevExpress.XtraBars.Ribbon
         Private _visible As Boolean = True
         Public Sub New()
             Tab.Controls.Add(flow)
-            Groups = New RibbonPageGroupCollection(Me)
+            Groups = New RibbonCollection(Of RibbonPageGroup)(Sub(g) g.Page = Me, AddressOf ShowGroups)
         End Sub
         Public Sub New(text As String)
             Me.New()
             Me.Text = text
         End Sub
         Public Property Ribbon As RibbonControl
-        Public ReadOnly Property Groups As RibbonPageGroupCollection
+        Public ReadOnly Property Groups As RibbonCollection(Of RibbonPageGroup)
         Public Property Name As String
         Public Property Image As Image
         Public Property Tag As Object
@@ -134,28 +135,6 @@ Namespace DevExpress.XtraBars.Ribbon
             For Each g In Groups.Where(Function(x) x.Visible)
                 flow.Controls.Add(g.Panel)
             Next
-        End Sub
-    End Class
-
-    Public Class RibbonPageGroupCollection
-        Inherits Collection(Of RibbonPageGroup)
-        Private ReadOnly owner As RibbonPage
-        Friend Sub New(o As RibbonPage)
-            owner = o
-        End Sub
-        Public Sub AddRange(groups As RibbonPageGroup())
-            For Each g In groups
-                Add(g)
-            Next
-        End Sub
-        Protected Overrides Sub InsertItem(index As Integer, item As RibbonPageGroup)
-            MyBase.InsertItem(index, item) : item.Page = owner : owner.ShowGroups()
-        End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            MyBase.RemoveItem(index) : owner.ShowGroups()
-        End Sub
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems() : owner.ShowGroups()
         End Sub
     End Class
 
