@@ -313,7 +313,7 @@ Partial Public Class Zeiterfassung
             Dim status As New AppointmentStatus()
             status.DisplayName = dtStatus.Rows.Item(i).Item("Bezeichnung")
             status.MenuCaption = dtStatus.Rows.Item(i).Item("Bezeichnung")
-            ' Here Farbe is one packed ARGB integer, not the comma list used for labels.
+            ' Here Farbe is one packed ARGB integer, as the Labels form writes it.
             status.Color = Color.FromArgb(dtStatus.Rows.Item(i).Item("Farbe"))
             SchedulerStorage1.Appointments.Statuses.Add(status)
         Next

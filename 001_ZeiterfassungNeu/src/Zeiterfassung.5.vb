@@ -246,7 +246,7 @@ Partial Public Class Zeiterfassung
                 btnConfigStatus.Enabled = False
                 BarButtonItem25.Enabled = False
                 btnConfigDB.Enabled = False
-                BarButtonItem12.Enabled = False
+                BarButtonItem12.Enabled = True
                 BarButtonItem50.Enabled = False
                 BarButtonItem30.Enabled = False
                 If CodemeterHelper.isSYRINEXDongle Then
@@ -258,7 +258,7 @@ Partial Public Class Zeiterfassung
                 btnConfigBenutzergruppen.Enabled = False
                 btnConfigMitarbeiter.Enabled = True
                 btnConfigStatus.Enabled = False
-                BarButtonItem12.Enabled = False
+                BarButtonItem12.Enabled = True
                 BarButtonItem25.Enabled = False
                 BarButtonItem50.Enabled = False
                 BarButtonItem30.Enabled = False

@@ -128,7 +128,8 @@ Partial Public Class Zeiterfassung
     ''' </summary>
     Private _eigeneGruppe As Integer
     ''' <summary>
-    ''' This field, selectedDateChanged, naviselcted and terminalconnection all start as False.
+    ''' This field, selectedDateChanged, naviselcted, terminalconnection and boolStichtag all start
+    ''' as False.
     ''' </summary>
     Private _viewsUnlocked As Boolean
     ''' <summary>
@@ -155,5 +156,5 @@ Partial Public Class Zeiterfassung
     Public Shared angemeldeterBenutzer As Integer
     Public id As Integer
     Public terminalconnection As Boolean
-    Public boolStichtag As Boolean = True
+    Public boolStichtag As Boolean
 End Class

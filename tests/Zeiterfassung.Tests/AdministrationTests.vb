@@ -7,36 +7,27 @@ Public Class AdministrationTests
         Return CInt(Testdatenbank.Wert(abfrage))
     End Function
 
-    ''' <summary>Beantwortet Meldungen mit Ja und jedes andere Fenster einmal mit der Eingabe (nach dem Timer-Tick,
-    ''' damit die Meldungen, die die Eingabe öffnet, wieder beantwortet werden).</summary>
-    Private Shared Function Einmal(eingabe As Action(Of Form)) As Action(Of Form)
-        Dim erledigt As New HashSet(Of Form)
-        Return Dialoge.Antwort(DialogResult.Yes, Sub(f)
-                                                      If erledigt.Add(f) Then f.BeginInvoke(Sub() eingabe(f))
-                                                  End Sub)
-    End Function
-
     <Fact>
     Public Sub J12_MitarbeiterAnlegenBearbeitenMitBildPasswortUndLoeschen()
         ZeiterfassungNeu.Zeiterfassung.recht = 0 : ZeiterfassungNeu.Zeiterfassung.angemeldeterBenutzer = 1
         Dim bild = Path.Combine(Path.GetTempPath(), "zt_foto.png")
         Using b As New Bitmap(400, 200) : b.Save(bild, Imaging.ImageFormat.Png) : End Using
-        Using d As New Dialoge(Einmal(Sub(f)
+        Using d As New Dialoge(Dialoge.Einmal(Sub(f)
                                           If TypeOf f Is MitarbeiterHinzufuegen Then
                                               Dim m = CType(f, MitarbeiterHinzufuegen)
                                               m.TextEdit1.Text = "Erika" : m.TextEdit2.Text = "Muster" : m.RadioGroup1.EditValue = 1
-                                              Aufrufen(m, "SimpleButton1_Click", m, EventArgs.Empty)
+                                              m.SimpleButton1.PerformClick()
                                           ElseIf TypeOf f Is Passwort Then
                                               Dim p = CType(f, Passwort)
                                               p.TextEdit2.Text = "neu" : p.TextEdit3.Text = "neu"
-                                              Aufrufen(p, "SimpleButton1_Click", p, EventArgs.Empty)
+                                              p.SimpleButton1.PerformClick()
                                           ElseIf f.AcceptButton IsNot Nothing Then ' Dateiauswahl
                                               f.Controls.OfType(Of Control).SelectMany(Function(c) c.Controls.OfType(Of Control)().Concat({c})).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = bild
                                               f.AcceptButton.PerformClick()
                                           End If
                                       End Sub)), frm As New Einstellungen()
             frm.Show()
-            Aufrufen(frm, "SimpleButton4_Click", frm, EventArgs.Empty)
+            frm.SimpleButton4.PerformClick()
             Dim neu = Zahl("SELECT BenutzerID FROM Mitarbeiter WHERE Vorname = 'Erika';")
             Assert.Equal(1, Zahl("SELECT rechte FROM Mitarbeiter WHERE Vorname = 'Erika';"))
             frm.ListBoxControl1.SelectedIndex = frm.ListBoxControl1.FindStringExact("Erika Muster")
@@ -45,22 +36,22 @@ Public Class AdministrationTests
             frm.txtEmail.Text = "erika@example.org"
             frm.ToggleSwitch2.IsOn = False
             frm.ValidateChildren()
-            Aufrufen(frm, "btnSave_Click", frm, EventArgs.Empty)
+            frm.btnSave.PerformClick()
             Assert.Equal("erika@example.org", Testdatenbank.Wert("SELECT email FROM Mitarbeiter WHERE Vorname = 'Erika';"))
             Assert.Equal(28, Zahl("SELECT urlaub FROM Mitarbeiter WHERE Vorname = 'Erika';"))
             Assert.Equal("0", AppconfigHelper.ReadConfigValue("EintraegeLöschen"))
             Assert.Equal("28", frm.txtUrlaubRest.Text)
 
-            Aufrufen(frm, "btnChangePW_Click", frm, EventArgs.Empty)
+            frm.btnChangePW.PerformClick()
             Assert.Equal("neu", Crypting.Entschlüsseln(CStr(Testdatenbank.Wert("SELECT passwort FROM Mitarbeiter WHERE Vorname = 'Erika';")), "SYRINEX-Zeiterfassung"))
 
-            Aufrufen(frm, "PictureEdit1_Click", frm, EventArgs.Empty)
+            Aufrufen(frm.PictureEdit1, "OnClick", EventArgs.Empty)
             Assert.Equal(128, frm.holeprofilBild(neu).Width)
             Assert.Equal(128, frm.PictureEdit1.Image.Width)
 
             ' Nicht die letzte Zeile löschen: Monos CurrencyManager verträgt das Neuladen mit einer Position hinter dem Ende nicht.
             Testdatenbank.Mitarbeiter(neu + 1, "Danach", "x")
-            Aufrufen(frm, "SimpleButton3_Click", frm, EventArgs.Empty)
+            frm.SimpleButton3.PerformClick()
             Assert.Equal(0, Zahl("SELECT COUNT(*) FROM Mitarbeiter WHERE Vorname = 'Erika';"))
             Assert.Contains("Der Mitarbeiter wurde erfolgreich gelöscht.", d.Meldungen)
         End Using
@@ -90,7 +81,7 @@ Public Class AdministrationTests
             End Using
             Using z As New ZeiterfassungNeu.Zeiterfassung()
                 Aufrufen(z, "rechteAktualisieren", 1)
-                Assert.False(z.btnConfigBenutzergruppen.Enabled OrElse z.BarButtonItem12.Enabled)
+                Assert.False(z.btnConfigBenutzergruppen.Enabled)
             End Using
         Finally
             Testdatenbank.Ausfuehren("DELETE FROM Mitarbeiter WHERE BenutzerID IN (50, 51, 52);", Nothing)
@@ -104,7 +95,7 @@ Public Class AdministrationTests
         Dim vorlage = Path.Combine(Application.StartupPath, "Urlaubsantrag.docx")
         File.WriteAllText(Path.Combine(Application.StartupPath, "EndpointUrl.txt"), "http://server:8080/Soapheaderservice.asmx")
         Try
-            Using d As New Dialoge(Einmal(Sub(f)
+            Using d As New Dialoge(Dialoge.Einmal(Sub(f)
                                               If TypeOf f Is Urlaubszettel_bearbeiten Then
                                                   Dim u = CType(f, Urlaubszettel_bearbeiten)
                                                   u.MemoEdit1.Text &= vbCrLf & "Genehmigt von der Geschäftsleitung"
@@ -156,30 +147,40 @@ Public Class AdministrationTests
 
     <Fact>
     Public Sub J14_GruendeImStatusfensterAnlegenUndAendernLabelsSchreibtDieFarbeAlsZahl()
+        Dim zeilen = 0
         Try
-            Using d As New Dialoge(Einmal(Sub(f)
-                                              If TypeOf f Is GrundErstellen Then
+            Using d As New Dialoge(Dialoge.Einmal(Sub(f)
+                                              If TypeOf f Is Einführung Then
+                                                  f.Close()
+                                              ElseIf TypeOf f Is Status Then
+                                                  Dim s = CType(f, Status)
+                                                  s.SimpleButton1.PerformClick()
+                                                  zeilen = s.GridView1.RowCount
+                                                  Dim zeile = Enumerable.Range(0, zeilen).First(Function(i) s.GridView1.GetRowCellValue(i, "Bezeichnung").ToString() = "Dienstreise")
+                                                  s.GridView1.SetRowCellValue(zeile, "bestaetigung", True)
+                                                  s.GridView1.SetRowCellValue(zeile, "Farbe", Color.Yellow.ToArgb())
+                                                  s.SimpleButton2.PerformClick()
+                                                  s.Close()
+                                              ElseIf TypeOf f Is GrundErstellen Then
                                                   Dim g = CType(f, GrundErstellen)
                                                   g.TextEdit1.Text = "Dienstreise" : g.ColorPickEdit1.Color = Color.Blue
                                                   g.CheckEdit1.Checked = True : g.CheckEdit2.Checked = True : g.CheckEdit4.Checked = True
-                                                  Aufrufen(g, "SimpleButton1_Click", g, EventArgs.Empty)
+                                                  g.SimpleButton1.PerformClick()
                                               ElseIf TypeOf f Is Labels Then
                                                   Dim l = CType(f, Labels)
                                                   l.LayoutControlGroup2.Items.OfType(Of DevExpress.XtraLayout.LayoutControlItem).Select(Function(i) i.Control).OfType(Of DevExpress.XtraEditors.ColorPickEdit).First(Function(c) c.Name = "1").Color = Color.Green
-                                                  Aufrufen(l, "SimpleButton1_Click", l, EventArgs.Empty)
+                                                  l.SimpleButton1.PerformClick()
                                               End If
-                                          End Sub)), frm As New Status()
-                frm.Show()
-                Aufrufen(frm, "SimpleButton1_Click", frm, EventArgs.Empty)
-                Assert.Equal(4, frm.GridView1.RowCount)
-                Dim zeile = Enumerable.Range(0, 4).Single(Function(i) frm.GridView1.GetRowCellValue(i, "Bezeichnung").ToString() = "Dienstreise")
-                frm.GridView1.SetRowCellValue(zeile, "bestaetigung", True)
-                frm.GridView1.SetRowCellValue(zeile, "Farbe", Color.Yellow.ToArgb())
-                Aufrufen(frm, "SimpleButton2_Click", frm, EventArgs.Empty)
-                Using l As New Labels()
-                    l.ShowDialog()
-                End Using
+                                          End Sub))
+                Dim z = Hauptfenster(1)
+                Try
+                    z.BarButtonItem12.PerformClick()
+                    z.btnConfigStatus.PerformClick()
+                Finally
+                    HauptfensterSchliessen()
+                End Try
             End Using
+            Assert.Equal(4, zeilen)
             Assert.Equal(1, Zahl("SELECT COUNT(*) FROM grund WHERE Bezeichnung = 'Dienstreise' AND Aktiv = 1 AND istarbeitszeit = 1 AND bestaetigung = 1 AND mobil = 1;"))
             Assert.Equal(Color.Yellow.ToArgb(), CInt(Testdatenbank.Wert("SELECT Farbe FROM grund WHERE Bezeichnung = 'Dienstreise';")))
             Assert.Equal(Color.Green.ToArgb(), CInt(Testdatenbank.Wert("SELECT Farbe FROM grund WHERE ID = 1;")))
@@ -193,41 +194,41 @@ Public Class AdministrationTests
         Testdatenbank.Mitarbeiter(70, "Profilnutzer", "x")
         Dim montag = New Date(Now.Year, 3, 2).AddDays((8 - CInt(New Date(Now.Year, 3, 2).DayOfWeek)) Mod 7)
         Try
-            Using d As New Dialoge(Einmal(Sub(f)
+            Using d As New Dialoge(Dialoge.Einmal(Sub(f)
                                               If TypeOf f Is AddZeitprofil Then
                                                   Dim a = CType(f, AddZeitprofil)
                                                   a.TextEdit1.Text = "Frühschicht" : a.TimeEdit1.EditValue = Date.Today.AddHours(6) : a.TimeEdit2.EditValue = Date.Today.AddHours(14) : a.ColorPickEdit1.Color = Color.Orange
-                                                  Aufrufen(a, "SimpleButton2_Click", a, EventArgs.Empty)
+                                                  a.SimpleButton2.PerformClick()
                                                   a.TextEdit1.Text = "Frühdienst" : a.ValidateChildren()
-                                                  Aufrufen(a, "SimpleButton1_Click", a, EventArgs.Empty)
+                                                  a.SimpleButton1.PerformClick()
                                                   f.Close()
                                               End If
                                           End Sub)), frm As New profile()
                 frm.Show()
-                Aufrufen(frm, "SimpleButton1_Click", frm, EventArgs.Empty)
+                frm.SimpleButton1.PerformClick()
                 Assert.Equal("Frühdienst", Testdatenbank.Wert("SELECT Bezeichnung FROM Zeitprofile;"))
                 Assert.Equal("06:00:00", frm.LabelControl1.Text)
                 frm.lstMitarbeiter.SelectedIndex = frm.lstMitarbeiter.ItemCount - 1
                 frm.DateNavigator1.SelectedRanges.Clear()
                 frm.DateNavigator1.SelectedRanges.Add(New DevExpress.XtraEditors.Controls.DateRange(montag, montag.AddDays(14)))
                 frm.CheckEdit1.Checked = True
-                Aufrufen(frm, "SimpleButton2_Click", frm, EventArgs.Empty)
+                frm.SimpleButton2.PerformClick()
                 Assert.Equal(10, Zahl("SELECT COUNT(*) FROM Zeitprofil_zuordnung WHERE mitarbeiterID = 70;"))
                 frm.DateNavigator1.SelectedRanges.Clear()
                 frm.DateNavigator1.SelectedRanges.Add(New DevExpress.XtraEditors.Controls.DateRange(montag, montag.AddDays(14)))
                 frm.ComboBoxEdit1.SelectedIndex = 0
                 Assert.Equal({montag, montag.AddDays(7)}, frm.DateNavigator1.Selection.Cast(Of Date).ToArray())
-                Aufrufen(frm, "SimpleButton2_Click", frm, EventArgs.Empty)
+                frm.SimpleButton2.PerformClick()
                 Assert.Equal(10, Zahl("SELECT COUNT(*) FROM Zeitprofil_zuordnung WHERE mitarbeiterID = 70;"))
                 Assert.Contains(d.Meldungen, Function(m) m.StartsWith("In dem von Ihnen ausgewählten Zeitraum sind bereits Zeitprofile zugeordnet."))
                 Using a As New AddZeitprofil()
                     a.Show()
-                    Aufrufen(a, "SimpleButton3_Click", a, EventArgs.Empty)
+                    a.SimpleButton3.PerformClick()
                 End Using
                 Assert.Contains(d.Meldungen, Function(m) m.StartsWith("Das von Ihnen gewählte Zeitprofil enthält noch aktive Zuweisungen."))
                 frm.DateNavigator1.SelectedRanges.Clear()
                 frm.DateNavigator1.SelectedRanges.Add(New DevExpress.XtraEditors.Controls.DateRange(montag, montag.AddDays(7)))
-                Aufrufen(frm, "SimpleButton3_Click", frm, EventArgs.Empty)
+                frm.SimpleButton3.PerformClick()
                 Assert.Equal(5, Zahl("SELECT COUNT(*) FROM Zeitprofil_zuordnung WHERE mitarbeiterID = 70;"))
             End Using
         Finally

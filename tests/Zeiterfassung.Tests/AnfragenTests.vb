@@ -15,7 +15,7 @@ Public Class AnfragenTests
             f.dtstart.DateTime = tag : f.dtend.DateTime = tag.AddDays(2)
             f.teStart.Time = tag.AddHours(8) : f.teEnd.Time = tag.AddHours(16)
             f.LookUpEdit1.EditValue = 1
-            Aufrufen(f, "SimpleButton1_Click", f, EventArgs.Empty)
+            f.SimpleButton1.PerformClick()
         End Using
     End Sub
 

@@ -17,20 +17,31 @@ Public Class AuswertungenTests
         Testdatenbank.Mitarbeiter(321, "Carl", "x")
         Profil(321, tag)
         Stempel(321, tag.AddHours(7), tag.AddHours(17))
-        Using d As New Dialoge(Dialoge.Antwort(DialogResult.Yes)), f As New Überstundenausgleich()
-            f.Show()
-            f.DateEdit1.EditValue = tag : f.DateEdit2.EditValue = tag
-            Dim h = Enumerable.Range(0, f.masterView.RowCount).First(Function(i) CInt(f.masterView.GetRowCellValue(i, "mitarbeiterid")) = 321)
-            Assert.Equal({"10:00:00", "08:00:00", "+02:00:00"}, {"istzeit", "sollzeit", "dauer"}.Select(Function(s) f.masterView.GetRowCellDisplayText(h, s)))
-            f.masterView.FocusedRowHandle = h
-            Assert.Equal("2", f.LabelControl1.Text)
-            f.SpinEdit1.EditValue = 2
-            f.btnAusgleichen.PerformClick()
-            Assert.Equal("0", f.LabelControl1.Text)
-            Assert.False(f.btnAusgleichen.Enabled)
-            Aufrufen(f, "GegenbuchungLöschen")
-            Assert.Equal("2", f.LabelControl1.Text)
+        Dim werte As New List(Of String)
+        Using d As New Dialoge(Dialoge.Einmal(Sub(fenster)
+                                                  If TypeOf fenster Is Einführung Then fenster.Close()
+                                                  Dim f = TryCast(fenster, Überstundenausgleich)
+                                                  If f Is Nothing Then Return
+                                                  f.DateEdit1.EditValue = tag : f.DateEdit2.EditValue = tag
+                                                  Dim h = Enumerable.Range(0, f.masterView.RowCount).First(Function(i) CInt(f.masterView.GetRowCellValue(i, "mitarbeiterid")) = 321)
+                                                  werte.AddRange({"istzeit", "sollzeit", "dauer"}.Select(Function(spalte) f.masterView.GetRowCellDisplayText(h, spalte)))
+                                                  f.masterView.FocusedRowHandle = h
+                                                  werte.Add(f.LabelControl1.Text)
+                                                  f.SpinEdit1.EditValue = 2
+                                                  f.btnAusgleichen.PerformClick()
+                                                  werte.AddRange({f.LabelControl1.Text, CStr(f.btnAusgleichen.Enabled)})
+                                                  Aufrufen(f, "GegenbuchungLöschen")
+                                                  werte.Add(f.LabelControl1.Text)
+                                                  f.Close()
+                                              End Sub))
+            Dim z = Hauptfenster(1)
+            Try
+                z.BarButtonItem51.PerformClick()
+            Finally
+                HauptfensterSchliessen()
+            End Try
         End Using
+        Assert.Equal({"10:00:00", "08:00:00", "+02:00:00", "2", "0", "False", "2"}, werte)
     End Sub
 
     <Fact>

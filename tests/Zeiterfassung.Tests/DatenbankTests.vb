@@ -4,18 +4,30 @@ Public Class DatenbankTests
     Implements IClassFixture(Of Testdatenbank)
 
     <Fact>
-    Public Sub DatenbankformularLegtDieDatenbankAnUndSchreibtDieVerbindung()
+    Public Sub ErsterStartLegtDieDatenbankAnUndSchreibtDieVerbindung()
         Dim vorher = AppconfigHelper.ReadConfigValue("DB_Connectionstring")
-        ' Erster Start: noch keine Datenbankart eingetragen, das Formular zeigt seine Vorgaben.
+        ' Erster Start: noch keine Verbindung eingetragen, das Formular zeigt seine Vorgaben.
+        AppconfigHelper.WriteConfigValue("DB_Connectionstring", "")
         AppconfigHelper.WriteConfigValue("DB_Art", "")
+        Dim erledigt = False
         Try
-            Using d As New Dialoge(Dialoge.Antwort(DialogResult.Yes)), frm As New Datenbank()
-                frm.Show()
-                frm.txt_Servername.Text = Testdatenbank.Server
-                Aufrufen(frm, "cb_DbName_Enter", frm, EventArgs.Empty)
-                Assert.Equal("SYRINEX_Zeiterfassung", frm.cb_DbName.SelectedItem)
-                Assert.True(frm.btn_Weiter.Enabled)
-                Aufrufen(frm, "btn_Weiter_Click", frm, EventArgs.Empty)
+            ' Keinen SQL Server installieren, die Datenbank anlegen.
+            Using d As New Dialoge(Sub(f)
+                                       If f.GetType().Name = "MessageBoxForm" Then
+                                           f.DialogResult = If(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)).StartsWith("Soll ein Microsoft-SQL Server"), DialogResult.No, DialogResult.Yes)
+                                       ElseIf TypeOf f Is Datenbank AndAlso Not erledigt Then
+                                           erledigt = True
+                                           Dim frm = CType(f, Datenbank)
+                                           frm.txt_Servername.Text = Testdatenbank.Server
+                                           frm.BeginInvoke(Sub()
+                                                               Aufrufen(frm.cb_DbName, "OnEnter", EventArgs.Empty)
+                                                               frm.btn_Weiter.PerformClick()
+                                                               ' Ohne Verbindung bliebe das Formular offen: schließen, ohne das Programm zu beenden.
+                                                               If frm.Visible Then Datenbank.boolweiter = True : frm.Close()
+                                                           End Sub)
+                                       End If
+                                   End Sub)
+                DBInfo.SetDB()
                 Assert.Contains("Die Datenbank wurde erfolgreich angelegt.", d.Meldungen)
             End Using
             Assert.Contains("SYRINEX_Zeiterfassung", sql.MsDatabases($"Data Source={Testdatenbank.Server};User Id=sa;Password=sa"))

@@ -4,27 +4,14 @@ Public Class HauptfensterTests
     Implements IClassFixture(Of Testdatenbank)
     Private Shared ReadOnly Heute As Date = Date.Today
 
-    ''' <summary>Öffnet die Standardinstanz des Hauptfensters wie nach der Anmeldung.</summary>
-    Private Shared Function Oeffnen(benutzer As Integer) As ZeiterfassungNeu.Zeiterfassung
-        Anmeldung.aktiveBenutzerID = benutzer
-        Dim frm = ZeiterfassungNeu.My.MyProject.Forms.Zeiterfassung
-        frm.Show()
-        Return frm
-    End Function
-
-    Private Shared Sub Schliessen()
-        ZeiterfassungNeu.My.MyProject.Forms.Zeiterfassung.Hide()
-        ZeiterfassungNeu.My.MyProject.Forms.Zeiterfassung = Nothing
-    End Sub
-
-    Private Shared Function Stempel(benutzer As Integer, von As Date, bis As Date?, Optional grund As Integer? = Nothing, Optional spalten As String = "", Optional werte As String = "") As Integer
-        Testdatenbank.Ausfuehren($"INSERT INTO stempel (BenutzerID, Datum, Datum_End, Grund, sichtbar, Status{spalten}) VALUES (@b, @v, @e, @g, 1, 1{werte});", Nothing, New SqlParameter("@b", benutzer), New SqlParameter("@v", von),
-                                 New SqlParameter("@e", If(bis, CObj(DBNull.Value))), New SqlParameter("@g", If(grund, CObj(DBNull.Value))))
+    Private Shared Function Stempel(benutzer As Integer, von As Date, bis As Date?, Optional grund As Integer? = Nothing, Optional verkettung As Integer? = Nothing, Optional dokument As String = Nothing) As Integer
+        Testdatenbank.Ausfuehren("INSERT INTO stempel (BenutzerID, Datum, Datum_End, Grund, sichtbar, Status, verkettung, dokument) VALUES (@b, @v, @e, @g, 1, 1, @k, @d);", Nothing, New SqlParameter("@b", benutzer), New SqlParameter("@v", von),
+                                 New SqlParameter("@e", If(bis, CObj(DBNull.Value))), New SqlParameter("@g", If(grund, CObj(DBNull.Value))), New SqlParameter("@k", If(verkettung, CObj(DBNull.Value))), New SqlParameter("@d", If(dokument, CObj(DBNull.Value))))
         Return CInt(Testdatenbank.Wert("SELECT MAX(ID) FROM stempel;"))
     End Function
 
-    Private Shared Function Wert(abfrage As String) As Object
-        Return Testdatenbank.Wert(abfrage)
+    Private Shared Function Wert(abfrage As String, Optional id As Integer = 0) As Object
+        Return Testdatenbank.Wert(abfrage, New SqlParameter("@id", id))
     End Function
 
     Private Shared Function Termine(frm As ZeiterfassungNeu.Zeiterfassung) As List(Of Appointment)
@@ -49,7 +36,7 @@ Public Class HauptfensterTests
         Using d As New Dialoge(Dialoge.Antwort(DialogResult.OK, Sub(f)
                                                                     If TypeOf f Is Einführung Then einfuehrungen += 1 : f.Close()
                                                                 End Sub))
-            Dim frm = Oeffnen(61)
+            Dim frm = Hauptfenster(61)
             Try
                 Assert.Equal(gruppe + 1, frm.NavBarControl1.Groups.Count)
                 Assert.Equal("Bernd Muster", frm.NavBarControl1.Groups(gruppe).ItemLinks(0).Caption)
@@ -70,7 +57,7 @@ Public Class HauptfensterTests
                 frm.BarButtonItem25.PerformClick()
                 Assert.Equal(1, einfuehrungen)
             Finally
-                Schliessen()
+                HauptfensterSchliessen()
             End Try
         End Using
     End Sub
@@ -79,7 +66,7 @@ Public Class HauptfensterTests
     Public Sub AktionenStempelnEinUndAusUndMitGrund()
         Testdatenbank.Mitarbeiter(63, "Carla", "pw", 0, 0)
         Using d As New Dialoge(Dialoge.Antwort(DialogResult.OK, Sub(f) If TypeOf f Is Einführung Then f.Close()))
-            Dim frm = Oeffnen(63)
+            Dim frm = Hauptfenster(63)
             Try
                 Dim aktion = Function(name As String) frm.BarSubItem9.ItemLinks.Cast(Of DevExpress.XtraBars.BarItemLink).Single(Function(l) l.Item.Caption = name).Item
                 Assert.Equal({"Ein-/Ausgestempelt", "Urlaub", "Feiertag", "Krank"}, frm.BarSubItem9.ItemLinks.Cast(Of DevExpress.XtraBars.BarItemLink).Select(Function(l) l.Item.Caption).Take(4))
@@ -99,7 +86,7 @@ Public Class HauptfensterTests
                 Assert.Contains("An diesem Tag arbeitet der Mitarbeiter Carla Muster laut Zeitprofil nicht.", d.Meldungen)
                 Assert.Equal(3, Wert("SELECT COUNT(*) FROM stempel WHERE BenutzerID = 63;"))
             Finally
-                Schliessen()
+                HauptfensterSchliessen()
             End Try
         End Using
     End Sub
@@ -120,11 +107,15 @@ Public Class HauptfensterTests
                                                                         n.BeginInvoke(New Action(AddressOf n.SimpleButton1.PerformClick))
                                                                     End If
                                                                 End Sub))
-            Dim frm = Oeffnen(64)
+            Dim frm = Hauptfenster(64)
             Try
-                Aufrufen(frm, "TerminHinzufuegen")
+                ' Rechtsklick in den Kalender, dann "Neuer Eintrag" im Kontextmenü.
+                Dim menue As DevExpress.Utils.Menu.DXPopupMenu = Nothing
+                AddHandler frm.SchedulerControl1.PopupMenuShowing, Sub(s, e) menue = e.Menu
+                Aufrufen(frm.SchedulerControl1, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 1, frm.SchedulerControl1.Height - 2, 0))
+                menue.Items.Single(Function(i) i.Caption = "Neuer Eintrag").OnClick()
             Finally
-                Schliessen()
+                HauptfensterSchliessen()
             End Try
             Assert.Contains("Die Anfrage wurde gespeichert und wartet auf Bestätigung.", d.Meldungen)
         End Using
@@ -141,15 +132,15 @@ Public Class HauptfensterTests
         Testdatenbank.Mitarbeiter(65, "Emil", "pw", 0, 0)
         Dim geschlossen = Stempel(65, Heute.AddHours(6), Heute.AddHours(7))
         Dim offen = Stempel(65, Heute.AddHours(8), Nothing)
-        Dim urlaub = Stempel(65, Heute.AddHours(1), Heute.AddHours(2), 1, ", dokument", ", 'Emil Muster;01.03.2027;03.03.2027;30;2;3;1'")
-        Dim schritt As Action(Of CustomAppointmentForm) = Nothing
+        Dim urlaub = Stempel(65, Heute.AddHours(1), Heute.AddHours(2), 1, dokument:="Emil Muster;01.03.2027;03.03.2027;30;2;3;1")
+        Dim schritt As Action(Of CustomAppointmentForm) = Nothing, abschliessenSichtbar = False
         Using d As New Dialoge(Dialoge.Antwort(DialogResult.Yes, Sub(f)
                                                                      If TypeOf f Is Einführung Then f.Close()
                                                                      If TypeOf f Is CustomAppointmentForm AndAlso schritt IsNot Nothing Then
                                                                          Dim s = schritt : schritt = Nothing : f.BeginInvoke(Sub() s(DirectCast(f, CustomAppointmentForm)))
                                                                      End If
                                                                  End Sub))
-            Dim frm = Oeffnen(65)
+            Dim frm = Hauptfenster(65)
             Try
                 Dim bearbeiten = Sub(id As Integer, s As Action(Of CustomAppointmentForm))
                                      schritt = s
@@ -159,8 +150,8 @@ Public Class HauptfensterTests
                                             f.ComboBoxEdit1.SelectedItem = "Krank"
                                             CType(f.AcceptButton, IButtonControl).PerformClick()
                                         End Sub)
-                Assert.Equal(3, Wert($"SELECT Grund FROM stempel WHERE ID = {geschlossen};"))
-                Assert.Contains("auf Krank geändert.", CStr(Wert($"SELECT notiz FROM stempel WHERE ID = {geschlossen};")))
+                Assert.Equal(3, Wert("SELECT Grund FROM stempel WHERE ID = @id;", geschlossen))
+                Assert.Contains("auf Krank geändert.", CStr(Wert("SELECT notiz FROM stempel WHERE ID = @id;", geschlossen)))
                 Dim bilder As New AppointmentImagesEventArgs(Termine(frm).Single(Function(a) CInt(a.Id) = geschlossen))
                 Aufrufen(frm, "SchedulerControl1_InitAppointmentImages", frm.SchedulerControl1, bilder)
                 Assert.Single(bilder.ImageInfoList)
@@ -168,12 +159,13 @@ Public Class HauptfensterTests
                 bearbeiten(offen, Sub(f)
                                       f.TextEdit1.Text = "Pause vergessen"
                                       f.SimpleButton3.PerformClick()
-                                      Assert.True(f.SimpleButton2.Visible)
+                                      abschliessenSichtbar = f.SimpleButton2.Visible
                                       f.SimpleButton2.PerformClick()
                                       f.Close()
                                   End Sub)
-                Assert.Contains("Pause vergessen", CStr(Wert($"SELECT notiz FROM stempel WHERE ID = {offen};")))
-                Assert.Equal(1, Wert($"SELECT COUNT(*) FROM stempel WHERE ID = {offen} AND Datum_End IS NOT NULL;"))
+                Assert.True(abschliessenSichtbar)
+                Assert.Contains("Pause vergessen", CStr(Wert("SELECT notiz FROM stempel WHERE ID = @id;", offen)))
+                Assert.Equal(1, Wert("SELECT COUNT(*) FROM stempel WHERE ID = @id AND Datum_End IS NOT NULL;", offen))
 
                 Dim vorher = IO.Directory.GetDirectories(IO.Path.GetTempPath())
                 bearbeiten(urlaub, Sub(f)
@@ -194,7 +186,7 @@ Public Class HauptfensterTests
                     Next
                 End Using
             Finally
-                Schliessen()
+                HauptfensterSchliessen()
             End Try
         End Using
     End Sub
@@ -203,10 +195,10 @@ Public Class HauptfensterTests
     Public Sub GrundAendernUndLoeschenNurWennErlaubt()
         Testdatenbank.Mitarbeiter(66, "Fritz", "pw", 0, 0)
         Dim a = Stempel(66, Heute.AddHours(6), Heute.AddHours(7))
-        Dim b = Stempel(66, Heute.AddHours(8), Heute.AddHours(9), Nothing, ", verkettung", ", 9066")
-        Stempel(66, Heute.AddDays(1).AddHours(8), Heute.AddDays(1).AddHours(9), Nothing, ", verkettung", ", 9066")
+        Dim b = Stempel(66, Heute.AddHours(8), Heute.AddHours(9), verkettung:=9066)
+        Stempel(66, Heute.AddDays(1).AddHours(8), Heute.AddDays(1).AddHours(9), verkettung:=9066)
         Using d As New Dialoge(Dialoge.Antwort(DialogResult.Yes, Sub(f) If TypeOf f Is Einführung Then f.Close()))
-            Dim frm = Oeffnen(66)
+            Dim frm = Hauptfenster(66)
             Dim termin = Function(id As Integer) Termine(frm).Single(Function(x) CInt(x.Id) = id)
             Dim waehlen = Sub(id As Integer)
                               frm.SchedulerControl1.SelectedAppointments.Clear()
@@ -215,7 +207,7 @@ Public Class HauptfensterTests
             Try
                 waehlen(a)
                 termin(a).StatusKey = 3
-                Assert.Equal(3, Wert($"SELECT Grund FROM stempel WHERE ID = {a};"))
+                Assert.Equal(3, Wert("SELECT Grund FROM stempel WHERE ID = @id;", a))
                 waehlen(b)
                 frm.SchedulerControl1.DeleteSelectedAppointments()
                 Assert.Equal(0, Wert("SELECT COUNT(*) FROM stempel WHERE verkettung = 9066;"))
@@ -227,11 +219,11 @@ Public Class HauptfensterTests
                 termin(a).StatusKey = 1
                 frm.SchedulerControl1.DeleteSelectedAppointments()
                 Assert.Equal(2, d.Meldungen.FindAll(Function(m) m = "Die Funktion wurde von der Administration deaktiviert.").Count)
-                Assert.Equal(3, Wert($"SELECT Grund FROM stempel WHERE ID = {a};"))
+                Assert.Equal(3, Wert("SELECT Grund FROM stempel WHERE ID = @id;", a))
             Finally
                 AppconfigHelper.WriteConfigValue("EintraegeAendern", "1")
                 AppconfigHelper.WriteConfigValue("EintraegeLöschen", "1")
-                Schliessen()
+                HauptfensterSchliessen()
             End Try
         End Using
     End Sub

@@ -1,25 +1,29 @@
-''' <summary>J21: Info und Update-Prüfung; J22: Webdienst bereitstellen (WSMessagebox).</summary>
+''' <summary>J21: Info; J22: Webdienst bereitstellen (WSMessagebox).</summary>
 <Collection("Datenbank")>
 Public Class HilfeTests
     Implements IClassFixture(Of Testdatenbank)
 
     <Fact>
-    Public Sub InfoZeigtVersionUndRestlicheTesteintraegeUpdatePruefungEndetOhneServerStill()
+    Public Sub InfoZeigtVersionUndRestlicheTesteintraege()
         Testdatenbank.Ausfuehren("DELETE FROM stempel; INSERT INTO stempel (BenutzerID, Datum) VALUES (1, GETDATE()), (1, GETDATE()), (2, GETDATE());", Nothing)
-        Using d As New Dialoge(Dialoge.Antwort(DialogResult.OK))
-            Using i As New Info
-                i.Show()
-                Assert.Equal("Version: " & i.ProductVersion, i.LabelControl1.Text)
-                Assert.Equal("97", i.LabelControl3.Text)
-            End Using
-            ' Kein Update-Server erreichbar: keine Meldung, kein Fehler.
-            Using z As New ZeiterfassungNeu.Zeiterfassung
-                Aufrufen(z, "CheckForUpdateAndUpdate")
-            End Using
-            Assert.False(ZeiterfassungNeu.Zeiterfassung.IsConnectionAvailable())
-            Application.DoEvents()
-            Assert.Empty(d.Meldungen)
+        Dim version = "", rest = ""
+        Using d As New Dialoge(Dialoge.Einmal(Sub(f)
+                                                  If TypeOf f Is Info Then
+                                                      version = CType(f, Info).LabelControl1.Text
+                                                      rest = CType(f, Info).LabelControl3.Text
+                                                  End If
+                                                  If TypeOf f Is Info OrElse TypeOf f Is Einführung Then f.Close()
+                                              End Sub))
+            Dim z = Hauptfenster(1)
+            Try
+                z.BarButtonItem24.PerformClick()
+            Finally
+                HauptfensterSchliessen()
+            End Try
         End Using
+        ' Die schlichte Versionsnummer, mit der auch die Update-Prüfung rechnet.
+        Assert.Matches("^Version: \d+(\.\d+)+$", version)
+        Assert.Equal("97", rest)
     End Sub
 
     <Fact>

@@ -98,17 +98,19 @@ Public Class Dialoge
 
     Private ReadOnly uhr As New Timer With {.Interval = 150}
     Public ReadOnly Meldungen As New List(Of String)
+    Private fehler As Exception
 
     Public Sub New(behandeln As Action(Of Form))
         AddHandler uhr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If f.InvokeRequired OrElse Not f.Visible Then Continue For
+                                     ' Ein Fenster, das noch nicht bereit ist, hält die anderen nicht auf.
+                                     If f.InvokeRequired OrElse Not f.Visible OrElse Not f.IsHandleCreated Then Continue For
                                      Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                      If text IsNot Nothing Then Meldungen.Add(CStr(text.GetValue(f)))
-                                     ' Ein Fenster, das noch nicht bereit ist, hält die anderen nicht auf.
                                      Try
                                          behandeln(f)
                                      Catch ex As Exception
+                                         If fehler Is Nothing Then fehler = ex
                                      End Try
                                  Next
                              End Sub
@@ -126,13 +128,39 @@ Public Class Dialoge
                End Sub
     End Function
 
+    ''' <summary>Beantwortet Meldungen mit Ja und jedes andere Fenster einmal mit der Eingabe (nach dem Timer-Tick,
+    ''' damit die Meldungen, die die Eingabe öffnet, wieder beantwortet werden).</summary>
+    Public Shared Function Einmal(eingabe As Action(Of Form)) As Action(Of Form)
+        Dim erledigt As New HashSet(Of Form)
+        Return Antwort(DialogResult.Yes, Sub(f)
+                                                      If erledigt.Add(f) Then f.BeginInvoke(Sub() eingabe(f))
+                                                  End Sub)
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         uhr.Stop()
         uhr.Dispose()
+        ' Ein Fehler der Behandlung (auch eine Annahme) kommt hier an, wo xunit ihn sieht.
+        If fehler IsNot Nothing Then Throw New InvalidOperationException("Fehler bei der Behandlung eines Fensters", fehler)
     End Sub
 End Class
 
 Public Module Privat
+    ''' <summary>Öffnet die Standardinstanz des Hauptfensters wie nach der Anmeldung.</summary>
+    Public Function Hauptfenster(benutzer As Integer) As ZeiterfassungNeu.Zeiterfassung
+        Anmeldung.aktiveBenutzerID = benutzer
+        ' Eine frische Instanz: eine ältere (etwa aus Einstellungen) hielte die Verbindung einer früheren Testklasse.
+        ZeiterfassungNeu.My.MyProject.Forms.Zeiterfassung = Nothing
+        Dim frm = ZeiterfassungNeu.My.MyProject.Forms.Zeiterfassung
+        frm.Show()
+        Return frm
+    End Function
+
+    Public Sub HauptfensterSchliessen()
+        ZeiterfassungNeu.My.MyProject.Forms.Zeiterfassung.Hide()
+        ZeiterfassungNeu.My.MyProject.Forms.Zeiterfassung = Nothing
+    End Sub
+
     ''' <summary>Ruft eine nicht öffentliche Methode so auf, wie das Programm es selbst tut.</summary>
     Public Function Aufrufen(ziel As Object, methode As String, ParamArray argumente As Object()) As Object
         Dim typ As Type = If(TypeOf ziel Is Type, CType(ziel, Type), ziel.GetType())
