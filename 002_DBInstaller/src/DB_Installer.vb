@@ -24,6 +24,7 @@ Public Class DB_Installer
         inst.mysqlinstallation("/i """ & inst.uebergabestring & "SQL\SQLServer2012.msi"" /qn INSTANCENAME=SYRINEX2012 SECURITYMODE=SQL SAPWD=DB_PASSWORD_PLACEHOLDER",
                                "SQL Server ", "2", FunktionsFenster, ProgressBar1, "Microsoft SQL Server ", "Microsoft SQL Server ", True, True)
         progressbar(False)
+        Fehlschlag.Timer1.Stop()
         Label1.Text = "Die Installation ist beendet."
         cl_datei.WriteFile(Date.Now & ":   " & "Installation beendet")
     End Sub
