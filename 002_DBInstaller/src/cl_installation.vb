@@ -234,7 +234,6 @@ Public Class cl_installation
 
                 Dim benendet As Boolean = False
                 proz.WaitForExit()
-                If proz.ExitCode <> 0 Then Throw New Exception("Rückgabewert " & proz.ExitCode)
                 Application.DoEvents()
                 If label_ausgabe1 = True Then
                     bgw.ReportProgress(2, Dateiname)
