@@ -223,7 +223,9 @@ Partial Public Class Zeiterfassung
     End Function
 
     Private Sub SchedulerStorage1_FetchAppointments(sender As Object, e As FetchAppointmentsEventArgs) Handles SchedulerStorage1.FetchAppointments
+        log.Debug("Start SchedulerStorage1_FetchAppointments()")
         SchedulerStorage1_FetchAppointmentsExtracted(viewsUnlocked)
+        log.Debug("Ende SchedulerStorage1_FetchAppointments()")
     End Sub
 
     Private Sub SchedulerStorage1_FetchAppointmentsExtracted(viewsUnlocked As Boolean)

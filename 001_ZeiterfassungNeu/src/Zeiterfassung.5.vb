@@ -388,15 +388,19 @@ Partial Public Class Zeiterfassung
     End Sub
 
     Private Sub GridView1_RowStyle(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs) Handles GridView1.RowStyle
+        log.Debug("Start GridView1_RowStyle()")
         If e.RowHandle >= 0 Then
             e.Appearance.BackColor = Color.LightGoldenrodYellow
         End If
+        log.Debug("Ende GridView1_RowStyle()")
     End Sub
 
     Private Sub GridView2_RowStyle(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs) Handles GridView2.RowStyle
+        log.Debug("Start GridView2_RowStyle()")
         If e.RowHandle >= 0 Then
             e.Appearance.BackColor = Color.LightGreen
         End If
+        log.Debug("Ende GridView2_RowStyle()")
     End Sub
 
     Public Sub HoleAnzahlderAnfragen()
@@ -485,54 +489,72 @@ Partial Public Class Zeiterfassung
     End Sub
 
     Private Sub DateEdit_EditValueChanged(sender As Object, e As EventArgs) Handles DateEdit1.EditValueChanged, DateEdit2.EditValueChanged
+        log.Debug("Start DateEdit_EditValueChanged()")
         ZeitInfoSchreiben2(boolStichtag)
+        log.Debug("Ende DateEdit_EditValueChanged()")
     End Sub
 
 #Region "Menüpunkte"
     Private Sub BarButtonItem12_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem12.ItemClick
+        log.Debug("Start BarButtonItem12_ItemClick()")
         Using frm As New Status
             frm.ShowDialog()
         End Using
         refreshdata()
+        log.Debug("Ende BarButtonItem12_ItemClick()")
     End Sub
 
     Private Sub BarButtonItem19_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem19.ItemClick
+        log.Debug("Start BarButtonItem19_ItemClick()")
         Using frm As New Tasks
             frm.ShowDialog()
         End Using
+        log.Debug("Ende BarButtonItem19_ItemClick()")
     End Sub
 
     Private Sub BarButtonItem20_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem20.ItemClick
+        log.Debug("Start BarButtonItem20_ItemClick()")
         Using frm As New Meine_Macros
             frm.ShowDialog()
         End Using
+        log.Debug("Ende BarButtonItem20_ItemClick()")
     End Sub
 
     Private Sub BarButtonItem24_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem24.ItemClick
+        log.Debug("Start BarButtonItem24_ItemClick()")
         Using frm As New Info
             frm.ShowDialog()
         End Using
+        log.Debug("Ende BarButtonItem24_ItemClick()")
     End Sub
 
     Private Sub BarButtonItem25_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem25.ItemClick
+        log.Debug("Start BarButtonItem25_ItemClick()")
         Using frm As New Einführung
             frm.ShowDialog()
         End Using
+        log.Debug("Ende BarButtonItem25_ItemClick()")
     End Sub
 
     Private Sub BarButtonItem51_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem51.ItemClick
+        log.Debug("Start BarButtonItem51_ItemClick()")
         Using frm As New Überstundenausgleich
             frm.ShowDialog()
         End Using
+        log.Debug("Ende BarButtonItem51_ItemClick()")
     End Sub
 
     Private Sub BtnViewDiagrammAnsicht_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BtnViewDiagrammAnsicht.ItemClick
+        log.Debug("Start BtnViewDiagrammAnsicht_ItemClick()")
         lcgMainDashboardViewer.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
         AuswertungAnpassen(DatumDashboardVon.DateTime, DatumDashboardBis.DateTime, If(selectedItem, CStr(aktiverBenutzer)))
+        log.Debug("Ende BtnViewDiagrammAnsicht_ItemClick()")
     End Sub
 
     Private Sub DatumDashboard_EditValueChanged(sender As Object, e As EventArgs) Handles DatumDashboardVon.EditValueChanged, DatumDashboardBis.EditValueChanged
+        log.Debug("Start DatumDashboard_EditValueChanged()")
         If lcgMainDashboardViewer.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always Then AuswertungAnpassen(DatumDashboardVon.DateTime, DatumDashboardBis.DateTime, If(selectedItem, CStr(aktiverBenutzer)))
+        log.Debug("Ende DatumDashboard_EditValueChanged()")
     End Sub
 #End Region
 

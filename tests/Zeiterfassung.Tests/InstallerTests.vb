@@ -3,8 +3,6 @@
 ''' der Stellvertreter aus stubs/Hosts (PATH über stubs/Hosts/path.sh, so wie .ci/run die Tests startet).
 ''' </summary>
 Public Class InstallerTests
-    Implements IClassFixture(Of Testdatenbank)
-
     <Fact>
     Public Sub EineZeileJeSchrittGruenWennInstalliertRotWennMsiexecFehlt()
         Dim ordner = Path.Combine(Path.GetTempPath(), "zt_p1_" & Guid.NewGuid().ToString("N"))
