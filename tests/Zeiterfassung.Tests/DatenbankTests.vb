@@ -15,14 +15,15 @@ Public Class DatenbankTests
             Using d As New Dialoge(Sub(f)
                                        If f.GetType().Name = "MessageBoxForm" Then
                                            f.DialogResult = If(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)).StartsWith("Soll ein Microsoft-SQL Server"), DialogResult.No, DialogResult.Yes)
-                                       ElseIf TypeOf f Is Datenbank AndAlso Not erledigt Then
-                                           erledigt = True
+                                       ElseIf TypeOf f Is Datenbank Then
                                            Dim frm = CType(f, Datenbank)
+                                           ' Fragt SetDB ohne Verbindung ein zweites Mal, wird geschlossen, ohne das Programm zu beenden.
+                                           If erledigt Then Datenbank.boolweiter = True : frm.Close() : Return
+                                           erledigt = True
                                            frm.txt_Servername.Text = Testdatenbank.Server
                                            frm.BeginInvoke(Sub()
                                                                Aufrufen(frm.cb_DbName, "OnEnter", EventArgs.Empty)
                                                                frm.btn_Weiter.PerformClick()
-                                                               ' Ohne Verbindung bliebe das Formular offen: schließen, ohne das Programm zu beenden.
                                                                If frm.Visible Then Datenbank.boolweiter = True : frm.Close()
                                                            End Sub)
                                        End If

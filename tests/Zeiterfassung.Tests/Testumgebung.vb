@@ -99,8 +99,11 @@ Public Class Dialoge
     Private ReadOnly uhr As New Timer With {.Interval = 150}
     Public ReadOnly Meldungen As New List(Of String)
     Private fehler As Exception
+    ''' <summary>Fehler einer Eingabe, die nach dem Timer-Tick lief (Einmal).</summary>
+    Private Shared spaeter As Exception
 
     Public Sub New(behandeln As Action(Of Form))
+        spaeter = Nothing
         AddHandler uhr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                      ' Ein Fenster, das noch nicht bereit ist, hält die anderen nicht auf.
@@ -133,7 +136,15 @@ Public Class Dialoge
     Public Shared Function Einmal(eingabe As Action(Of Form)) As Action(Of Form)
         Dim erledigt As New HashSet(Of Form)
         Return Antwort(DialogResult.Yes, Sub(f)
-                                                      If erledigt.Add(f) Then f.BeginInvoke(Sub() eingabe(f))
+                                                      If erledigt.Add(f) Then f.BeginInvoke(Sub()
+                                                                                                Try
+                                                                                                    eingabe(f)
+                                                                                                Catch ex As Exception
+                                                                                                    ' Das Fenster schließen, damit sein Dialog endet.
+                                                                                                    spaeter = If(spaeter, ex)
+                                                                                                    f.Close()
+                                                                                                End Try
+                                                                                            End Sub)
                                                   End Sub)
     End Function
 
@@ -141,6 +152,7 @@ Public Class Dialoge
         uhr.Stop()
         uhr.Dispose()
         ' Ein Fehler der Behandlung (auch eine Annahme) kommt hier an, wo xunit ihn sieht.
+        fehler = If(fehler, spaeter)
         If fehler IsNot Nothing Then Throw New InvalidOperationException("Fehler bei der Behandlung eines Fensters", fehler)
     End Sub
 End Class
