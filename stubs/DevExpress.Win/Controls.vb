@@ -169,7 +169,7 @@ Namespace DevExpress.XtraEditors
         Public Property StyleController As Object
         Public Property ItemAutoHeight As Boolean
         Public Shadows Property SelectionMode As SelectionMode
-        Public Shadows ReadOnly Property Items As New NotifyCollection(Of CheckedListBoxItem)
+        Public Shadows ReadOnly Property Items As New CheckedListBoxItemCollection
         Public Sub New()
             CheckOnClick = True
             AddHandler Items.Changed, Sub()
@@ -179,6 +179,12 @@ Namespace DevExpress.XtraEditors
                                               it.Owner = Me
                                           Next
                                       End Sub
+        End Sub
+        ''' Multi-column lists make their columns as wide as the widest item, as DevExpress does with ColumnWidth 0
+        ''' (set before the handle exists: Mono keeps a scroll bar it once showed).
+        Protected Overrides Sub CreateHandle()
+            If MultiColumn AndAlso Items.Count > 0 Then ColumnWidth = Items.Max(Function(i) TextRenderer.MeasureText(i.ToString(), Font).Width) + 20
+            MyBase.CreateHandle()
         End Sub
         Protected Overrides Sub OnItemCheck(e As ItemCheckEventArgs)
             Items(e.Index).Zustand = e.NewValue

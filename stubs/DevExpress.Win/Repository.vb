@@ -181,6 +181,14 @@ Namespace DevExpress.XtraEditors.Controls
         End Function
     End Class
 
+    ''' Items of a CheckedListBoxControl; plain values are wrapped in CheckedListBoxItems.
+    Public Class CheckedListBoxItemCollection
+        Inherits NotifyCollection(Of CheckedListBoxItem)
+        Public Shadows Sub AddRange(items As Object())
+            MyBase.AddRange(items.Select(Function(i) If(TryCast(i, CheckedListBoxItem), New CheckedListBoxItem(i))))
+        End Sub
+    End Class
+
     Public Class LookUpColumnInfo
         Public Property FieldName As String
         Public Property Caption As String
