@@ -405,13 +405,30 @@ Namespace DevExpress.XtraEditors
                 Return Inner
             End Get
         End Property
+        ''' A picker left empty (blank format) shows its fields again when it is clicked or typed into, so it takes a new value.
+        Private Class Picker0
+            Inherits DateTimePicker
+            Public Fields As Func(Of String)
+            Private Sub ShowFields()
+                CustomFormat = Fields() : Refresh()
+            End Sub
+            Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+                If CustomFormat = " " Then ShowFields()
+                MyBase.OnMouseDown(e)
+            End Sub
+            Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+                If CustomFormat = " " AndAlso e.KeyCode <> Keys.Delete AndAlso e.KeyCode <> Keys.Tab Then ShowFields()
+                MyBase.OnKeyDown(e)
+            End Sub
+        End Class
         Protected Overrides Function CreateInner() As Control
-            Dim p As New DateTimePicker With {.Format = DateTimePickerFormat.Custom}
+            Dim p As New Picker0 With {.Format = DateTimePickerFormat.Custom, .Fields = AddressOf DisplayFormat}
+            AddHandler p.Leave, Sub() If DisplayOf(EditValue) = "" Then Sync(Sub() ValueToInner(EditValue))
             AddHandler p.ValueChanged, Sub() FromInner(PickerToValue())
             AddHandler p.CloseUp, Sub() FromInner(PickerToValue())
             AddHandler p.DropDown, Sub() Sync(Sub() ApplyRange(ToDate(EditValue)))
             AddHandler p.KeyDown, Sub(s, e)
-                                      If e.KeyCode = Keys.Delete AndAlso Not TryCast(repo, RepositoryItemTextEdit).ReadOnly Then EditValue = Nothing
+                                      If e.KeyCode = Keys.Delete AndAlso Not TryCast(repo, RepositoryItemTextEdit).ReadOnly Then EditValue = Nothing : Sync(Sub() ValueToInner(Nothing))
                                   End Sub
             Return p
         End Function
@@ -456,6 +473,7 @@ Namespace DevExpress.XtraEditors
             Else
                 Picker.CustomFormat = " "
             End If
+            Picker.Invalidate()
         End Sub
         Protected Overridable Function ToDate(v As Object) As DateTime?
             If TypeOf v Is DateTime Then Return CDate(v)
@@ -464,7 +482,7 @@ Namespace DevExpress.XtraEditors
         End Function
         Public Overrides Property Text As String
             Get
-                Return If(Inner Is Nothing OrElse Picker.CustomFormat = " ", "", Picker.Text)
+                Return If(Inner Is Nothing OrElse Picker.CustomFormat = " " OrElse DisplayOf(EditValue) = "", "", Picker.Text)
             End Get
             Set(value As String)
                 If Inner Is Nothing Then Return
