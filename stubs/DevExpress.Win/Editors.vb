@@ -356,10 +356,12 @@ Namespace DevExpress.XtraEditors
             If l Is Nothing OrElse i < 0 OrElse i >= l.Count Then Return Nothing
             Return RepositoryItemLookUpEdit.GetMember(l(i), Properties.ValueMember)
         End Function
+        Private shownValueMember As String
         Protected Overrides Sub ApplyProperties()
             MyBase.ApplyProperties()
             Dim r = TryCast(repo, RepositoryItemLookUpEdit)
-            If r Is Nothing OrElse Combo.DataSource Is r.DataSource AndAlso Combo.DisplayMember = r.DisplayMember Then Return
+            If r Is Nothing OrElse Combo.DataSource Is r.DataSource AndAlso Combo.DisplayMember = r.DisplayMember AndAlso shownValueMember = r.ValueMember Then Return
+            shownValueMember = r.ValueMember
             Dim dm = r.DisplayMember
             If dm = "" AndAlso r.Columns.Count > 0 Then dm = r.Columns(0).FieldName
             Combo.DataSource = Nothing
