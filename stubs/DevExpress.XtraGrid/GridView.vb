@@ -563,7 +563,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Next
             If TypeOf c.ColumnEdit Is RepositoryItemColorEdit Then
                 Dim v = cs.CellValue
-                e.CellStyle.BackColor = If(TypeOf v Is Color, CType(v, Color), If(TypeOf v Is Integer, Color.FromArgb(CInt(v)), e.CellStyle.BackColor))
+                e.CellStyle.BackColor = If(TypeOf v Is Color, CType(v, Color), If(IsNumeric(v), Color.FromArgb(CInt(v)), e.CellStyle.BackColor))
                 e.Value = ""
             End If
             If Not OptionsSelection.EnableAppearanceFocusedRow OrElse TypeOf c.ColumnEdit Is RepositoryItemColorEdit Then
@@ -603,7 +603,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If be.Buttons.Count > 0 Then be.RaiseButtonClick(be, New DevExpress.XtraEditors.Controls.ButtonPressedEventArgs(be.Buttons(0)))
             ElseIf TypeOf c.ColumnEdit Is RepositoryItemColorEdit AndAlso ColumnEditable(c) Then
                 Dim ce = CType(c.ColumnEdit, RepositoryItemColorEdit), v = GetRowCellValue(h, c)
-                Using d As New ColorDialog With {.Color = If(TypeOf v Is Color, CType(v, Color), If(TypeOf v Is Integer, Color.FromArgb(CInt(v)), Color.White))}
+                Using d As New ColorDialog With {.Color = If(TypeOf v Is Color, CType(v, Color), If(IsNumeric(v), Color.FromArgb(CInt(v)), Color.White))}
                     If d.ShowDialog(GridControl.FindForm()) = DialogResult.OK Then SetRowCellValue(h, c, If(ce.StoreColorAsInteger, CObj(d.Color.ToArgb()), d.Color))
                 End Using
             End If
