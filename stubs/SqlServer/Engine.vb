@@ -213,6 +213,7 @@ CREATE OR REPLACE FUNCTION mssql_standin_2() RETURNS int LANGUAGE sql AS 'SELECT
             ElseIf kw = "BEGIN" OrElse kw = "COMMIT" OrElse kw = "ROLLBACK" OrElse kw = "GO" OrElse kw = "PRINT" Then
                 w.Done(more, 0, 0, doneTok)
             Else
+                If kw = "SELECT" Then st = InKeyOrder(st)
                 Dim pgSql = Translate(st)
                 Dim curCmd = If(kw = "SELECT", &HC1, If(kw = "INSERT", &HC3, If(kw = "DELETE", &HC4, If(kw = "UPDATE", &HC5, 0))))
                 restoreNames = Regex.IsMatch(pgSql(0), "(^select|,)\s+(distinct\s+)?(\w+\.)?\*", RegexOptions.IgnoreCase)
@@ -221,6 +222,43 @@ CREATE OR REPLACE FUNCTION mssql_standin_2() RETURNS int LANGUAGE sql AS 'SELECT
                 If kw = "CREATE" OrElse kw = "ALTER" OrElse kw = "DROP" Then cols.Clear()
             End If
         End Sub
+
+        ' SQL Server scans a single table in the order of its clustered key: a SELECT of one table without ORDER BY
+        ' (and without aggregates, DISTINCT, UNION, INTO) gets ORDER BY the columns of the index marked as clustered.
+        Private Function InKeyOrder(st As List(Of Tok)) As List(Of Tok)
+            Dim d = 0, from = -1
+            For i = 0 To st.Count - 1
+                If st(i).Kind = "("c Then d += 1
+                If st(i).Kind = ")"c Then d -= 1
+                If from < 0 AndAlso IsKw(st(i), "COUNT", "SUM", "MIN", "MAX", "AVG") AndAlso i + 1 < st.Count AndAlso st(i + 1).Kind = "("c Then Return st
+                If d > 0 Then Continue For
+                If IsKw(st(i), "ORDER", "GROUP", "HAVING", "UNION", "JOIN", "APPLY", "INTO", "DISTINCT") OrElse (from >= 0 AndAlso st(i).Kind = ","c) Then Return st
+                If from < 0 AndAlso IsKw(st(i), "FROM") Then from = i
+            Next
+            If from < 0 OrElse from + 1 >= st.Count OrElse st(from + 1).Kind <> "i"c Then Return st
+            Dim a = from + 2
+            If a < st.Count AndAlso IsKw(st(a), "AS") Then a += 1
+            Dim prefix = If(a < st.Count AndAlso st(a).Kind = "i"c AndAlso Not IsKw(st(a)), st(a), st(from + 1)).Text
+            Dim key = "order:" & st(from + 1).Text
+            If Not cols.ContainsKey(key) Then
+                Dim names As New List(Of Object)
+                Using cmd As New NpgsqlCommand("SELECT a.attname FROM pg_index i JOIN pg_attribute a ON a.attrelid = i.indrelid AND a.attnum = ANY (i.indkey) " &
+                        "WHERE i.indrelid = to_regclass(@t) AND i.indisclustered ORDER BY array_position(i.indkey::int2[], a.attnum)", pg)
+                    cmd.Parameters.AddWithValue("t", st(from + 1).Text)
+                    Using r = cmd.ExecuteReader()
+                        While r.Read() : names.Add(r.GetString(0)) : End While
+                    End Using
+                End Using
+                cols(key) = names.ToArray()
+            End If
+            If cols(key).Length = 0 Then Return st
+            Dim o = st.Concat({New Tok With {.Kind = "i"c, .Text = "order"}, New Tok With {.Kind = "i"c, .Text = "by"}}).ToList()
+            For Each c In cols(key)
+                If o.Count > st.Count + 2 Then o.Add(New Tok With {.Kind = ","c, .Text = ","})
+                o.Add(New Tok With {.Kind = "r"c, .Text = $"{prefix}.""{c}"""})
+            Next
+            Return o
+        End Function
 
         Private Sub RunQuiet(sqlText As String)
             Using cmd As New NpgsqlCommand(sqlText, pg) : cmd.ExecuteNonQuery() : End Using

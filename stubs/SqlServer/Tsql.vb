@@ -155,6 +155,8 @@ Namespace SqlServerStandIn
                 Dim defs = SplitTop(t.GetRange(g + 1, Match(t, g) - g - 1), ","c)
                 Dim r As New List(Of String) From {$"CREATE TABLE {tbl} ({String.Join(", ", defs.Select(Function(d) ColumnDef(d)))})"}
                 r.AddRange(Comments(tbl, defs))
+                ' the clustered key is kept as PostgreSQL's cluster mark of the constraint's index (read for the order of SELECTs)
+                r.AddRange(defs.Where(Function(d) IsKw(d(0), "CONSTRAINT") AndAlso d.Any(Function(x) IsKw(x, "CLUSTERED"))).Select(Function(d) $"ALTER TABLE {tbl} CLUSTER ON {d(1).Text}"))
                 Return r
             End If
             If t.Count > 3 AndAlso IsKw(t(0), "ALTER") AndAlso IsKw(t(1), "TABLE") AndAlso IsKw(t(3), "ADD") Then
