@@ -36,6 +36,7 @@ Public Class AdministrationTests
                                           End If
                                       End Sub)), frm As New Einstellungen()
             frm.Show()
+            Assert.Equal("Nicht zugeordnet", frm.LookUpEdit1.Text)
             Aufrufen(frm, "SimpleButton4_Click", frm, EventArgs.Empty)
             Dim neu = Zahl("SELECT BenutzerID FROM Mitarbeiter WHERE Vorname = 'Erika';")
             Assert.Equal(1, Zahl("SELECT rechte FROM Mitarbeiter WHERE Vorname = 'Erika';"))
@@ -44,11 +45,13 @@ Public Class AdministrationTests
             frm.txtUrlaubGesamt.Text = "28"
             frm.txtEmail.Text = "erika@example.org"
             frm.ToggleSwitch2.IsOn = False
+            frm.CheckedListBoxControl1.Items(1).CheckState = CheckState.Checked
             frm.ValidateChildren()
             Aufrufen(frm, "btnSave_Click", frm, EventArgs.Empty)
             Assert.Equal("erika@example.org", Testdatenbank.Wert("SELECT email FROM Mitarbeiter WHERE Vorname = 'Erika';"))
             Assert.Equal(28, Zahl("SELECT urlaub FROM Mitarbeiter WHERE Vorname = 'Erika';"))
             Assert.Equal("0", AppconfigHelper.ReadConfigValue("EintraegeLöschen"))
+            Assert.Equal("True", AppconfigHelper.ReadConfigValue("Heilige Drei Könige"))
             Assert.Equal("28", frm.txtUrlaubRest.Text)
 
             Aufrufen(frm, "btnChangePW_Click", frm, EventArgs.Empty)
@@ -65,6 +68,7 @@ Public Class AdministrationTests
             Assert.Contains("Der Mitarbeiter wurde erfolgreich gelöscht.", d.Meldungen)
         End Using
         AppconfigHelper.WriteConfigValue("EintraegeLöschen", "1")
+        AppconfigHelper.WriteConfigValue("Heilige Drei Könige", "False")
         Testdatenbank.Ausfuehren("DELETE FROM Mitarbeiter WHERE Vorname = 'Danach';", Nothing)
     End Sub
 

@@ -45,6 +45,8 @@ Public Class HauptfensterTests
         Stempel(62, Heute.AddHours(9), Heute.AddHours(10))
         Stempel(62, Heute.AddDays(-1).AddHours(9), Heute.AddDays(-1).AddHours(11))
         Stempel(62, New Date(Heute.Year, 1, 2, 8, 0, 0), New Date(Heute.Year, 1, 2, 16, 0, 0), 1)
+        ' Ein geänderter Grund behält seinen Platz unter den Status (SELECT ohne ORDER BY in Schlüsselfolge).
+        Testdatenbank.Ausfuehren("UPDATE grund SET Bezeichnung = 'Urlaub' WHERE ID = 1;", Nothing)
         Dim einfuehrungen = 0
         Using d As New Dialoge(Dialoge.Antwort(DialogResult.OK, Sub(f)
                                                                     If TypeOf f Is Einführung Then einfuehrungen += 1 : f.Close()
@@ -55,6 +57,7 @@ Public Class HauptfensterTests
                 Assert.Equal("Bernd Muster", frm.NavBarControl1.Groups(gruppe).ItemLinks(0).Caption)
                 Assert.Equal("61", frm.NavBarControl1.SelectedLink.ItemName)
                 Assert.Equal({Heute.AddHours(8)}, Termine(frm).Select(Function(a) a.Start))
+                Assert.Equal("Urlaub", frm.SchedulerControl1.DataStorage.Appointments.Statuses.GetById(1).DisplayName)
                 Assert.Contains("Istzeit: 4:30 Std.", Zeitpanel(frm))
 
                 frm.NavBarControl1.SelectedLink = frm.NavBarControl1.Groups(gruppe).ItemLinks(0)
