@@ -27,6 +27,7 @@ Public Class AdministrationTests
                                           End If
                                       End Sub)), frm As New Einstellungen()
             frm.Show()
+            Assert.Equal("Nicht zugeordnet", frm.LookUpEdit1.Text)
             frm.SimpleButton4.PerformClick()
             Dim neu = Zahl("SELECT BenutzerID FROM Mitarbeiter WHERE Vorname = 'Erika';")
             Assert.Equal(1, Zahl("SELECT rechte FROM Mitarbeiter WHERE Vorname = 'Erika';"))
@@ -35,11 +36,13 @@ Public Class AdministrationTests
             frm.txtUrlaubGesamt.Text = "28"
             frm.txtEmail.Text = "erika@example.org"
             frm.ToggleSwitch2.IsOn = False
+            frm.CheckedListBoxControl1.Items(1).CheckState = CheckState.Checked
             frm.ValidateChildren()
             frm.btnSave.PerformClick()
             Assert.Equal("erika@example.org", Testdatenbank.Wert("SELECT email FROM Mitarbeiter WHERE Vorname = 'Erika';"))
             Assert.Equal(28, Zahl("SELECT urlaub FROM Mitarbeiter WHERE Vorname = 'Erika';"))
             Assert.Equal("0", AppconfigHelper.ReadConfigValue("EintraegeLöschen"))
+            Assert.Equal("True", AppconfigHelper.ReadConfigValue("Heilige Drei Könige"))
             Assert.Equal("28", frm.txtUrlaubRest.Text)
 
             frm.btnChangePW.PerformClick()
@@ -56,6 +59,7 @@ Public Class AdministrationTests
             Assert.Contains("Der Mitarbeiter wurde erfolgreich gelöscht.", d.Meldungen)
         End Using
         AppconfigHelper.WriteConfigValue("EintraegeLöschen", "1")
+        AppconfigHelper.WriteConfigValue("Heilige Drei Könige", "False")
         Testdatenbank.Ausfuehren("DELETE FROM Mitarbeiter WHERE Vorname = 'Danach';", Nothing)
     End Sub
 
