@@ -528,6 +528,7 @@ Partial Public Class Zeiterfassung
 
     Private Sub BtnViewDiagrammAnsicht_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BtnViewDiagrammAnsicht.ItemClick
         lcgMainDashboardViewer.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
+        lcgDatumGroup.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
         AuswertungAnpassen(DatumDashboardVon.DateTime, DatumDashboardBis.DateTime, If(selectedItem, CStr(aktiverBenutzer)))
     End Sub
 
