@@ -70,8 +70,9 @@ Public Class AuswertungenTests
         Anmeldung.aktiveBenutzerID = 341
         Using d As New Dialoge(Dialoge.Antwort(DialogResult.OK, Speichern(datei))), f As New ZeiterfassungNeu.Zeiterfassung()
             f.Show()
-            f.DatumDashboardVon.DateTime = Today.AddDays(-1)
             f.BtnViewDiagrammAnsicht.PerformClick()
+            Assert.True(f.DatumDashboardVon.Visible)
+            f.DatumDashboardVon.DateTime = Today.AddDays(-1)
             Dim tabelle = CType(f.DashboardViewer2.Controls.OfType(Of TabControl).First().TabPages(0).Controls.OfType(Of DataGridView).First().DataSource, DataTable)
             Assert.Equal({Today.AddHours(8)}, tabelle.Rows.Cast(Of DataRow).Select(Function(z) CDate(z("Datum"))))
             Assert.Equal("Fritz", tabelle.Rows(0)("mitarbeiter_Vorname"))
