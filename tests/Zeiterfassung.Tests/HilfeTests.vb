@@ -12,6 +12,8 @@ Public Class HilfeTests
                 Assert.Equal("Version: " & i.ProductVersion, i.LabelControl1.Text)
                 Assert.Equal("97", i.LabelControl3.Text)
             End Using
+            ' Application.ProductVersion der exe, die CheckForUpdateAndUpdate als Version liest.
+            Assert.Equal(GetType(Info).Assembly.GetName().Version, New Version(GetType(Info).Assembly.GetCustomAttribute(Of AssemblyInformationalVersionAttribute)().InformationalVersion))
             ' Kein Update-Server erreichbar: keine Meldung, kein Fehler.
             Using z As New ZeiterfassungNeu.Zeiterfassung
                 Aufrufen(z, "CheckForUpdateAndUpdate")
