@@ -24,7 +24,7 @@ Public Class NeuerTermin
         Dim dbart As String = AppconfigHelper.ReadConfigValue("DB_Art")
         Dim von As Date = dtstart.DateTime.Date
         Dim bis As Date = dtend.DateTime.Date
-        If bis < von OrElse teEnd.Time.TimeOfDay <= teStart.Time.TimeOfDay Then
+        If von = Date.MinValue OrElse bis < von OrElse teEnd.Time.TimeOfDay <= teStart.Time.TimeOfDay Then
             XtraMessageBox.Show("Das Ende muss nach dem Beginn liegen.", ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If

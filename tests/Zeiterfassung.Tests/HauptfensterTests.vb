@@ -114,10 +114,14 @@ Public Class HauptfensterTests
                                                                     If TypeOf f Is NeuerTermin AndAlso Not erledigt Then
                                                                         erledigt = True
                                                                         Dim n = DirectCast(f, NeuerTermin)
-                                                                        n.dtstart.DateTime = montag : n.dtend.DateTime = montag.AddDays(2)
+                                                                        n.dtstart.EditValue = Nothing : n.dtend.EditValue = Nothing
                                                                         n.teStart.Time = montag.AddHours(8) : n.teEnd.Time = montag.AddHours(16)
                                                                         n.LookUpEdit1.EditValue = 1
-                                                                        n.BeginInvoke(New Action(AddressOf n.SimpleButton1.PerformClick))
+                                                                        n.BeginInvoke(Sub()
+                                                                                          n.SimpleButton1.PerformClick() ' ohne Datum abgelehnt
+                                                                                          n.dtstart.DateTime = montag : n.dtend.DateTime = montag.AddDays(2)
+                                                                                          n.SimpleButton1.PerformClick()
+                                                                                      End Sub)
                                                                     End If
                                                                 End Sub))
             Dim frm = Oeffnen(64)
@@ -126,6 +130,7 @@ Public Class HauptfensterTests
             Finally
                 Schliessen()
             End Try
+            Assert.Contains("Das Ende muss nach dem Beginn liegen.", d.Meldungen)
             Assert.Contains("Die Anfrage wurde gespeichert und wartet auf Bestätigung.", d.Meldungen)
         End Using
         Dim dt = sql.SqlDt("SELECT Datum, sichtbar, Status, verkettung, dokument FROM stempel WHERE BenutzerID = 64 ORDER BY Datum;", Testdatenbank.Verbindung, "MSSQL")
