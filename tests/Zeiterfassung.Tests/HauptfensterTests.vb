@@ -80,6 +80,7 @@ Public Class HauptfensterTests
         Testdatenbank.Mitarbeiter(63, "Carla", "pw", 0, 0)
         Using d As New Dialoge(Dialoge.Antwort(DialogResult.OK, Sub(f) If TypeOf f Is Einführung Then f.Close()))
             Dim frm = Oeffnen(63)
+            Dim eintraege = frm.RibbonControl1.Items.Count
             Try
                 Dim aktion = Function(name As String) frm.BarSubItem9.ItemLinks.Cast(Of DevExpress.XtraBars.BarItemLink).Single(Function(l) l.Item.Caption = name).Item
                 Assert.Equal({"Ein-/Ausgestempelt", "Urlaub", "Feiertag", "Krank"}, frm.BarSubItem9.ItemLinks.Cast(Of DevExpress.XtraBars.BarItemLink).Select(Function(l) l.Item.Caption).Take(4))
@@ -98,6 +99,8 @@ Public Class HauptfensterTests
                 aktion("Krank").PerformClick()
                 Assert.Contains("An diesem Tag arbeitet der Mitarbeiter Carla Muster laut Zeitprofil nicht.", d.Meldungen)
                 Assert.Equal(3, Wert("SELECT COUNT(*) FROM stempel WHERE BenutzerID = 63;"))
+                frm.BarButtonItem9.PerformClick()
+                Assert.Equal(eintraege, frm.RibbonControl1.Items.Count)
             Finally
                 Schliessen()
             End Try
