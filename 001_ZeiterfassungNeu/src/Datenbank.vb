@@ -239,6 +239,8 @@ Public Class Datenbank
                 If dbwechsel Then
                     XtraMessageBox.Show("Nach einem Datenbankwechsel muss die Software neu gestartet werden. Die Software wird jetzt heruntergefahren.", ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Application.Exit()
+                    ' Under Mono this dialog's loop takes the quit message and Main's Application.Run goes on.
+                    End
                 Else
                     Close()
                 End If
