@@ -35,6 +35,8 @@ Public Class AddZeitprofil
             MasterConnection.Close()
         End Try
 
+        ' Mono keeps the old position past the end of a shorter table; .NET pulls it back.
+        bs1.Position = Math.Min(bs1.Position, ds.Tables("Zeitprofile").Rows.Count - 1)
         ' All editors and the list share bs1, so picking a list entry moves its position and the
         ' editors show and edit that same row.
         bs1.DataSource = ds.Tables("Zeitprofile")

@@ -106,6 +106,8 @@ Public Class Einstellungen
 
             myConn_CGQBB.Close()
 
+            ' Mono keeps the old position past the end of a shorter table; .NET pulls it back.
+            bs1.Position = Math.Min(bs1.Position, ds.Tables("Mitarbeiter").Rows.Count - 1)
             bs1.DataSource = ds.Tables("Mitarbeiter")
             bs2.DataSource = ds.Tables("Benutzergruppen")
         Catch ex As Exception

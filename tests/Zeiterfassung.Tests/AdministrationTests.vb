@@ -58,14 +58,12 @@ Public Class AdministrationTests
             Assert.Equal(128, frm.holeprofilBild(neu).Width)
             Assert.Equal(128, frm.PictureEdit1.Image.Width)
 
-            ' Nicht die letzte Zeile löschen: Monos CurrencyManager verträgt das Neuladen mit einer Position hinter dem Ende nicht.
-            Testdatenbank.Mitarbeiter(neu + 1, "Danach", "x")
             Aufrufen(frm, "SimpleButton3_Click", frm, EventArgs.Empty)
             Assert.Equal(0, Zahl("SELECT COUNT(*) FROM Mitarbeiter WHERE Vorname = 'Erika';"))
             Assert.Contains("Der Mitarbeiter wurde erfolgreich gelöscht.", d.Meldungen)
+            Assert.Equal(Zahl("SELECT COUNT(*) FROM Mitarbeiter WHERE BenutzerID > 0;"), frm.ListBoxControl1.ItemCount)
         End Using
         AppconfigHelper.WriteConfigValue("EintraegeLöschen", "1")
-        Testdatenbank.Ausfuehren("DELETE FROM Mitarbeiter WHERE Vorname = 'Danach';", Nothing)
     End Sub
 
     <Fact>
@@ -200,12 +198,15 @@ Public Class AdministrationTests
                                                   Aufrufen(a, "SimpleButton2_Click", a, EventArgs.Empty)
                                                   a.TextEdit1.Text = "Frühdienst" : a.ValidateChildren()
                                                   Aufrufen(a, "SimpleButton1_Click", a, EventArgs.Empty)
-                                                  f.Close()
+                                                  a.TextEdit1.Text = "Spätdienst" : Aufrufen(a, "SimpleButton2_Click", a, EventArgs.Empty)
+                                                  a.ListBoxControl1.SelectedIndex = 1 : Aufrufen(a, "SimpleButton3_Click", a, EventArgs.Empty)
+                                                  f.Dispose()
                                               End If
                                           End Sub)), frm As New profile()
                 frm.Show()
                 Aufrufen(frm, "SimpleButton1_Click", frm, EventArgs.Empty)
                 Assert.Equal("Frühdienst", Testdatenbank.Wert("SELECT Bezeichnung FROM Zeitprofile;"))
+                Assert.DoesNotContain("Operation fehlgeschlagen. Beim Löschen des Zeitprofils ist ein Fehler aufgetreten.", d.Meldungen)
                 Assert.Equal("06:00:00", frm.LabelControl1.Text)
                 frm.lstMitarbeiter.SelectedIndex = frm.lstMitarbeiter.ItemCount - 1
                 frm.DateNavigator1.SelectedRanges.Clear()
