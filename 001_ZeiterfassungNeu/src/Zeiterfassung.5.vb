@@ -547,6 +547,7 @@ Partial Public Class Zeiterfassung
     Private Sub BtnViewDiagrammAnsicht_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BtnViewDiagrammAnsicht.ItemClick
         log.Debug("Start BtnViewDiagrammAnsicht_ItemClick()")
         lcgMainDashboardViewer.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
+        lcgDatumGroup.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
         AuswertungAnpassen(DatumDashboardVon.DateTime, DatumDashboardBis.DateTime, If(selectedItem, CStr(aktiverBenutzer)))
         log.Debug("Ende BtnViewDiagrammAnsicht_ItemClick()")
     End Sub

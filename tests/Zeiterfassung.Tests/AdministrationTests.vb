@@ -52,15 +52,13 @@ Public Class AdministrationTests
             Assert.Equal(128, frm.holeprofilBild(neu).Width)
             Assert.Equal(128, frm.PictureEdit1.Image.Width)
 
-            ' Nicht die letzte Zeile löschen: Monos CurrencyManager verträgt das Neuladen mit einer Position hinter dem Ende nicht.
-            Testdatenbank.Mitarbeiter(neu + 1, "Danach", "x")
             frm.SimpleButton3.PerformClick()
             Assert.Equal(0, Zahl("SELECT COUNT(*) FROM Mitarbeiter WHERE Vorname = 'Erika';"))
             Assert.Contains("Der Mitarbeiter wurde erfolgreich gelöscht.", d.Meldungen)
+            Assert.Equal(Zahl("SELECT COUNT(*) FROM Mitarbeiter WHERE BenutzerID > 0;"), frm.ListBoxControl1.ItemCount)
         End Using
         AppconfigHelper.WriteConfigValue("EintraegeLöschen", "1")
         AppconfigHelper.WriteConfigValue("Heilige Drei Könige", "False")
-        Testdatenbank.Ausfuehren("DELETE FROM Mitarbeiter WHERE Vorname = 'Danach';", Nothing)
     End Sub
 
     <Fact>
@@ -205,12 +203,15 @@ Public Class AdministrationTests
                                                   a.SimpleButton2.PerformClick()
                                                   a.TextEdit1.Text = "Frühdienst" : a.ValidateChildren()
                                                   a.SimpleButton1.PerformClick()
+                                                  a.TextEdit1.Text = "Spätdienst" : a.SimpleButton2.PerformClick()
+                                                  a.ListBoxControl1.SelectedIndex = 1 : a.SimpleButton3.PerformClick()
                                                   f.Close()
                                               End If
                                           End Sub)), frm As New profile()
                 frm.Show()
                 frm.SimpleButton1.PerformClick()
                 Assert.Equal("Frühdienst", Testdatenbank.Wert("SELECT Bezeichnung FROM Zeitprofile;"))
+                Assert.DoesNotContain("Operation fehlgeschlagen. Beim Löschen des Zeitprofils ist ein Fehler aufgetreten.", d.Meldungen)
                 Assert.Equal("06:00:00", frm.LabelControl1.Text)
                 frm.lstMitarbeiter.SelectedIndex = frm.lstMitarbeiter.ItemCount - 1
                 frm.DateNavigator1.SelectedRanges.Clear()

@@ -70,6 +70,7 @@ Public Class HauptfensterTests
         Testdatenbank.Mitarbeiter(63, "Carla", "pw", 0, 0)
         Using d As New Dialoge(Dialoge.Antwort(DialogResult.OK, Sub(f) If TypeOf f Is Einführung Then f.Close()))
             Dim frm = Hauptfenster(63)
+            Dim eintraege = frm.RibbonControl1.Items.Count
             Try
                 Dim aktion = Function(name As String) frm.BarSubItem9.ItemLinks.Cast(Of DevExpress.XtraBars.BarItemLink).Single(Function(l) l.Item.Caption = name).Item
                 Assert.Equal({"Ein-/Ausgestempelt", "Urlaub", "Feiertag", "Krank"}, frm.BarSubItem9.ItemLinks.Cast(Of DevExpress.XtraBars.BarItemLink).Select(Function(l) l.Item.Caption).Take(4))
@@ -88,6 +89,8 @@ Public Class HauptfensterTests
                 aktion("Krank").PerformClick()
                 Assert.Contains("An diesem Tag arbeitet der Mitarbeiter Carla Muster laut Zeitprofil nicht.", d.Meldungen)
                 Assert.Equal(3, Wert("SELECT COUNT(*) FROM stempel WHERE BenutzerID = 63;"))
+                frm.BarButtonItem9.PerformClick()
+                Assert.Equal(eintraege, frm.RibbonControl1.Items.Count)
             Finally
                 HauptfensterSchliessen()
             End Try
@@ -104,10 +107,14 @@ Public Class HauptfensterTests
                                                                     If TypeOf f Is NeuerTermin AndAlso Not erledigt Then
                                                                         erledigt = True
                                                                         Dim n = DirectCast(f, NeuerTermin)
-                                                                        n.dtstart.DateTime = montag : n.dtend.DateTime = montag.AddDays(2)
+                                                                        n.dtstart.EditValue = Nothing : n.dtend.EditValue = Nothing
                                                                         n.teStart.Time = montag.AddHours(8) : n.teEnd.Time = montag.AddHours(16)
                                                                         n.LookUpEdit1.EditValue = 1
-                                                                        n.BeginInvoke(New Action(AddressOf n.SimpleButton1.PerformClick))
+                                                                        n.BeginInvoke(Sub()
+                                                                                          n.SimpleButton1.PerformClick() ' ohne Datum abgelehnt
+                                                                                          n.dtstart.DateTime = montag : n.dtend.DateTime = montag.AddDays(2)
+                                                                                          n.SimpleButton1.PerformClick()
+                                                                                      End Sub)
                                                                     End If
                                                                 End Sub))
             Dim frm = Hauptfenster(64)
@@ -120,6 +127,7 @@ Public Class HauptfensterTests
             Finally
                 HauptfensterSchliessen()
             End Try
+            Assert.Contains("Das Ende muss nach dem Beginn liegen.", d.Meldungen)
             Assert.Contains("Die Anfrage wurde gespeichert und wartet auf Bestätigung.", d.Meldungen)
         End Using
         Dim dt = sql.SqlDt("SELECT Datum, sichtbar, Status, verkettung, dokument FROM stempel WHERE BenutzerID = 64 ORDER BY Datum;", Testdatenbank.Verbindung, "MSSQL")

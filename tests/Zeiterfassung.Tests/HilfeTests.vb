@@ -21,8 +21,9 @@ Public Class HilfeTests
                 HauptfensterSchliessen()
             End Try
         End Using
-        ' Die schlichte Versionsnummer, mit der auch die Update-Prüfung rechnet.
         Assert.Matches("^Version: \d+(\.\d+)+$", version)
+        ' Application.ProductVersion der exe, die CheckForUpdateAndUpdate als Version liest.
+        Assert.Equal(GetType(Info).Assembly.GetName().Version, New Version(GetType(Info).Assembly.GetCustomAttribute(Of AssemblyInformationalVersionAttribute)().InformationalVersion))
         Assert.Equal("97", rest)
     End Sub
 
