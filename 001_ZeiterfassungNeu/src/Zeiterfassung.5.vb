@@ -258,7 +258,7 @@ Partial Public Class Zeiterfassung
                 btnConfigBenutzergruppen.Enabled = False
                 btnConfigMitarbeiter.Enabled = True
                 btnConfigStatus.Enabled = False
-                BarButtonItem12.Enabled = True
+                BarButtonItem12.Enabled = False
                 BarButtonItem25.Enabled = False
                 BarButtonItem50.Enabled = False
                 BarButtonItem30.Enabled = False

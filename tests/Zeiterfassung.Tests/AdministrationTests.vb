@@ -84,6 +84,9 @@ Public Class AdministrationTests
             Using z As New ZeiterfassungNeu.Zeiterfassung()
                 Aufrufen(z, "rechteAktualisieren", 1)
                 Assert.False(z.btnConfigBenutzergruppen.Enabled)
+                Assert.True(z.BarButtonItem12.Enabled)
+                Aufrufen(z, "rechteAktualisieren", 2)
+                Assert.False(z.BarButtonItem12.Enabled)
             End Using
         Finally
             Testdatenbank.Ausfuehren("DELETE FROM Mitarbeiter WHERE BenutzerID IN (50, 51, 52);", Nothing)
