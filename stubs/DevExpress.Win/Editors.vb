@@ -623,12 +623,15 @@ Namespace DevExpress.XtraEditors
             Box.BackColor = If(c.IsEmpty, SystemColors.Window, Color.FromArgb(255, c))
             Box.Text = If(c.IsEmpty, "", $"{c.R}, {c.G}, {c.B}")
         End Sub
+        ''' The colour a value stands for: a Color, or an ARGB integer (also as text); Color.Empty otherwise.
+        Public Shared Function ColorOf(v As Object) As Color
+            If TypeOf v Is Color Then Return CType(v, Color)
+            If v IsNot Nothing AndAlso Not IsDBNull(v) AndAlso IsNumeric(v) Then Return Color.FromArgb(CInt(v))
+            Return Color.Empty
+        End Function
         Public Property Color As Color
             Get
-                Dim v = EditValue
-                If TypeOf v Is Color Then Return CType(v, Color)
-                If v IsNot Nothing AndAlso Not IsDBNull(v) AndAlso IsNumeric(v) Then Return Color.FromArgb(CInt(v))
-                Return Color.Empty
+                Return ColorOf(EditValue)
             End Get
             Set(value As Color)
                 EditValue = If(Properties.StoreColorAsInteger, CObj(value.ToArgb()), value)

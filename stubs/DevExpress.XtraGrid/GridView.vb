@@ -562,8 +562,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If a.Font IsNot Nothing Then e.CellStyle.Font = a.Font
             Next
             If TypeOf c.ColumnEdit Is RepositoryItemColorEdit Then
-                Dim v = cs.CellValue
-                e.CellStyle.BackColor = If(TypeOf v Is Color, CType(v, Color), If(IsNumeric(v), Color.FromArgb(CInt(v)), e.CellStyle.BackColor))
+                Dim farbe = DevExpress.XtraEditors.ColorEdit.ColorOf(cs.CellValue)
+                If Not farbe.IsEmpty Then e.CellStyle.BackColor = farbe
                 e.Value = ""
             End If
             If Not OptionsSelection.EnableAppearanceFocusedRow OrElse TypeOf c.ColumnEdit Is RepositoryItemColorEdit Then
@@ -602,8 +602,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Fire(be, "Click")
                 If be.Buttons.Count > 0 Then be.RaiseButtonClick(be, New DevExpress.XtraEditors.Controls.ButtonPressedEventArgs(be.Buttons(0)))
             ElseIf TypeOf c.ColumnEdit Is RepositoryItemColorEdit AndAlso ColumnEditable(c) Then
-                Dim ce = CType(c.ColumnEdit, RepositoryItemColorEdit), v = GetRowCellValue(h, c)
-                Using d As New ColorDialog With {.Color = If(TypeOf v Is Color, CType(v, Color), If(IsNumeric(v), Color.FromArgb(CInt(v)), Color.White))}
+                Dim ce = CType(c.ColumnEdit, RepositoryItemColorEdit), farbe = DevExpress.XtraEditors.ColorEdit.ColorOf(GetRowCellValue(h, c))
+                Using d As New ColorDialog With {.Color = If(farbe.IsEmpty, Color.White, farbe)}
                     If d.ShowDialog(GridControl.FindForm()) = DialogResult.OK Then SetRowCellValue(h, c, If(ce.StoreColorAsInteger, CObj(d.Color.ToArgb()), d.Color))
                 End Using
             End If

@@ -177,13 +177,7 @@ Public Class AdministrationTests
                                                   l.SimpleButton1.PerformClick()
                                               End If
                                           End Sub))
-                Dim z = Hauptfenster(1)
-                Try
-                    z.BarButtonItem12.PerformClick()
-                    z.btnConfigStatus.PerformClick()
-                Finally
-                    HauptfensterSchliessen()
-                End Try
+                Klicken(1, Function(z) {z.BarButtonItem12, z.btnConfigStatus})
             End Using
             Assert.Equal(4, zeilen)
             Assert.Equal(1, Zahl("SELECT COUNT(*) FROM grund WHERE Bezeichnung = 'Dienstreise' AND Aktiv = 1 AND istarbeitszeit = 1 AND bestaetigung = 1 AND mobil = 1;"))

@@ -34,12 +34,7 @@ Public Class AuswertungenTests
                                                   werte.Add(f.LabelControl1.Text)
                                                   f.Close()
                                               End Sub))
-            Dim z = Hauptfenster(1)
-            Try
-                z.BarButtonItem51.PerformClick()
-            Finally
-                HauptfensterSchliessen()
-            End Try
+            Klicken(1, Function(z) {z.BarButtonItem51})
         End Using
         Assert.Equal({"10:00:00", "08:00:00", "+02:00:00", "2", "0", "False", "2"}, werte)
     End Sub

@@ -14,7 +14,7 @@ Public Class DatenbankTests
             ' Keinen SQL Server installieren, die Datenbank anlegen.
             Using d As New Dialoge(Sub(f)
                                        If f.GetType().Name = "MessageBoxForm" Then
-                                           f.DialogResult = If(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)).StartsWith("Soll ein Microsoft-SQL Server"), DialogResult.No, DialogResult.Yes)
+                                           f.DialogResult = If(d.Meldungen.Last().StartsWith("Soll ein Microsoft-SQL Server"), DialogResult.No, DialogResult.Yes)
                                        ElseIf TypeOf f Is Datenbank Then
                                            Dim frm = CType(f, Datenbank)
                                            ' Fragt SetDB ohne Verbindung ein zweites Mal, wird geschlossen, ohne das Programm zu beenden.

@@ -14,12 +14,7 @@ Public Class HilfeTests
                                                   End If
                                                   If TypeOf f Is Info OrElse TypeOf f Is Einführung Then f.Close()
                                               End Sub))
-            Dim z = Hauptfenster(1)
-            Try
-                z.BarButtonItem24.PerformClick()
-            Finally
-                HauptfensterSchliessen()
-            End Try
+            Klicken(1, Function(z) {z.BarButtonItem24})
         End Using
         Assert.Matches("^Version: \d+(\.\d+)+$", version)
         ' Application.ProductVersion der exe, die CheckForUpdateAndUpdate als Version liest.

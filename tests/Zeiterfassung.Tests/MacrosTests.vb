@@ -6,7 +6,6 @@ Public Class MacrosTests
     <Fact>
     Public Sub MacroAnlegenZeigenAendernLoeschen()
         Dim name = "SYRINEX-Zeiterfassung - Test " & Testdatenbank.Name
-        Dim liste = Function(m As Meine_Macros) m.ListBoxControl1.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToList()
         Dim gezeigt As New List(Of String), geaendert As New List(Of String), befehl = "", nachLoeschen As List(Of String) = Nothing
         Using d As New Dialoge(Dialoge.Einmal(Sub(f)
                                                   If TypeOf f Is Einführung Then f.Close()
@@ -37,17 +36,11 @@ Public Class MacrosTests
                                                       zeigen(geaendert)
                                                       befehl = New TaskScheduler.ScheduledTasks().OpenTask(name).Parameters
                                                       m.SimpleButton3.PerformClick()
-                                                      nachLoeschen = liste(m)
+                                                      nachLoeschen = m.ListBoxControl1.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToList()
                                                       m.Close()
                                                   End If
                                               End Sub))
-            Dim z = Hauptfenster(1)
-            Try
-                z.BarButtonItem19.PerformClick()
-                z.BarButtonItem20.PerformClick()
-            Finally
-                HauptfensterSchliessen()
-            End Try
+            Klicken(1, Function(z) {z.BarButtonItem19, z.BarButtonItem20})
         End Using
         Assert.Equal({"Test " & Testdatenbank.Name, "3", "07:30", "16:00", "True", "Montag,Freitag"}, gezeigt)
         Assert.Equal({"Test " & Testdatenbank.Name, "3", "07:30", "17:00", "True", "Montag"}, geaendert)

@@ -98,12 +98,11 @@ Public Class Dialoge
 
     Private ReadOnly uhr As New Timer With {.Interval = 150}
     Public ReadOnly Meldungen As New List(Of String)
-    Private fehler As Exception
-    ''' <summary>Fehler einer Eingabe, die nach dem Timer-Tick lief (Einmal).</summary>
-    Private Shared spaeter As Exception
+    ''' <summary>Der erste Fehler einer Behandlung, auch einer Eingabe nach dem Timer-Tick (Einmal).</summary>
+    Private Shared fehler As Exception
 
     Public Sub New(behandeln As Action(Of Form))
-        spaeter = Nothing
+        fehler = Nothing
         AddHandler uhr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                      ' Ein Fenster, das noch nicht bereit ist, hält die anderen nicht auf.
@@ -113,7 +112,7 @@ Public Class Dialoge
                                      Try
                                          behandeln(f)
                                      Catch ex As Exception
-                                         If fehler Is Nothing Then fehler = ex
+                                         fehler = If(fehler, ex)
                                      End Try
                                  Next
                              End Sub
@@ -141,7 +140,7 @@ Public Class Dialoge
                                                                                                     eingabe(f)
                                                                                                 Catch ex As Exception
                                                                                                     ' Das Fenster schließen, damit sein Dialog endet.
-                                                                                                    spaeter = If(spaeter, ex)
+                                                                                                    fehler = If(fehler, ex)
                                                                                                     f.Close()
                                                                                                 End Try
                                                                                             End Sub)
@@ -152,7 +151,6 @@ Public Class Dialoge
         uhr.Stop()
         uhr.Dispose()
         ' Ein Fehler der Behandlung (auch eine Annahme) kommt hier an, wo xunit ihn sieht.
-        fehler = If(fehler, spaeter)
         If fehler IsNot Nothing Then Throw New InvalidOperationException("Fehler bei der Behandlung eines Fensters", fehler)
     End Sub
 End Class
@@ -167,6 +165,17 @@ Public Module Privat
         frm.Show()
         Return frm
     End Function
+
+    ''' <summary>Klickt im Hauptfenster des Benutzers die Menüpunkte nacheinander und schließt es wieder.</summary>
+    Public Sub Klicken(benutzer As Integer, punkte As Func(Of ZeiterfassungNeu.Zeiterfassung, DevExpress.XtraBars.BarItem()))
+        Try
+            For Each punkt In punkte(Hauptfenster(benutzer))
+                punkt.PerformClick()
+            Next
+        Finally
+            HauptfensterSchliessen()
+        End Try
+    End Sub
 
     Public Sub HauptfensterSchliessen()
         ZeiterfassungNeu.My.MyProject.Forms.Zeiterfassung.Hide()
