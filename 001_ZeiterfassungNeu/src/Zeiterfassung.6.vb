@@ -462,7 +462,9 @@ Partial Public Class Zeiterfassung
         ' "Actions" > "Action" holds one item per active reason, its Id being the reason's ID; 0 is
         ' the plain clock in/out.
         Dim dtGruende As DataTable = sql.SqlDt("SELECT ID, Bezeichnung FROM grund WHERE Aktiv = 1 ORDER BY ID;", constring, dbart)
-        BarSubItem9.ItemLinks.Cast(Of BarItemLink).ToList().ForEach(Sub(l) RibbonControl1.Items.Remove(l.Item))
+        For Each l As BarItemLink In BarSubItem9.ItemLinks
+            RibbonControl1.Items.Remove(l.Item)
+        Next
         BarSubItem9.ItemLinks.Clear()
         Dim eintraege As New List(Of BarButtonItem) From {New BarButtonItem() With {.Caption = "Ein-/Ausgestempelt", .Id = 0}}
         For Each dr As DataRow In dtGruende.Rows
