@@ -407,24 +407,38 @@ Namespace DevExpress.XtraEditors
                 Return Inner
             End Get
         End Property
-        ''' A picker left empty (blank format) shows its fields again when it is clicked or typed into, so it takes a new value.
+        ''' A picker left empty (blank format) shows its fields again when it is clicked or typed into; what they show is then its value.
         Private Class Picker0
             Inherits DateTimePicker
             Public Fields As Func(Of String)
             Private Sub ShowFields()
                 CustomFormat = Fields() : Refresh()
+                OnValueChanged(EventArgs.Empty)
             End Sub
             Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
                 If CustomFormat = " " Then ShowFields()
                 MyBase.OnMouseDown(e)
             End Sub
             Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
-                If CustomFormat = " " AndAlso e.KeyCode <> Keys.Delete AndAlso e.KeyCode <> Keys.Tab Then ShowFields()
+                Dim k = e.KeyCode, digit = k >= Keys.D0 AndAlso k <= Keys.D9 OrElse k >= Keys.NumPad0 AndAlso k <= Keys.NumPad9
+                If CustomFormat = " " AndAlso (digit OrElse {Keys.Up, Keys.Down, Keys.Left, Keys.Right, Keys.F4}.Contains(k)) Then
+                    ShowFields()
+                    ' Mono selects no field after a format change; the first one takes the digits (Left/Right select one themselves).
+                    If k <> Keys.Left AndAlso k <> Keys.Right Then MyBase.OnKeyDown(New KeyEventArgs(Keys.Right))
+                End If
                 MyBase.OnKeyDown(e)
+            End Sub
+            ' Mono's picker stays in a field whose digits are complete (it ends the edit); like Windows' it moves on to the next one.
+            Private Shared ReadOnly EditingPart As Reflection.FieldInfo = GetType(DateTimePicker).GetField("editing_part_index", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+                MyBase.OnKeyPress(e)
+                If Char.IsDigit(e.KeyChar) AndAlso EditingPart IsNot Nothing AndAlso CInt(EditingPart.GetValue(Me)) = -1 Then MyBase.OnKeyDown(New KeyEventArgs(Keys.Right))
             End Sub
         End Class
         Protected Overrides Function CreateInner() As Control
             Dim p As New Picker0 With {.Format = DateTimePickerFormat.Custom, .Fields = AddressOf DisplayFormat}
+            ' Mono's month calendar draws no day whose text line is taller than its font's Height, as with 8.25 pt here; 8 pt fits.
+            p.CalendarFont = New Font(p.Font.FontFamily, 8)
             AddHandler p.Leave, Sub() If DisplayOf(EditValue) = "" Then Sync(Sub() ValueToInner(EditValue))
             AddHandler p.ValueChanged, Sub() FromInner(PickerToValue())
             AddHandler p.CloseUp, Sub() FromInner(PickerToValue())
