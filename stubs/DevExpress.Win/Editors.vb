@@ -439,12 +439,11 @@ Namespace DevExpress.XtraEditors
             Dim p As New Picker0 With {.Format = DateTimePickerFormat.Custom, .Fields = AddressOf DisplayFormat}
             ' Mono's month calendar draws no day whose text line is taller than its font's Height, as with 8.25 pt here; 8 pt fits.
             p.CalendarFont = New Font(p.Font.FontFamily, 8)
-            AddHandler p.Leave, Sub() If DisplayOf(EditValue) = "" Then Sync(Sub() ValueToInner(EditValue))
             AddHandler p.ValueChanged, Sub() FromInner(PickerToValue())
             AddHandler p.CloseUp, Sub() FromInner(PickerToValue())
             AddHandler p.DropDown, Sub() Sync(Sub() ApplyRange(ToDate(EditValue)))
             AddHandler p.KeyDown, Sub(s, e)
-                                      If e.KeyCode = Keys.Delete AndAlso Not TryCast(repo, RepositoryItemTextEdit).ReadOnly Then EditValue = Nothing : Sync(Sub() ValueToInner(Nothing))
+                                      If e.KeyCode = Keys.Delete AndAlso Not TryCast(repo, RepositoryItemTextEdit).ReadOnly Then EditValue = Nothing
                                   End Sub
             Return p
         End Function
@@ -498,7 +497,7 @@ Namespace DevExpress.XtraEditors
         End Function
         Public Overrides Property Text As String
             Get
-                Return If(Inner Is Nothing OrElse Picker.CustomFormat = " " OrElse DisplayOf(EditValue) = "", "", Picker.Text)
+                Return If(Inner Is Nothing OrElse Picker.CustomFormat = " ", "", Picker.Text)
             End Get
             Set(value As String)
                 If Inner Is Nothing Then Return
