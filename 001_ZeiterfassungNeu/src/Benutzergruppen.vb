@@ -14,8 +14,8 @@ Public Class Benutzergruppen
         ' Rows are read in gruppenid order, so list index i matches row i of dt and group id i+1.
         dt = sql.SqlDt("SELECT * FROM benutzergruppen WHERE gruppenid > 0 ORDER BY gruppenid ASC;", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
 
+        ListBoxControl1.Items.Clear()
         If dt.Rows.Count > 0 Then
-            ListBoxControl1.Items.Clear()
             For i As Integer = 0 To dt.Rows.Count - 1 Step 1
                 SimpleButton1.Enabled = True
                 SimpleButton3.Enabled = True
@@ -58,11 +58,13 @@ Public Class Benutzergruppen
 
     Private Sub SimpleButton3_Click(sender As Object, e As EventArgs) Handles SimpleButton3.Click
         ' The list position plus one is the group id, because the list is filled in id order.
+        If ListBoxControl1.SelectedIndex < 0 Then Exit Sub
         IdKrrektur(ListBoxControl1.SelectedIndex + 1)
         BenutzergruppenLaden()
     End Sub
 
     Private Sub SimpleButton1_Click(sender As Object, e As EventArgs) Handles SimpleButton1.Click
+        If ListBoxControl1.SelectedIndex < 0 Then Exit Sub
         sql.SqlSET("UPDATE Benutzergruppen SET Bezeichnung = '" & Replace(TextEdit1.Text, "'", "''") & "', farbe = '" & ColorPickEdit1.Color.A & "," & ColorPickEdit1.Color.R & "," & ColorPickEdit1.Color.G & "," & ColorPickEdit1.Color.B & "' WHERE gruppenid = " & ListBoxControl1.SelectedIndex + 1 & ";", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
         BenutzergruppenLaden()
     End Sub
