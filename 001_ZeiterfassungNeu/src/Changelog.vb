@@ -33,7 +33,7 @@ Partial Public Class Changelog
     End Sub
 
     Public Sub ScrollToBottom()
-        MemoChangelog.SelectionStart = MemoChangelog.SelectionLength
+        MemoChangelog.SelectionStart = MemoChangelog.Text.Length
         MemoChangelog.ScrollToCaret()
     End Sub
 
