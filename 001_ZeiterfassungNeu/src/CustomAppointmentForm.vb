@@ -53,18 +53,18 @@ Public Class CustomAppointmentForm
         Dim odt As DataTable = sql.SqlDt(
              $"SELECT TOP 1 s.geaendert,ISNULL(g.Bezeichnung,'Ein/ -Ausgestempelt') as 'Status', s.dokument,s.zeitprofil,s.benutzerID FROM stempel s LEFT OUTER JOIN grund g ON g.ID = s.Grund WHERE s.ID = {id};", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
 
-        If Not IsDBNull(odt.Rows(0)("BenutzerID")) Then
+        If odt.Rows.Count > 0 AndAlso Not IsDBNull(odt.Rows(0)("BenutzerID")) Then
             benutzer = odt.Rows(0)("BenutzerID")
         End If
 
-        If Not IsDBNull(odt.Rows(0)("dokument")) Then
+        If odt.Rows.Count > 0 AndAlso Not IsDBNull(odt.Rows(0)("dokument")) Then
             SimpleButton1.Visible = True
             docinfo = Split(odt.Rows(0)("dokument"), ";")
         Else
             SimpleButton1.Visible = False
         End If
 
-        If Not IsDBNull(odt.Rows(0)("geaendert")) Then
+        If odt.Rows.Count > 0 AndAlso Not IsDBNull(odt.Rows(0)("geaendert")) Then
             If odt.Rows(0)("geaendert") = 1 Then
                 LabelControl1.Visible = True
             End If
@@ -73,8 +73,8 @@ Public Class CustomAppointmentForm
         Dim appStatus As New DevExpress.XtraScheduler.AppointmentStatus()
         appStatus.DisplayName = "Ein/ -Ausgestempelt"
         appStatus.MenuCaption = "Ein/ -Ausgestempelt"
-        appStatus.Color = Drawing.Color.FromArgb(1, 141, 179, 226)
-        Zeiterfassung.SchedulerControl1.Storage.Appointments.Statuses.Add(CType(appStatus, IAppointmentStatus))
+        appStatus.Color = Drawing.Color.FromArgb(141, 179, 226)
+        AddStatusIfMissing(CType(appStatus, IAppointmentStatus))
 
         Dim dt As DataTable = sql.SqlDt(
             "SELECT Bezeichnung,Farbe FROM Grund WHERE Aktiv = 1;", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
@@ -88,7 +88,7 @@ Public Class CustomAppointmentForm
             AppointmentStatus.MenuCaption = dt.Rows(index)("Bezeichnung")
             AppointmentStatus.Color = Drawing.Color.FromArgb(dt.Rows(index)("Farbe"))
             ComboBoxEdit1.Properties.Items.Add(dt.Rows(index)("Bezeichnung"))
-            Zeiterfassung.SchedulerControl1.Storage.Appointments.Statuses.Add(CType(AppointmentStatus, IAppointmentStatus))
+            AddStatusIfMissing(CType(AppointmentStatus, IAppointmentStatus))
         Next
 
         Try
@@ -99,7 +99,7 @@ Public Class CustomAppointmentForm
 
         If Not odt Is Nothing AndAlso odt.Rows.Count > 0 AndAlso Not String.IsNullOrEmpty(odt.Rows(0)("status")) Then
             If odt.Rows(0)("Status").ToString() = "Urlaub" Then
-                SimpleButton1.Visible = True
+                SimpleButton1.Visible = docinfo IsNot Nothing
             Else
                 SimpleButton1.Visible = False
             End If
@@ -208,7 +208,7 @@ Public Class CustomAppointmentForm
         Dim dt As DataTable = sql.SqlDt(
            $"SELECT TOP 1 s.geaendert,g.Bezeichnung FROM stempel s LEFT OUTER JOIN grund g ON g.ID = s.Grund WHERE s.ID = {apt.Id};", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
 
-        If Not IsDBNull(dt.Rows(0)("geaendert")) Then
+        If dt.Rows.Count > 0 AndAlso Not IsDBNull(dt.Rows(0)("geaendert")) Then
             If dt.Rows(0)("geaendert") = 1 Then
                 LabelControl1.Visible = True
             End If
@@ -218,12 +218,21 @@ Public Class CustomAppointmentForm
             "SELECT Bezeichnung,Farbe FROM Grund WHERE Aktiv = 1;", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
 
         Dim customAppointmentStatus As New DevExpress.XtraScheduler.AppointmentStatus() With {.DisplayName = Nothing, .MenuCaption = "Leer", .Color = Drawing.Color.DarkGray}
-        Zeiterfassung.SchedulerControl1.Storage.Appointments.Statuses.Add(CType(customAppointmentStatus, IAppointmentStatus))
+        AddStatusIfMissing(CType(customAppointmentStatus, IAppointmentStatus))
 
         For index = 0 To odt.Rows.Count - 1
             Dim AppointmentStatus As New DevExpress.XtraScheduler.AppointmentStatus() With {.DisplayName = odt.Rows(index)("Bezeichnung"), .MenuCaption = odt.Rows(index)("Bezeichnung"), .Color = Drawing.Color.FromArgb(odt.Rows(index)("Farbe"))}
-            Zeiterfassung.SchedulerControl1.Storage.Appointments.Statuses.Add(CType(AppointmentStatus, IAppointmentStatus))
+            AddStatusIfMissing(CType(AppointmentStatus, IAppointmentStatus))
         Next
+    End Sub
+
+    Private Sub AddStatusIfMissing(newStatus As IAppointmentStatus)
+        For Each existing As IAppointmentStatus In Zeiterfassung.SchedulerControl1.Storage.Appointments.Statuses
+            If existing.DisplayName = newStatus.DisplayName AndAlso existing.MenuCaption = newStatus.MenuCaption Then
+                Return
+            End If
+        Next
+        Zeiterfassung.SchedulerControl1.Storage.Appointments.Statuses.Add(newStatus)
     End Sub
 
     Private Sub SimpleButton1_Click(sender As Object, e As EventArgs) Handles SimpleButton1.Click
