@@ -194,7 +194,7 @@ Partial Class Datenbank
         '
         Me.txtEmail.Location = New System.Drawing.Point(129, 344)
         Me.txtEmail.Name = "txtEmail"
-        Me.txtEmail.Properties.Mask.EditMask = "[A-Za-z0-9._%-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,4}"
+        Me.txtEmail.Properties.Mask.EditMask = "[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,}"
         Me.txtEmail.Properties.Mask.IgnoreMaskBlank = False
         Me.txtEmail.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.RegEx
         Me.txtEmail.Properties.Mask.ShowPlaceHolders = False
