@@ -338,7 +338,10 @@ Public Class Datenbank
 
             Dim scriptFileInfo As New System.IO.FileInfo(scriptFile)
 
-            Dim sqlScript As String = scriptFileInfo.OpenText.ReadToEnd()
+            Dim sqlScript As String
+            Using scriptReader As System.IO.StreamReader = scriptFileInfo.OpenText()
+                sqlScript = scriptReader.ReadToEnd()
+            End Using
 
 
             Dim connString As System.Data.SqlClient.SqlConnection
@@ -360,6 +363,8 @@ Public Class Datenbank
 
             Catch ex As Exception
                 log.Error(ex.Message, ex)
+                myCommand.Dispose()
+                connString.Dispose()
                 Return False
             End Try
 
