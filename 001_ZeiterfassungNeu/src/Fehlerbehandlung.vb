@@ -32,6 +32,7 @@ Public Class Fehlerbehandlung
             For Each element As String In Args
                 If element = "delete" Then
                     Process.Start(System.IO.Path.Combine(Application.StartupPath, "SYRINEX-Zeiterfassung_Drop.sql"))
+                    shouldReturn = True
                     Return
                 ElseIf element.Contains("-SQL:ausstempeln") Then
                     benutzerID = Regex.Match(element, "#.*?#").Value.Replace("#", "")
@@ -43,7 +44,11 @@ Public Class Fehlerbehandlung
                     command = command & element & " "
                 End If
             Next
-            command = Trim(command).Substring(0, Trim(command).IndexOf(";") + 1) 'Letzten Text entfernen falls Backup aufschluss dem update stempel
+            If Trim(command).IndexOf(";") >= 0 Then
+                command = Trim(command).Substring(0, Trim(command).IndexOf(";") + 1) 'Letzten Text entfernen falls Backup aufschluss dem update stempel
+            Else
+                command = Trim(command)
+            End If
             command = command.Replace("-SQL:", "")
 
             sql.SqlSET(command, AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
