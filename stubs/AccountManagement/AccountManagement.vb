@@ -8,7 +8,12 @@ Namespace System.DirectoryServices.AccountManagement
     End Enum
 
     Public Class PrincipalContext
+        Implements IDisposable
+
         Public Sub New(contextType As ContextType)
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
 
         ''' <summary>The fields of each account line of the account file.</summary>
@@ -37,6 +42,8 @@ Namespace System.DirectoryServices.AccountManagement
     End Class
 
     Public Class PrincipalSearcher
+        Implements IDisposable
+
         Private ReadOnly _filter As Principal
 
         Public Sub New(queryFilter As Principal)
@@ -44,8 +51,21 @@ Namespace System.DirectoryServices.AccountManagement
         End Sub
 
         ''' <summary>All user accounts of the filter's context.</summary>
-        Public Function FindAll() As IEnumerable(Of Principal)
-            Return _filter.Context.Konten().Select(Function(k) New UserPrincipal(_filter.Context) With {.SamAccountName = k(0), .DisplayName = If(k.Length > 2, k(2), k(0))}).ToList()
+        Public Function FindAll() As PrincipalSearchResult(Of Principal)
+            Dim ergebnis As New PrincipalSearchResult(Of Principal)
+            ergebnis.AddRange(_filter.Context.Konten().Select(Function(k) New UserPrincipal(_filter.Context) With {.SamAccountName = k(0), .DisplayName = If(k.Length > 2, k(2), k(0))}))
+            Return ergebnis
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
+
+    Public Class PrincipalSearchResult(Of T)
+        Inherits List(Of T)
+        Implements IDisposable
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 End Namespace

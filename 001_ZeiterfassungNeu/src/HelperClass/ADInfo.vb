@@ -16,19 +16,27 @@ Public Class ADInfo
 			Success = (Searcher.FindOne IsNot Nothing)
 		Catch
 			Success = False
+		Finally
+			Searcher.Dispose()
+			Entry.Dispose()
 		End Try
 
 		Return Success
 	End Function
 
 	Public Shared Function HoleLDAPBenutzer() As List(Of String)
-		Dim groupPrincipal As Principal = New UserPrincipal(New PrincipalContext(ContextType.Domain))
-		Dim searcher As PrincipalSearcher = New PrincipalSearcher(groupPrincipal)
+		Using ctx As New PrincipalContext(ContextType.Domain)
+		Dim groupPrincipal As Principal = New UserPrincipal(ctx)
+		Using searcher As PrincipalSearcher = New PrincipalSearcher(groupPrincipal)
 		Dim uList As New List(Of String)
-		For Each principal As Principal In searcher.FindAll()
+		Using results As PrincipalSearchResult(Of Principal) = searcher.FindAll()
+		For Each principal As Principal In results
 			uList.Add(principal.SamAccountName)
 		Next
+		End Using
 		Return uList
+		End Using
+		End Using
 	End Function
 End Class
 End Namespace
