@@ -58,9 +58,9 @@ Public Class AppconfigHelper
 			If lohnbuchhaltung = True Then
 				Return ReadConfigValue("Lohn")
 			End If
-			Return "DB_Connectionstring"
+			Return ReadConfigValue("DB_Connectionstring")
 		Catch
-			Return "DB_Connectionstring"
+			Return ReadConfigValue("DB_Connectionstring")
 		End Try
 	End Function
 
