@@ -17,7 +17,9 @@ Public Class DBInfo
 					startInfo.WindowStyle = ProcessWindowStyle.Normal
 					startInfo.Verb = "runas"
 
-					Process.Start(startInfo)
+					Using installer = Process.Start(startInfo)
+						If installer IsNot Nothing Then installer.WaitForExit()
+					End Using
 				End If
 				db.ShowDialog()
 			End If
