@@ -85,6 +85,7 @@ Public Class Ressourcenverwaltung
 
             Dim _BrushBackground = New SolidBrush(Color.White)
             e.Graphics.FillRectangle(_BrushBackground, e.Bounds)
+            _BrushBackground.Dispose()
 
             Dim sf As StringFormat = New StringFormat()
             sf.LineAlignment = StringAlignment.Far
@@ -92,25 +93,34 @@ Public Class Ressourcenverwaltung
 
             _lstMitarbeiterCountbyDate.TryGetValue(e.Date, _verfuegbareMitarbeiter)
             _mitarbeiteranwesendProzent = Prozent(_verfuegbareMitarbeiter, _mitarbeitergesamt)
-            e.Graphics.DrawString(e.Date.Day.ToString(), New Drawing.Font(e.Style.Font.Name, e.Style.Font.Size, FontStyle.Bold), getBrushByValue(_mitarbeiteranwesendProzent), e.Bounds, sf)
+            Using fnt As New Drawing.Font(e.Style.Font.Name, e.Style.Font.Size, FontStyle.Bold)
+                e.Graphics.DrawString(e.Date.Day.ToString(), fnt, getBrushByValue(_mitarbeiteranwesendProzent), e.Bounds, sf)
+            End Using
+            sf.Dispose()
 
         Else
 
             Dim _BrushBackground = New SolidBrush(Color.White)
             e.Graphics.FillRectangle(_BrushBackground, e.Bounds)
+            _BrushBackground.Dispose()
 
             Dim sf As StringFormat = New StringFormat()
             sf.LineAlignment = StringAlignment.Far
             sf.Alignment = StringAlignment.Far
 
-            e.Graphics.DrawString(e.Date.Day.ToString(), New Drawing.Font(e.Style.Font.Name, e.Style.Font.Size, FontStyle.Regular), New SolidBrush(Color.DimGray), e.Bounds, sf)
+            Using fnt As New Drawing.Font(e.Style.Font.Name, e.Style.Font.Size, FontStyle.Regular), grayBrush As New SolidBrush(Color.DimGray)
+                e.Graphics.DrawString(e.Date.Day.ToString(), fnt, grayBrush, e.Bounds, sf)
+            End Using
+            sf.Dispose()
         End If
 
         ' A selected cell is overpainted in the highlight colour and redrawn in the default style,
         ' so its colour coding is hidden.
         If e.Selected Then
             'backcolor must be removed on select
-            e.Cache.FillRectangle(New SolidBrush(System.Drawing.SystemColors.Highlight), e.Bounds)
+            Using highlightBrush As New SolidBrush(System.Drawing.SystemColors.Highlight)
+                e.Cache.FillRectangle(highlightBrush, e.Bounds)
+            End Using
             e.Style.DrawString(e.Cache, e.Date.Day.ToString(), e.Bounds)
         End If
         ' Stops the navigator from drawing its default cell over this one.
@@ -188,8 +198,9 @@ Public Class Ressourcenverwaltung
     Private Sub SimpleButton1_Click(sender As Object, e As EventArgs) Handles SimpleButton1.Click
         Dim form As New Profile
         form.ShowDialog()
+        form.Dispose()
         ' Reloads the per-day counts, since assignments may have changed in the dialog.
         start()
-        DateNavigator1.Update()
+        DateNavigator1.Refresh()
     End Sub
 End Class
