@@ -15,7 +15,7 @@ Public Class SaveResizedImage
         Dim objBitmap As Bitmap = CreateThumbnail(objGraphic, objSize.Width, objSize.Height) 'Grafik verkleinern
 
         'Prüfen ob Objectformat GIF
-        If objImageFormat Is ImageFormat.Gif Then
+        If objImageFormat.Guid = ImageFormat.Gif.Guid Then
             objBitmap.Save(strPath, ImageFormat.Gif) 'als GIF Speichern
         Else
             objBitmap.Save(strPath, ImageFormat.Jpeg) 'wenn nicht als JPEG
@@ -70,12 +70,13 @@ Public Class SaveResizedImage
             ' has no alpha.
             grxNew.FillRectangle(Brushes.White, 0, 0, lnNewWidth, lnNewHeight)
             grxNew.DrawImage(bmpImage, 0, 0, lnNewWidth, lnNewHeight)
+            grxNew.Dispose()
 
             bmpImage.Dispose()
 
         Catch
-            ' Any failure returns Nothing instead of raising an exception.
-            Return Nothing
+            ' Any failure is passed on to the caller.
+            Throw
         End Try
 
         Return bmpNew
