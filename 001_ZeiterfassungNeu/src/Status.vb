@@ -23,6 +23,7 @@ Public Class Status
         Catch ex As Exception
             log.Error(ex.Message, ex)
             con.Close()
+            XtraMessageBox.Show(ex.Message, ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         bs.DataSource = ds.Tables("grund")
         GridControl1.DataSource = bs
@@ -50,6 +51,7 @@ Public Class Status
             Catch ex As Exception
                 log.Error(ex.Message, ex)
                 con.Close()
+                XtraMessageBox.Show(ex.Message, ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
     End Sub
@@ -57,6 +59,7 @@ Public Class Status
     Private Sub SimpleButton1_Click(sender As Object, e As EventArgs) Handles SimpleButton1.Click
         Dim frmGE As New GrundErstellen
         frmGE.ShowDialog()
+        frmGE.Dispose()
         ' Reloading shows rows the dialog added, but replaces the DataSet and drops unsaved grid
         ' edits.
         ladeStatis()
