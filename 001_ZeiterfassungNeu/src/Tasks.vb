@@ -67,6 +67,7 @@ Public Class Tasks
                 _task = t.CreateTask(Trim(String.Format("{0} - {1}", Me.ProductName, txtMacroName.Text)))
             Catch ex As ArgumentException
                 DevExpress.XtraEditors.XtraMessageBox.Show(String.Format("Das Macro kann nicht erstellt werden. Der Name '{0}' ist bereits vorhanden. Bitte wählen Sie einen anderen Namen für Ihr Macro aus.", txtMacroName.Text), Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                t.Dispose()
                 Exit Sub
             End Try
 
