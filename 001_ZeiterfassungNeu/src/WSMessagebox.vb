@@ -131,16 +131,16 @@ Public Class WSMessagebox
                     ' Danach weitere Anpassung. vornehmen Connection String eintragen.
                     SetWebconfig()
 
-                    ' QR-Code-Dokument anzeigen und drucken
-                    OpenQRCodeDocument()
-
                     ' Lege nur Dateien und Ordner mit Lese-/Schreibrecht an, die diese überhaupt brauchen
                     Try
                         ' Endpunkt ermitteln und speichern
                         Dim endPointUrl As String = $"http://{GetInternalIPAddress()}/WSZeit/Soapheaderservice.asmx"
-                        ' Overwrites any earlier file. OpenQRCodeDocument above has already read
-                        ' whatever the file held before this line.
+                        ' Overwrites any earlier file, so OpenQRCodeDocument below reads the new
+                        ' endpoint.
                         File.WriteAllText(Path.Combine(System.Windows.Forms.Application.StartupPath, "EndpointUrl.txt"), endPointUrl)
+
+                        ' QR-Code-Dokument anzeigen und drucken
+                        OpenQRCodeDocument()
 
                         ' Schreibrechte für Errors
                         volleZugriffsRechteVergeben(Path.Combine(_iisapppath, "Errors"))
@@ -153,6 +153,7 @@ Public Class WSMessagebox
                     End Try
                 Catch ex As Exception
                     log.Error(ex.Message, ex)
+                    XtraMessageBox.Show(ex.Message, ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End Try
             Else
