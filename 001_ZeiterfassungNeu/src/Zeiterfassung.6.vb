@@ -31,7 +31,7 @@ Partial Public Class Zeiterfassung
             ' Counts from the later of anfagsdatum and the employee's latest Stichtag. Only stamps
             ' with no reason, reason 0 or a reason flagged as working time count. Open stamps run
             ' until the server's current time.
-            dt = sql.SqlDt($"SELECT CONVERT(varchar(8), DATEADD(SECOND, DATEDIFF(SECOND, stempel.Datum, ISNULL(stempel.Datum_End, GETDATE())), 0), 114) AS Stempelzeit
+            dt = sql.SqlDt($"SELECT DATEDIFF(SECOND, stempel.Datum, ISNULL(stempel.Datum_End, GETDATE())) AS Stempelzeit
                                                             FROM dbo.stempel stempel
                                                             LEFT JOIN dbo.mitarbeiter mitarbeiter
                                                               ON (mitarbeiter.BenutzerID = stempel.BenutzerID)
@@ -52,7 +52,7 @@ Partial Public Class Zeiterfassung
                                                             AND mitarbeiter.BenutzerID = '{mitarbeiterID}'
                                                             ORDER BY stempel.Zeitprofil DESC;", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
         Else
-            dt = sql.SqlDt($"SELECT CONVERT(varchar(8), DATEADD(SECOND, DATEDIFF(SECOND, stempel.Datum, ISNULL(stempel.Datum_End, GETDATE())), 0), 114) AS Stempelzeit
+            dt = sql.SqlDt($"SELECT DATEDIFF(SECOND, stempel.Datum, ISNULL(stempel.Datum_End, GETDATE())) AS Stempelzeit
                                                             FROM dbo.stempel stempel
                                                             LEFT JOIN dbo.mitarbeiter mitarbeiter
                                                               ON (mitarbeiter.BenutzerID = stempel.BenutzerID)
@@ -70,10 +70,9 @@ Partial Public Class Zeiterfassung
         End If
 
         For i As Integer = 0 To dt.Rows.Count - 1
-            ' Each value is a duration as "hh:mi:ss" (style 114 cut to 8 characters), so CDate
-            ' gives a time on day one and its Ticks equal the duration. Example: "08:30:00" adds
-            ' 8.5 h = 306,000,000,000 ticks.
-            totalticks += CDate(dt.Rows(i)(0)).Ticks
+            ' Each value is a duration in seconds, so TimeSpan.FromSeconds gives its Ticks.
+            ' Example: 30600 adds 8.5 h = 306,000,000,000 ticks.
+            totalticks += TimeSpan.FromSeconds(CDbl(dt.Rows(i)(0))).Ticks
         Next
 
         log.Debug($"Rückgabewert:{totalticks}")
