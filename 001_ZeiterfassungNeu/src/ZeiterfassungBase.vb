@@ -26,7 +26,7 @@ Public Module ZeiterfassungBase
         If boolStichtag = True Then
             ' The range starts at whichever is later, anfagsdatum or the employee's newest cutoff
             ' date. It ends at the last millisecond of enddatum.
-            tab = sql.SqlDt(String.Format("SELECT CONVERT(varchar(8), DATEADD(SECOND, DATEDIFF(SECOND, stempel.Datum, ISNULL(stempel.Datum_End, GETDATE())), 0), 114) AS Stempelzeit
+            tab = sql.SqlDt(String.Format("SELECT DATEDIFF(SECOND, stempel.Datum, ISNULL(stempel.Datum_End, GETDATE())) AS Stempelzeit
                                                             FROM dbo.stempel stempel
                                                             LEFT JOIN dbo.mitarbeiter mitarbeiter
                                                               ON (mitarbeiter.BenutzerID = stempel.BenutzerID)
@@ -47,7 +47,7 @@ Public Module ZeiterfassungBase
                                                             AND mitarbeiter.BenutzerID = {2}
                                                             ORDER BY stempel.Zeitprofil DESC;", anfagsdatum, enddatum, employeeNumber), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
         Else
-            tab = sql.SqlDt(String.Format("SELECT CONVERT(varchar(8), DATEADD(SECOND, DATEDIFF(SECOND, stempel.Datum, ISNULL(stempel.Datum_End, GETDATE())), 0), 114) AS Stempelzeit
+            tab = sql.SqlDt(String.Format("SELECT DATEDIFF(SECOND, stempel.Datum, ISNULL(stempel.Datum_End, GETDATE())) AS Stempelzeit
                                                             FROM dbo.stempel stempel
                                                             LEFT JOIN dbo.mitarbeiter mitarbeiter
                                                               ON (mitarbeiter.BenutzerID = stempel.BenutzerID)
@@ -65,10 +65,9 @@ Public Module ZeiterfassungBase
         End If
         Dim total As Long = 0
             For i As Integer = 0 To tab.Rows.Count - 1
-                ' Each value is hh:mm:ss (style 114 cut to 8 characters). CDate gives it the
-                ' minimum date, so its Ticks equal the duration. For example "08:30:00" gives 8.5
-                ' h = 306,000,000,000 ticks.
-                total += CDate(tab.Rows(i)(0)).Ticks
+                ' Each value is the duration in whole seconds, converted to ticks. For example
+                ' 30600 seconds give 8.5 h = 306,000,000,000 ticks.
+                total += Convert.ToInt64(tab.Rows(i)(0)) * TimeSpan.TicksPerSecond
             Next
             Return total
     End Function
