@@ -155,6 +155,9 @@ Public Class Überstundenausgleich
             If Not boolStichtag Then
                 g_sqlQuery1 = sqlQuery1
                 g_sqlQuery2 = sqlQuery2
+                If Arbeitszeit Then
+                    g_sqlQuery2 = sqlQuery2.Replace("s.sichtbar = 1 AND", "s.sichtbar = 1 AND (g.istarbeitszeit = 1 OR s.Grund IS NULL or s.Grund = 0) AND")
+                End If
                 g_sqlQuery3 = sqlQuery3
             Else
                 ' Each search text must match the query character for character, including the
@@ -540,7 +543,13 @@ Public Class Überstundenausgleich
             ' GridView3 has three designer columns, so a fourth one can only be the Löschen column
             ' from a previous selection. It is removed before the column is possibly added again.
             If GridView3.Columns.Count = 4 Then
+                Dim oldEdit As RepositoryItemButtonEdit = TryCast(GridView3.Columns(3).ColumnEdit, RepositoryItemButtonEdit)
                 GridView3.Columns.RemoveAt(3)
+                If oldEdit IsNot Nothing Then
+                    RemoveHandler oldEdit.ButtonClick, AddressOf GegenbuchungLöschen
+                    GridControl2.RepositoryItems.Remove(oldEdit)
+                    oldEdit.Dispose()
+                End If
             End If
             Try
                 Dim look As LookUpEdit = CType(sender, LookUpEdit)
@@ -593,7 +602,7 @@ Public Class Überstundenausgleich
                         ' The label shows whole hours of overtime minus hours already booked back.
                         ' For example, 37800 s is 10.5 h, floored to 10, and with 3 booked the
                         ' label shows 7. Gegenbuchung dauer is stored in hours, not seconds.
-                        LabelControl1.Text = String.Format("-{0}", Math.Floor(datespanDiff.TotalHours) - CDbl(intSumGB.ToString().PadLeft(2, "0")))
+                        LabelControl1.Text = String.Format("-{0}", Math.Floor(datespanDiff.TotalHours) + CDbl(intSumGB.ToString().PadLeft(2, "0")))
                         SpinEdit1.Enabled = False
                         btnAusgleichen.Enabled = False
 
