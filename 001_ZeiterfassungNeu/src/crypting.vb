@@ -12,8 +12,8 @@ Public Class crypting
 		Hash_AES.Clear()
 		Dim DateiReader As New System.IO.StreamReader(sSoruce)
 		Dim sBase64 As String = DateiReader.ReadToEnd
-		Dim bytes As Byte() = Convert.FromBase64String(sBase64)
 		DateiReader.Close()
+		Dim bytes As Byte() = Convert.FromBase64String(sBase64)
 		Dim ms As New System.IO.MemoryStream(bytes)
 		Dim IV(16 - 1) As Byte
 		ms.Read(IV, 0, 16)
@@ -92,10 +92,10 @@ Public Class crypting
 		Dim lenghtWithAllZeros As Integer = Math.Max(vTC.Max(Function(s) s.Length), vTCw.Max(Function(s) s.Length))
 
 		For i = 0 To vTC.Count - 1
-			vTC(i) = Integer.Parse(vTC(i)).ToString.PadRight(lenghtWithAllZeros, "0")
+			vTC(i) = Integer.Parse(vTC(i)).ToString.PadLeft(lenghtWithAllZeros, "0")
 		Next
 		For i = 0 To vTCw.Count - 1
-			vTCw(i) = Integer.Parse(vTCw(i)).ToString.PadRight(lenghtWithAllZeros, "0")
+			vTCw(i) = Integer.Parse(vTCw(i)).ToString.PadLeft(lenghtWithAllZeros, "0")
 		Next
 
 		For counter = vTC.Count To vTCw.Count - 1
