@@ -139,7 +139,9 @@ Public Class profile
                     ' Every matching entry paints over the cell. If several rows share a date, the
                     ' last one stays visible. Handled suppresses the default cell drawing.
                     If e.[Date] = strcData(i).d8 Then
-                        e.Graphics.FillRectangle(New SolidBrush(strcData(i).d8color), e.Bounds)
+                        Using brush As New SolidBrush(strcData(i).d8color)
+                            e.Graphics.FillRectangle(brush, e.Bounds)
+                        End Using
                         e.Graphics.DrawString(e.[Date].Day.ToString(), e.Style.Font, Brushes.White, e.Bounds)
                         e.Handled = True
                     End If
@@ -209,7 +211,7 @@ Public Class profile
 
                                 'hier benenötige ich nun eine Insert möglichkeit für jedes element welches selected ist von datenav1
 
-                                sql.SqlSET(String.Format("INSERT INTO Zeitprofil_zuordnung (zeitprofilid,mitarbeiterid,datum) VALUES ({0},{1},'{2}');", profilid, mitarbeiterid, DateNavigator1.Selection(i)), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
+                                sql.SqlSET(String.Format("INSERT INTO Zeitprofil_zuordnung (zeitprofilid,mitarbeiterid,datum) VALUES ({0},{1},'{2}');", profilid, mitarbeiterid, DateNavigator1.Selection(i).ToString("yyyyMMdd", CultureInfo.InvariantCulture)), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
 
                             Next
                             DevExpress.XtraEditors.XtraMessageBox.Show("Operation erfolgreich. Die Zuweisungen der Zeitprofile war erfolgreich.", ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -227,7 +229,7 @@ Public Class profile
 
 
                                 'hier benenötige ich nun eine Insert möglichkeit für jedes element welches selected ist von datenav1
-                                sql.SqlSET(String.Format("INSERT INTO Zeitprofil_zuordnung (zeitprofilid,mitarbeiterid,datum) VALUES ({0},{1},'{2}');", profilid, mitarbeiterid, DateNavigator1.Selection(i)), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
+                                sql.SqlSET(String.Format("INSERT INTO Zeitprofil_zuordnung (zeitprofilid,mitarbeiterid,datum) VALUES ({0},{1},'{2}');", profilid, mitarbeiterid, DateNavigator1.Selection(i).ToString("yyyyMMdd", CultureInfo.InvariantCulture)), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
 
                             Next
                             DevExpress.XtraEditors.XtraMessageBox.Show("Operation erfolgreich. Die Zuweisungen der Zeitprofile war erfolgreich.", ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -349,9 +351,9 @@ Public Class profile
                 If DatesExistinSelection(DateNavigator1.Selection, mitarbeiterid) Then 'zunächst prüfn ob für den Zeitraum eine Zuweisung vorhanden ist.
 
                     Try
-                        ' Dates are joined as quoted culture-formatted strings, the same form the
+                        ' Dates are joined as quoted yyyyMMdd strings, the same form the
                         ' insert and the existence check use.
-                        sql.SqlSET(String.Format("DELETE FROM Zeitprofil_zuordnung WHERE mitarbeiterID ={0} AND Datum IN ('{1}');", mitarbeiterid, String.Join("','", dates)), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
+                        sql.SqlSET(String.Format("DELETE FROM Zeitprofil_zuordnung WHERE mitarbeiterID ={0} AND Datum IN ('{1}');", mitarbeiterid, String.Join("','", Array.ConvertAll(dates, Function(d) d.ToString("yyyyMMdd", CultureInfo.InvariantCulture)))), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
 
                     Catch ex As Exception
                         log.Error(ex.Message, ex)
@@ -445,7 +447,7 @@ Public Class profile
 
         Try
 
-            Dim exist = sql.SqlDt(String.Format("SELECT * FROM Zeitprofil_zuordnung WHERE mitarbeiterID = {0} AND Datum IN ('{1}');", mitrbeiterid, String.Join("','", d8List)), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
+            Dim exist = sql.SqlDt(String.Format("SELECT * FROM Zeitprofil_zuordnung WHERE mitarbeiterID = {0} AND Datum IN ('{1}');", mitrbeiterid, String.Join("','", d8List.ConvertAll(Function(d) d.ToString("yyyyMMdd", CultureInfo.InvariantCulture)))), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
 
             If exist.Rows.Count > 0 Then
                 Return True
