@@ -77,9 +77,12 @@ Public Class sql
 
             Dim dataAdapter = New SqlDataAdapter(command)
             Dim dataTable = New DataTable()
-            connection.Open()
-            dataAdapter.Fill(dataTable)
-            connection.Close()
+            Try
+                connection.Open()
+                dataAdapter.Fill(dataTable)
+            Finally
+                connection.Close()
+            End Try
             Return dataTable
         Catch ex As Exception
             log.Error(ex.Message, ex)
@@ -165,9 +168,12 @@ Public Class sql
             Dim cmd = New SqlCommand(SqlCommand1, SqlConnection1)
             cmd.Parameters.AddWithValue("@p", ImageToBinary(path))
             cmd.Parameters.AddWithValue("@id", id)
-            SqlConnection1.Open()
-            cmd.ExecuteNonQuery()
-            SqlConnection1.Close()
+            Try
+                SqlConnection1.Open()
+                cmd.ExecuteNonQuery()
+            Finally
+                SqlConnection1.Close()
+            End Try
         Catch ex As Exception
             log.Error(ex.Message, ex)
         End Try
@@ -185,9 +191,12 @@ Public Class sql
             Dim cmd = New SqlCommand(SqlCommand1, SqlConnection1)
             cmd.Parameters.AddWithValue("@p", ImageToBinary(path))
             cmd.Parameters.AddWithValue("@id", id)
-            SqlConnection1.Open()
-            cmd.ExecuteNonQuery()
-            SqlConnection1.Close()
+            Try
+                SqlConnection1.Open()
+                cmd.ExecuteNonQuery()
+            Finally
+                SqlConnection1.Close()
+            End Try
         Catch ex As Exception
             log.Error(ex.Message, ex)
         End Try
