@@ -31,7 +31,7 @@ Partial Public Class Login
 
         If Maincontainer.service.consumer Is Nothing Then Return False
 
-        Dim sqlstr As String = String.Format("SELECT winusername,passwort,benutzerID FROM mitarbeiter WHERE BenutzerID > 0 AND winusername = '{0}';", Replace(Maincontainer.service.consumer.userName, "'", "''"))
+        Dim sqlstr As String = String.Format("SELECT winusername,passwort,benutzerID FROM mitarbeiter WHERE BenutzerID > 0 AND winusername = '{0}';", Replace(UserName.Text, "'", "''"))
         Dim sqlconnstr As String = System.Configuration.ConfigurationManager.ConnectionStrings("dbconnection").ConnectionString
 
         Dim benutzerDt As DataTable = sql.SqlDt(sqlstr, sqlconnstr, "MSSQL")
@@ -46,7 +46,7 @@ Partial Public Class Login
             For al As Integer = 0 To userList.Count - 1
                 Dim entry() As String = userList.Item(al).ToArray
 
-                If (entry(0) = Maincontainer.service.consumer.userName) And (entry(1) = Maincontainer.service.consumer.password) Then
+                If (entry(1) IsNot Nothing) And (entry(0) = UserName.Text) And (entry(1) = Password.Text) Then
 
                     SOAPHeaderService.Benutzerid = CInt(benutzerDt.Rows(al).Item("benutzerID"))
                     SOAPHeaderService.Benutzerid = CInt(benutzerDt.Rows(al).Item("benutzerID"))
