@@ -12,7 +12,7 @@ Public Class SOAPHeaderService
     Public consumer As UserCredentials
     Private userVerified As Boolean = False
 
-    Public Shared Benutzerid As Integer = 0
+    <ThreadStatic> Public Shared Benutzerid As Integer = 0
 
     Public Class Mitarbeiterliste
 
@@ -118,7 +118,7 @@ Public Class SOAPHeaderService
                 tempende = Nothing
             End Try
 
-            Stempel.Ende = tempende.ToUniversalTime
+            If tempende <> Nothing Then Stempel.Ende = tempende.ToUniversalTime
             Dim Mitarbeiter = New Mitarbeiter() With {.benutzergruppe = Mitarbeitergruppe, .nachname = CheckObject(query.Rows(0)("nachname")), .vorname = CheckObject(query.Rows(0)("vorname")), .Recht = Mitarbeiterrechte, .MitarbeiterID = BenutzerNr, .winusername = CheckObject(query.Rows(0)("winusername")), .Stempel = Stempel}
 
             Return Mitarbeiter
@@ -191,7 +191,7 @@ Public Class SOAPHeaderService
                             tempende = Nothing
                         End Try
 
-                        Stempel.Ende = tempende.ToUniversalTime
+                        If tempende <> Nothing Then Stempel.Ende = tempende.ToUniversalTime
                         Dim Mitarbeiter = New Mitarbeiter() With {.benutzergruppe = Mitarbeitergruppe, .nachname = CheckObject(query.Rows(0)("nachname")), .vorname = CheckObject(query.Rows(0)("vorname")), .Recht = Mitarbeiterrechte, .MitarbeiterID = Mitarbeiterid, .winusername = CheckObject(query.Rows(0)("winusername")), .Stempel = Stempel}
 
                         Return Mitarbeiter
@@ -241,7 +241,7 @@ Public Class SOAPHeaderService
                                                            ORDER BY 
                                                                s.datum_end ASC;", MitarbeiterID), ConfigurationManager.ConnectionStrings("dbconnection").ConnectionString, "MSSQL")
 
-            If Not IsDBNull(query.Rows(0)(0)) Then
+            If query.Rows.Count > 0 AndAlso Not IsDBNull(query.Rows(0)(0)) Then
 
                 If query.Rows.Count > 0 Then
 
@@ -479,7 +479,7 @@ ORDER BY
                             tempende = Nothing
                         End Try
 
-                        Stempel.Ende = tempende.ToUniversalTime
+                        If tempende <> Nothing Then Stempel.Ende = tempende.ToUniversalTime
 
                         Dim Mitarbeiter = New Mitarbeiter() With {.benutzergruppe = Mitarbeitergruppe, .nachname = CheckObject(query.Rows(j)("nachname")), .vorname = CheckObject(query.Rows(j)("Vorname")), .MitarbeiterID = Mitarbeiterid, .winusername = CheckObject(query.Rows(j)("winusername")), .Stempel = Stempel}
 
@@ -516,6 +516,7 @@ ORDER BY
 
         If CheckUser() Then
             Dim Mitarbeiter = Me.GetMitarbeiter2(_Mitarbeiter)
+            If Mitarbeiter Is Nothing Then Return True
             Dim query_check = sql.SqlDt(String.Format("SELECT COUNT(id) FROM stempel WHERE datum_end is NULL AND benutzerID = {0};", Mitarbeiter.MitarbeiterID), ConfigurationManager.ConnectionStrings("dbconnection").ConnectionString, "MSSQL")
 
             Dim anz As Integer = query_check.Rows(0)(0)
@@ -536,6 +537,9 @@ ORDER BY
     <SoapDocumentMethod(Binding:="TestService")> _
     <SoapHeaderAttribute("consumer")> _
     Public Function SetCloseLastEintrag(_Mitarbeiter As Mitarbeiter) As Boolean
+        If Not CheckUser() Then
+            Return False
+        End If
         Dim query_check = sql.SqlDt(String.Format("SELECT id FROM stempel WHERE datum_end is NULL AND benutzerID = {0};", _Mitarbeiter.MitarbeiterID), ConfigurationManager.ConnectionStrings("dbconnection").ConnectionString, "MSSQL")
         If query_check.Rows.Count > 0 Then
             For i = 0 To query_check.Rows.Count - 1
@@ -629,6 +633,10 @@ ORDER BY
     <SoapHeaderAttribute("consumer")> _
     Public Function SetStempelEintrag(_Mitarbeiter As Mitarbeiter, _Status As Status, _Zeit As String) As Boolean
 
+        If Not CheckUser() Then
+            Return False
+        End If
+
         If _Mitarbeiter.MitarbeiterID = Benutzerid Then
 
             If _Zeit = Nothing Then
@@ -681,7 +689,7 @@ ORDER BY
             bestaetigung = 0
         Else
             Dim bestaetigung_query = sql.SqlDt("SELECT bestaetigung FROM grund WHERE ID =" & _Status, ConfigurationManager.ConnectionStrings("dbconnection").ConnectionString, "MSSQL")
-            If Not IsDBNull(bestaetigung_query.Rows(0)(0)) Then
+            If bestaetigung_query.Rows.Count > 0 AndAlso Not IsDBNull(bestaetigung_query.Rows(0)(0)) Then
                 If bestaetigung_query.Rows.Count > 0 Then
                     bestaetigung = CType(bestaetigung_query.Rows(0)(0), Boolean)
                 End If
@@ -744,7 +752,9 @@ ORDER BY
         Dim retVal As Boolean = False
 
         If CheckUser() Then
-            SetCloseLastEintrag(GetMitarbeiter(_Mitarbeiter))
+            Dim MitarbeiterObjekt = GetMitarbeiter(_Mitarbeiter)
+            If MitarbeiterObjekt Is Nothing Then Return False
+            SetCloseLastEintrag(MitarbeiterObjekt)
             retVal = SetStempelEintrag2Extracted(_Mitarbeiter, _Status, _Zeit, False, "===EXIT Public Function SetStempelEintrag2(ByVal _Mitarbeiter As Integer, ByVal _Status As Integer, ByVal _Zeit As String) As Boolean")
 
         End If
@@ -842,6 +852,9 @@ ORDER BY
     Public Function GetBisherigeIstZeit(Benutzerid As Integer) As Integer
 
         Dim retval As Integer = 0
+        If Not CheckUser() Then
+            Return retval
+        End If
         Dim query As DataTable = sql.SqlDt(String.Format("SELECT  
                                               ISNULL(SUM(
                                                 DATEDIFF(
