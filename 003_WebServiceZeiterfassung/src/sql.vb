@@ -46,22 +46,23 @@ Public Class sql
                     Try
                         con.Open()
                         Dim cmd As New SqlCommand(sqlquery, con)
-                        cmd.ExecuteNonQuery()
+                        Return cmd.ExecuteNonQuery()
 
                     Catch ex As Exception
                         con.Close()
+                        Throw
 
                     Finally
                         con.Close()
                     End Try
 
                 Catch ex As Exception
-
+                    Throw
                 End Try
             End If
 
         Catch ex As Exception
-            Return Nothing
+            Throw
         End Try
     End Function
 
@@ -102,6 +103,7 @@ Public Class sql
                     Console.WriteLine("Rollback Exception Type: {0}", ex2.GetType())
                     Console.WriteLine("  Message: {0}", ex2.Message)
                 End Try
+                Throw
             End Try
         End Using
 
