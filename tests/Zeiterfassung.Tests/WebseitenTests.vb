@@ -75,6 +75,14 @@ Public Class WebseitenTests
             Assert.Equal(HttpStatusCode.Found, antwort.StatusCode)
             Assert.EndsWith("/Default.aspx", antwort.Headers("Location"))
             Assert.Contains("<td>Webtermin</td>", Text(Abrufen(basis & "Scheduler.aspx", cookies)))
+            ' Meldet sich danach ein anderer an, zeigt der Kalender der ersten Sitzung weiter deren Einträge.
+            Testdatenbank.Mitarbeiter(2602, "Kai", "pw2", winusername:="kai")
+            Testdatenbank.Ausfuehren("INSERT INTO stempel (BenutzerID, Datum, Datum_End, Grund, sichtbar, notiz) VALUES (2602, @a, @e, 0, 1, 'Kaitermin');", Nothing,
+                                     New SqlParameter("@a", Date.Today.AddHours(10)), New SqlParameter("@e", Date.Today.AddHours(11)))
+            Using anmeldung = Anmelden(basis, New CookieContainer, "kai", "pw2") : Assert.Equal(HttpStatusCode.Found, anmeldung.StatusCode) : End Using
+            Dim kalender = Text(Abrufen(basis & "Scheduler.aspx", cookies))
+            Assert.Contains("<td>Webtermin</td>", kalender)
+            Assert.DoesNotContain("<td>Kaitermin</td>", kalender)
         Finally
             ' start.sh wird zu nginx; dessen Kinder sind fastcgi-mono-server4 und die nginx-Arbeiter.
             Dim kinder = Process.Start(New ProcessStartInfo("pgrep", $"-P {host.Id}") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
