@@ -34,8 +34,10 @@ Public Class WebdienstTests
     <Fact>
     Public Sub EinstempelnZeigtOffenAusstempelnSchliesst()
         Testdatenbank.Mitarbeiter(2502, "Stefan", "pw", winusername:="stefan")
+        Assert.True(Dienst("stefan", "pw").SetCloseLastEintrag2(2502)) ' noch kein Eintrag, nichts zu schließen
         Assert.True(Dienst("stefan", "pw").SetStempelEintrag2(2502, 0, Nothing))
         Assert.False(Dienst("stefan", "pw").GetMitarbeiter(2502).Stempel.geschlossen)
+        Assert.Null(Dienst("stefan", "pw").GetMitarbeiter(2502).Stempel.Ende)
         Assert.True(Dienst("stefan", "pw").SetCloseLastEintrag2(2502))
         Assert.True(Dienst("stefan", "pw").GetMitarbeiter(2502).Stempel.geschlossen)
         ' Die älteren Formen: Mitarbeiter- und Status-Objekt, Schließen mit Zeitpunkt bzw. ohne Prüfung.
