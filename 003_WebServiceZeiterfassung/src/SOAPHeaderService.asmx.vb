@@ -1158,7 +1158,7 @@ FROM(
 
                 For i = 0 To userliste.Count - 1
                     Dim u As String() = userliste(i).ToArray
-                    If u(0) = consumer.userName And u(1) = consumer.password Then
+                    If u(1) IsNot Nothing And u(0) = consumer.userName And u(1) = consumer.password Then
                         Benutzerid = query.Rows(i)("benutzerID")
                         Return True
                     End If
