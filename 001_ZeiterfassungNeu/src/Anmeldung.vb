@@ -164,12 +164,15 @@ Public Class Anmeldung
     End Sub
 
     Public Shared Function HoleLDAPBenutzer() As List(Of String)
-        Dim userPrinciple As Principal = New UserPrincipal(New PrincipalContext(ContextType.Domain))
-        Dim search = New PrincipalSearcher(userPrinciple)
         Dim userlist As New List(Of String)
-        For Each result In search.FindAll()
-            userlist.Add(result.SamAccountName)
-        Next
+        Using context As New PrincipalContext(ContextType.Domain)
+            Dim userPrinciple As Principal = New UserPrincipal(context)
+            Using search = New PrincipalSearcher(userPrinciple), results = search.FindAll()
+                For Each result In results
+                    userlist.Add(result.SamAccountName)
+                Next
+            End Using
+        End Using
 
         Return userlist
     End Function
