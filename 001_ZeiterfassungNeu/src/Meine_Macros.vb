@@ -196,6 +196,7 @@ Public Class Meine_Macros
                 oTask = act.OpenTask(Trim(ListBoxControl1.SelectedItem)) 'Der Neue - nun er alte Tasks
             Catch exception As ArgumentException
                 DevExpress.XtraEditors.XtraMessageBox.Show(String.Format("Das Macro kann nicht erstellt werden. Der Name '{0}' ist bereits vorhanden. Bitte wählen Sie einen anderen Namen für Ihr Macro aus.", TextEdit1.Text), ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                act.Dispose()
                 Exit Sub
             End Try
             'erstelle leeren Task
