@@ -296,6 +296,7 @@ Public Class WSMessagebox
             If dr = DialogResult.Yes Then
                 Dim frm As WSMessagebox = New WSMessagebox()
                 frm.ShowDialog()
+                frm.Dispose()
             End If
         End If
 
