@@ -17,5 +17,8 @@ Public Class KommandozeileTests
         ' So schreibt ein Macro seine Befehlszeile: erst den offenen Eintrag schließen, dann der Befehl.
         Starten("-SQL:ausstempeln#7# -SQL:SELECT 1;")
         Assert.Equal(0, CInt(Testdatenbank.Wert("SELECT COUNT(*) FROM stempel WHERE BenutzerID = 7 AND Datum_End IS NULL;")))
+        ' Ohne Semikolon am Ende läuft der Befehl ebenso.
+        Starten("-SQL:INSERT INTO stempel (BenutzerID, Datum) VALUES (8, GETDATE())")
+        Assert.Equal(1, CInt(Testdatenbank.Wert("SELECT COUNT(*) FROM stempel WHERE BenutzerID = 8;")))
     End Sub
 End Class
