@@ -48,6 +48,8 @@ Public Class HilfeTests
                     ws.Show()
                     ws.SimpleButton1.PerformClick()
                 End Using
+                ' Der QR-Code nimmt den eben geschriebenen Endpunkt und fragt nicht erneut nach der Einrichtung.
+                Assert.DoesNotContain(d.Meldungen, Function(m) m.StartsWith("Bitte führen Sie die Einrichtung"))
                 Assert.Equal(Testdatenbank.Verbindung, ConfigurationManager.OpenMappedExeConfiguration(New ExeConfigurationFileMap With {.ExeConfigFilename = webConfig}, ConfigurationUserLevel.None).ConnectionStrings.ConnectionStrings("dbconnection").ConnectionString)
                 Assert.StartsWith("http", File.ReadAllText(endpunkt))
             Finally
