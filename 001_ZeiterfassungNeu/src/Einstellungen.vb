@@ -283,7 +283,7 @@ Public Class Einstellungen
             ' 8 hours counts 0.5. For example, a 9-hour entry without a profile gives 1 and a
             ' 4-hour entry gives 0.5. With a profile longer than 8 hours, durations from 8 hours
             ' up to the profile length match neither branch and are left out of the SUM.
-            Dim zeileGenommen As DataTable = sql.SqlDt(String.Format("SELECT SUM(CASE WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) >= ISNULL(DATEDIFF(HOUR,z.von,z.bis),8) THEN 1 WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 THEN 0.5 END )as Tage FROM stempel s LEFT OUTER JOIN grund g ON (g.ID = s.Grund) LEFT OUTER JOIN Zeitprofile z ON (z.ID = s.zeitprofil)  WHERE s.BenutzerID = {0} AND s.sichtbar = 1 AND g.Bezeichnung = 'Urlaub' AND s.status <> 2 AND s.datum BETWEEN '{1} 00:00:01' AND '{2} 23:59:59';", benutzerid, beginn.ToString("yyyyMMdd"), ende.ToString("yyyyMMdd")), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
+            Dim zeileGenommen As DataTable = sql.SqlDt(String.Format("SELECT SUM(CASE WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) >= ISNULL(DATEDIFF(HOUR,z.von,z.bis),8) THEN 1 WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 THEN 0.5 END )as Tage FROM stempel s LEFT OUTER JOIN grund g ON (g.ID = s.Grund) LEFT OUTER JOIN Zeitprofile z ON (z.ID = s.zeitprofil)  WHERE s.BenutzerID = {0} AND s.sichtbar = 1 AND g.Bezeichnung = 'Urlaub' AND s.status <> 2 AND s.datum BETWEEN '{1} 00:00:00' AND '{2} 23:59:59';", benutzerid, beginn.ToString("yyyyMMdd"), ende.ToString("yyyyMMdd")), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
 
             If zeileGenommen.Rows.Count > 0 Then
                 ' SUM yields NULL when no entry matches, so this shows 0.
@@ -299,7 +299,7 @@ Public Class Einstellungen
             If CBool(AppconfigHelper.ReadConfigValue("Vorjahresurlaub")) = True Then
                 ' Counts days taken in the previous calendar year, only for status 1, with a fixed
                 ' 8-hour threshold. ISNULL turns "no entries" into 0.
-                Dim zeileLetztesJahr As DataTable = sql.SqlDt(String.Format("SELECT ISNULL(SUM(CASE WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) >= 8 THEN 1 WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 THEN 0.5 END ),0)as Tage FROM stempel s LEFT OUTER JOIN grund g ON (g.ID = s.Grund) WHERE s.BenutzerID = {0} AND g.Bezeichnung = 'Urlaub' AND s.status = 1 and s.Datum BETWEEN DATEADD(yy, DATEDIFF(yy, 0, dateadd(year,-1,GETDATE())), 0) AND DATEADD (dd, -1, DATEADD(yy, DATEDIFF(yy, 0, dateadd(year,-1,GETDATE())) +1, 0));", ROWAuswahl(ListBoxControl1.ValueMember).ToString), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
+                Dim zeileLetztesJahr As DataTable = sql.SqlDt(String.Format("SELECT ISNULL(SUM(CASE WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) >= 8 THEN 1 WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 THEN 0.5 END ),0)as Tage FROM stempel s LEFT OUTER JOIN grund g ON (g.ID = s.Grund) WHERE s.BenutzerID = {0} AND g.Bezeichnung = 'Urlaub' AND s.status = 1 and s.Datum >= DATEADD(yy, DATEDIFF(yy, 0, dateadd(year,-1,GETDATE())), 0) AND s.Datum < DATEADD(yy, DATEDIFF(yy, 0, dateadd(year,-1,GETDATE())) +1, 0);", ROWAuswahl(ListBoxControl1.ValueMember).ToString), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
 
                 If zeileLetztesJahr.Rows.Count > 0 Then
                     If Not IsDBNull(zeileLetztesJahr.Rows(0).Item(0)) Then
@@ -504,7 +504,7 @@ Public Class Einstellungen
             If CBool(AppconfigHelper.ReadConfigValue("Vorjahresurlaub")) = True Then
                 Dim ROWAuswahl As DataRow = CType(ListBoxControl1.SelectedItem, DataRowView).Row
 
-                Dim zeileLetztesJahr As DataTable = sql.SqlDt(String.Format("SELECT ISNULL(SUM(CASE WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) >= 8 THEN 1 WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 THEN 0.5 END ),0)as Tage FROM stempel s LEFT OUTER JOIN grund g ON (g.ID = s.Grund) WHERE s.BenutzerID = {0} AND g.Bezeichnung = 'Urlaub' AND s.status = 1 and s.Datum BETWEEN DATEADD(yy, DATEDIFF(yy, 0, dateadd(year,-1,GETDATE())), 0) AND DATEADD (dd, -1, DATEADD(yy, DATEDIFF(yy, 0, dateadd(year,-1,GETDATE())) +1, 0));", ROWAuswahl(ListBoxControl1.ValueMember).ToString), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
+                Dim zeileLetztesJahr As DataTable = sql.SqlDt(String.Format("SELECT ISNULL(SUM(CASE WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) >= 8 THEN 1 WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 THEN 0.5 END ),0)as Tage FROM stempel s LEFT OUTER JOIN grund g ON (g.ID = s.Grund) WHERE s.BenutzerID = {0} AND g.Bezeichnung = 'Urlaub' AND s.status = 1 and s.Datum >= DATEADD(yy, DATEDIFF(yy, 0, dateadd(year,-1,GETDATE())), 0) AND s.Datum < DATEADD(yy, DATEDIFF(yy, 0, dateadd(year,-1,GETDATE())) +1, 0);", ROWAuswahl(ListBoxControl1.ValueMember).ToString), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
 
                 If zeileLetztesJahr.Rows.Count > 0 Then
                     If Not IsDBNull(zeileLetztesJahr.Rows(0).Item(0)) Then
