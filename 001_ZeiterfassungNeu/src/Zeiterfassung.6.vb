@@ -122,7 +122,7 @@ Partial Public Class Zeiterfassung
                     ' A leave stamp counts 1 day when its hours reach the profile's hours (8 if it
                     ' has no profile) and 0.5 when under 8 h. Example: profile 07:00–15:00 and a 4
                     ' h stamp give 0.5. Stamps with status 2 are left out.
-                    d = sql.SqlDt(String.Format("SELECT ISNULL(SUM(CASE WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) >= ISNULL(DATEDIFF(HOUR,z.von,z.bis),8) THEN 1 WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 THEN 0.5 END ),0)as Tage FROM stempel s LEFT OUTER JOIN grund g ON (g.ID = s.Grund) LEFT OUTER JOIN Zeitprofile z ON (z.ID = s.zeitprofil)  WHERE s.BenutzerID = {0} AND g.Bezeichnung = 'Urlaub' AND s.status <> 2 AND s.datum BETWEEN '{1} 00:00:01' AND '{2} 23:59:59';", benutzerid, CDate(startDate).ToString("dd.MM.yyyy"), CDate(endDate).ToString("dd.MM.yyyy"), GetTimeProfilIDByDate(CDate(startDate), benutzerid)), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
+                    d = sql.SqlDt(String.Format("SELECT ISNULL(SUM(CASE WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) >= ISNULL(DATEDIFF(HOUR,z.von,z.bis),8) THEN 1 WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 THEN 0.5 END ),0)as Tage FROM stempel s LEFT OUTER JOIN grund g ON (g.ID = s.Grund) LEFT OUTER JOIN Zeitprofile z ON (z.ID = s.zeitprofil)  WHERE s.BenutzerID = {0} AND g.Bezeichnung = 'Urlaub' AND s.status <> 2 AND s.datum BETWEEN '{1} 00:00:00' AND '{2} 23:59:59';", benutzerid, CDate(startDate).ToString("dd.MM.yyyy"), CDate(endDate).ToString("dd.MM.yyyy"), GetTimeProfilIDByDate(CDate(startDate), benutzerid)), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
 
                 Case Else
                     log.Debug("Rückgabewert:Nothing")
@@ -133,7 +133,7 @@ Partial Public Class Zeiterfassung
         Else
             ' With no date range, this counts leave from 1 January of the current year up to the
             ' start of startDate.
-            d = sql.SqlDt($"Select ISNULL(SUM(CASE WHEN DATEDIFF(HOUR, s.Datum, s.Datum_End) >= ISNULL(DATEDIFF(HOUR,z.von,z.bis),8) Then 1 When DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 Then 0.5 End ),0)As Tage FROM stempel s LEFT OUTER JOIN grund g On (g.ID = s.Grund) LEFT OUTER JOIN Zeitprofile z On (z.ID = s.zeitprofil)  WHERE s.BenutzerID = {benutzerid} And g.Bezeichnung = 'Urlaub' AND s.status <> 2 AND s.datum BETWEEN '{New Date(Now.Year, Now.Month, Now.Day).Date.ToString("yyyy")}0101 00:00:01' AND '{CDate(startDate).ToString("yyyyMMdd")} 00:00:00';", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
+            d = sql.SqlDt($"Select ISNULL(SUM(CASE WHEN DATEDIFF(HOUR, s.Datum, s.Datum_End) >= ISNULL(DATEDIFF(HOUR,z.von,z.bis),8) Then 1 When DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 Then 0.5 End ),0)As Tage FROM stempel s LEFT OUTER JOIN grund g On (g.ID = s.Grund) LEFT OUTER JOIN Zeitprofile z On (z.ID = s.zeitprofil)  WHERE s.BenutzerID = {benutzerid} And g.Bezeichnung = 'Urlaub' AND s.status <> 2 AND s.datum BETWEEN '{New Date(Now.Year, Now.Month, Now.Day).Date.ToString("yyyy")}0101 00:00:00' AND '{CDate(startDate).ToString("yyyyMMdd")} 00:00:00';", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
         End If
 
         If d.Rows.Count > 0 Then
