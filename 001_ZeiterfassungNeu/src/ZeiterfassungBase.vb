@@ -98,14 +98,14 @@ Public Module ZeiterfassungBase
                     ' or 8 without a profile. It counts as 0.5 if it lasts under 8 hours. With a
                     ' 10 h profile, a 9 h entry matches neither case. That gives NULL, which SUM
                     ' ignores. Entries with status 2 are not counted.
-                    tab = sql.SqlDt(String.Format("SELECT ISNULL(SUM(CASE WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) >= ISNULL(DATEDIFF(HOUR,z.von,z.bis),8) THEN 1 WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 THEN 0.5 END ),0)as Tage FROM stempel s LEFT OUTER JOIN grund g ON (g.ID = s.Grund) LEFT OUTER JOIN Zeitprofile z ON (z.ID = s.zeitprofil)  WHERE s.BenutzerID = {0} AND g.Bezeichnung = 'Urlaub' AND s.status <> 2 AND s.datum BETWEEN '{1} 00:00:01' AND '{2} 23:59:59';", benutzerid, CDate(startDate).ToString("dd.MM.yyyy"), CDate(endDate).ToString("dd.MM.yyyy"), GetTimeProfilIDByDate(CDate(startDate), benutzerid)), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
+                    tab = sql.SqlDt(String.Format("SELECT ISNULL(SUM(CASE WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) >= ISNULL(DATEDIFF(HOUR,z.von,z.bis),8) THEN 1 WHEN DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 THEN 0.5 END ),0)as Tage FROM stempel s LEFT OUTER JOIN grund g ON (g.ID = s.Grund) LEFT OUTER JOIN Zeitprofile z ON (z.ID = s.zeitprofil)  WHERE s.BenutzerID = {0} AND g.Bezeichnung = 'Urlaub' AND s.status <> 2 AND s.datum BETWEEN '{1} 00:00:00' AND '{2} 23:59:59';", benutzerid, CDate(startDate).ToString("dd.MM.yyyy"), CDate(endDate).ToString("dd.MM.yyyy"), GetTimeProfilIDByDate(CDate(startDate), benutzerid)), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
                 Case Else
                     Return Nothing
             End Select
         Else
             ' Counts this year's vacation from 1 January up to the start of the startDate day.
             Dim thisYear As String = Now.Date.Year.ToString
-            tab = sql.SqlDt(String.Format("Select ISNULL(SUM(CASE WHEN DATEDIFF(HOUR, s.Datum, s.Datum_End) >= ISNULL(DATEDIFF(HOUR,z.von,z.bis),8) Then 1 When DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 Then 0.5 End ),0)As Tage FROM stempel s LEFT OUTER JOIN grund g On (g.ID = s.Grund) LEFT OUTER JOIN Zeitprofile z On (z.ID = s.zeitprofil)  WHERE s.BenutzerID = {0} And g.Bezeichnung = 'Urlaub' AND s.status <> 2 AND s.datum BETWEEN '{1} 00:00:01' AND '{2} 00:00:00';", benutzerid, thisYear & "0101", CDate(startDate).ToString("yyyyMMdd")), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
+            tab = sql.SqlDt(String.Format("Select ISNULL(SUM(CASE WHEN DATEDIFF(HOUR, s.Datum, s.Datum_End) >= ISNULL(DATEDIFF(HOUR,z.von,z.bis),8) Then 1 When DATEDIFF(HOUR,s.Datum,s.Datum_End) < 8 Then 0.5 End ),0)As Tage FROM stempel s LEFT OUTER JOIN grund g On (g.ID = s.Grund) LEFT OUTER JOIN Zeitprofile z On (z.ID = s.zeitprofil)  WHERE s.BenutzerID = {0} And g.Bezeichnung = 'Urlaub' AND s.status <> 2 AND s.datum BETWEEN '{1} 00:00:00' AND '{2} 00:00:00';", benutzerid, thisYear & "0101", CDate(startDate).ToString("yyyyMMdd")), AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
         End If
         If tab.Rows.Count > 0 Then
             If Not IsDBNull(tab.Rows(0)(0)) Then
