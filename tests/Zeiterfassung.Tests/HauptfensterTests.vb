@@ -66,6 +66,23 @@ Public Class HauptfensterTests
     End Sub
 
     <Fact>
+    Public Sub ZeitpanelZaehltStempelUeberEinenTagUndUrlaubAmJahresende()
+        Testdatenbank.Mitarbeiter(67, "Dieter", "pw", 0, 0)
+        Testdatenbank.Ausfuehren("UPDATE Mitarbeiter SET urlaubvorjahr = 3 WHERE BenutzerID = 67;", Nothing)
+        Stempel(67, Heute.AddDays(-1).AddHours(8), Heute.AddHours(9))
+        Stempel(67, New Date(Heute.Year - 1, 12, 31, 8, 0, 0), New Date(Heute.Year - 1, 12, 31, 16, 0, 0), 1)
+        Using d As New Dialoge(Dialoge.Antwort(DialogResult.OK, Sub(f) If TypeOf f Is Einführung Then f.Close()))
+            Dim frm = Hauptfenster(67)
+            Try
+                frm.DateEdit1.DateTime = Heute.AddDays(-1)
+                Assert.Equal({"Istzeit: 25:00 Std.", "Resturlaub Vorjahr: 2 Tage"}, Zeitpanel(frm).Where(Function(z) z.StartsWith("Istzeit") OrElse z.StartsWith("Resturlaub Vorjahr")))
+            Finally
+                HauptfensterSchliessen()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AktionenStempelnEinUndAusUndMitGrund()
         Testdatenbank.Mitarbeiter(63, "Carla", "pw", 0, 0)
         Using d As New Dialoge(Dialoge.Antwort(DialogResult.OK, Sub(f) If TypeOf f Is Einführung Then f.Close()))
