@@ -40,6 +40,35 @@ Public Class AuswertungenTests
     End Sub
 
     <Fact>
+    Public Sub UebersichtZeigtFehlzeitMitGegenbuchungUndMitStichtagNurArbeitszeit()
+        Dim tag = New Date(Now.Year, 1, 1)
+        Testdatenbank.Mitarbeiter(322, "Gustav", "x")
+        Profil(322, tag)
+        Stempel(322, tag.AddHours(7), tag.AddHours(13))
+        ' Ein Grund, der nicht als Arbeitszeit zählt.
+        Testdatenbank.Ausfuehren("INSERT INTO grund (Bezeichnung, Farbe, Aktiv, istarbeitszeit, bestaetigung, mobil) VALUES ('Dienstgang', '0', 1, 0, 0, 0);" &
+                                 " INSERT INTO stempel (BenutzerID, Datum, Datum_End, Grund, sichtbar, Status) VALUES (322, @v, @b, IDENT_CURRENT('grund'), 1, 1);" &
+                                 " INSERT INTO gegenbuchung (datum, benutzerid, dauer) VALUES (@t, 322, 1);", Nothing,
+                                 New SqlParameter("@v", tag.AddHours(14)), New SqlParameter("@b", tag.AddHours(15)), New SqlParameter("@t", tag))
+        Dim werte As New List(Of String)
+        Using d As New Dialoge(Dialoge.Einmal(Sub(fenster)
+                                                  If TypeOf fenster Is Einführung Then fenster.Close()
+                                                  Dim f = TryCast(fenster, Überstundenausgleich)
+                                                  If f Is Nothing Then Return
+                                                  f.DateEdit1.EditValue = tag : f.DateEdit2.EditValue = tag
+                                                  f.masterView.FocusedRowHandle = Enumerable.Range(0, f.masterView.RowCount).First(Function(i) CInt(f.masterView.GetRowCellValue(i, "mitarbeiterid")) = 322)
+                                                  werte.Add(f.LabelControl1.Text)
+                                                  f.chkStichtag.Checked = True
+                                                  werte.Add(String.Join(",", CType(f.GridControl1.DataSource, DataTable).DataSet.Tables(1).Select("mitarbeiterid = 322").Select(Function(r) r("Status"))))
+                                                  f.Close()
+                                              End Sub))
+            Klicken(1, Function(z) {z.BarButtonItem51})
+        End Using
+        ' Fehlzeit 2 Std. und 1 Std. Gegenbuchung; "nur Arbeitszeit" gilt auch mit Stichtag.
+        Assert.Equal({"-3", "Arbeiten"}, werte)
+    End Sub
+
+    <Fact>
     Public Sub RessourcenverwaltungFaerbtTageNachBesetzungUndListetDenTag()
         Dim voll = New Date(Now.Year, Now.Month, 10), knapp = voll.AddDays(1)
         Testdatenbank.Mitarbeiter(331, "Dora", "x")
