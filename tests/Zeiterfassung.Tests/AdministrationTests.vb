@@ -142,6 +142,10 @@ Public Class AdministrationTests
                 frm.ListBoxControl1.SelectedIndex = 0
                 Aufrufen(frm, "SimpleButton3_Click", frm, EventArgs.Empty)
                 Assert.Equal({"Versand", "Werkstatt"}, frm.ListBoxControl1.Items.Cast(Of Object).Select(Function(x) x.ToString()).ToArray())
+                ' Löschen ohne Auswahl lässt die Gruppe 0 und die Nummern stehen.
+                frm.ListBoxControl1.SelectedIndex = -1
+                Aufrufen(frm, "SimpleButton3_Click", frm, EventArgs.Empty)
+                Assert.Equal("Nicht zugeordnet", Testdatenbank.Wert("SELECT Bezeichnung FROM Benutzergruppen WHERE gruppenid = 0;"))
             End Using
             Assert.Equal("Werkstatt", Testdatenbank.Wert("SELECT Bezeichnung FROM Benutzergruppen WHERE gruppenid = 2;"))
             Assert.Equal(2, Zahl("SELECT gruppe FROM Mitarbeiter WHERE BenutzerID = 60;"))
