@@ -183,6 +183,8 @@ Public Class HauptfensterTests
                 Dim bilder As New AppointmentImagesEventArgs(Termine(frm).Single(Function(a) CInt(a.Id) = geschlossen))
                 Aufrufen(frm, "SchedulerControl1_InitAppointmentImages", frm.SchedulerControl1, bilder)
                 Assert.Single(bilder.ImageInfoList)
+                ' Jedes weitere Öffnen des Formulars lässt die Liste der Status, wie sie ist.
+                Dim statusAnzahl = frm.SchedulerControl1.DataStorage.Appointments.Statuses.Count
 
                 bearbeiten(offen, Sub(f)
                                       f.TextEdit1.Text = "Pause vergessen"
@@ -205,6 +207,7 @@ Public Class HauptfensterTests
                                            f.Close()
                                        End Try
                                    End Sub)
+                Assert.Equal(statusAnzahl, frm.SchedulerControl1.DataStorage.Appointments.Statuses.Count)
                 Dim datei = IO.Directory.GetDirectories(IO.Path.GetTempPath()).Except(vorher).SelectMany(Function(o) IO.Directory.GetFiles(o, "Urlaubsantrag_Emil_Muster_*.docx")).Single()
                 Using doc = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(datei, False)
                     Dim text = doc.MainDocumentPart.Document.InnerText
