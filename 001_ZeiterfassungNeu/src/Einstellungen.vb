@@ -40,17 +40,17 @@ Public Class Einstellungen
         LookUpEdit1.DataBindings.Clear()
 
 
-        Dim myConn_CGQBB As New System.Data.SqlClient.SqlConnection(AppconfigHelper.ReadConfigValue("DB_Connectionstring"))
+        Dim myConn As New System.Data.SqlClient.SqlConnection(AppconfigHelper.ReadConfigValue("DB_Connectionstring"))
 
         Try
-            myConn_CGQBB.Open()
+            myConn.Open()
 
             ' The role values match the radio items: 0 Admin sees every employee, 1 group leader
             ' sees their own group, and any other value sees only their own record. Rows with
             ' benutzerid 0 or below are always excluded.
             Select Case Zeiterfassung.recht
                 Case 0
-                    da1 = New SqlDataAdapter("SELECT m.id, m.benutzerID, m.vorname, m.nachname, m.vorname + ' ' + m.nachname as 'Name', m.winusername, m.email, m.Aktiv, m.rechte, m.Bild, m.urlaub, m.gruppe, urlaubvorjahr FROM Mitarbeiter m WHERE m.benutzerid > 0;", myConn_CGQBB)
+                    da1 = New SqlDataAdapter("SELECT m.id, m.benutzerID, m.vorname, m.nachname, m.vorname + ' ' + m.nachname as 'Name', m.winusername, m.email, m.Aktiv, m.rechte, m.Bild, m.urlaub, m.gruppe, urlaubvorjahr FROM Mitarbeiter m WHERE m.benutzerid > 0;", myConn)
                     'Enable 
                     chklistBerechtigung.Enabled = True
                     txtKartennummer.Enabled = True
@@ -66,7 +66,7 @@ Public Class Einstellungen
                     txtUrlaubLetztesJahrGesamt2.Enabled = True
                 Case 1
                     Dim Gruppe As Integer = Zeiterfassung.HoleEigeneGruppe(Zeiterfassung.angemeldeterBenutzer)
-                    da1 = New SqlDataAdapter(String.Format("SELECT m.id, m.benutzerID, m.vorname, m.nachname, m.vorname + ' ' + m.nachname as 'Name', m.winusername, m.email, m.Aktiv, m.rechte, m.Bild, m.urlaub, m.gruppe, m.urlaubvorjahr FROM Mitarbeiter m WHERE m.benutzerid > 0 AND m.gruppe = {0};", Gruppe), myConn_CGQBB)
+                    da1 = New SqlDataAdapter(String.Format("SELECT m.id, m.benutzerID, m.vorname, m.nachname, m.vorname + ' ' + m.nachname as 'Name', m.winusername, m.email, m.Aktiv, m.rechte, m.Bild, m.urlaub, m.gruppe, m.urlaubvorjahr FROM Mitarbeiter m WHERE m.benutzerid > 0 AND m.gruppe = {0};", Gruppe), myConn)
                     'Enable 
                     chklistBerechtigung.Enabled = False
                     txtKartennummer.Enabled = True
@@ -81,7 +81,7 @@ Public Class Einstellungen
                     LayoutControlGroup8.Enabled = True
                     txtUrlaubLetztesJahrGesamt2.Enabled = False
                 Case Else
-                    da1 = New SqlDataAdapter(String.Format("SELECT m.id, m.benutzerID, m.vorname, m.nachname, m.vorname + ' ' + m.nachname as 'Name', m.winusername, m.email, m.Aktiv, m.rechte, m.Bild, m.urlaub, m.gruppe, urlaubvorjahr FROM Mitarbeiter m WHERE m.benutzerid > 0 AND m.benutzerid = {0};", Zeiterfassung.angemeldeterBenutzer), myConn_CGQBB)
+                    da1 = New SqlDataAdapter(String.Format("SELECT m.id, m.benutzerID, m.vorname, m.nachname, m.vorname + ' ' + m.nachname as 'Name', m.winusername, m.email, m.Aktiv, m.rechte, m.Bild, m.urlaub, m.gruppe, urlaubvorjahr FROM Mitarbeiter m WHERE m.benutzerid > 0 AND m.benutzerid = {0};", Zeiterfassung.angemeldeterBenutzer), myConn)
                     'Enable 
                     chklistBerechtigung.Enabled = False
                     txtKartennummer.Enabled = False
@@ -97,14 +97,14 @@ Public Class Einstellungen
                     txtUrlaubLetztesJahrGesamt2.Enabled = False
             End Select
 
-            da2 = New SqlDataAdapter("SELECT gruppenid,Bezeichnung FROM Benutzergruppen;", myConn_CGQBB)
+            da2 = New SqlDataAdapter("SELECT gruppenid,Bezeichnung FROM Benutzergruppen;", myConn)
 
             ' These table names are what the BindingSources and the save in btnSave_Click refer
             ' to.
             da1.Fill(ds, "Mitarbeiter")
             da2.Fill(ds, "Benutzergruppen")
 
-            myConn_CGQBB.Close()
+            myConn.Close()
 
             ' Mono keeps the old position past the end of a shorter table; .NET pulls it back.
             bs1.Position = Math.Min(bs1.Position, ds.Tables("Mitarbeiter").Rows.Count - 1)
@@ -112,7 +112,7 @@ Public Class Einstellungen
             bs2.DataSource = ds.Tables("Benutzergruppen")
         Catch ex As Exception
             log.Error(ex.Message, ex)
-            myConn_CGQBB.Close()
+            myConn.Close()
         End Try
 
 
@@ -378,7 +378,7 @@ Public Class Einstellungen
             Dim strLabel As String
             Dim i As Integer
 
-            Dim myConn_CGQBB As New System.Data.SqlClient.SqlConnection(AppconfigHelper.ReadConfigValue("DB_Connectionstring"))
+            Dim myConn As New System.Data.SqlClient.SqlConnection(AppconfigHelper.ReadConfigValue("DB_Connectionstring"))
 
 
             For i = 0 To Me.CheckedListBoxControl1.ItemCount - 1
@@ -399,19 +399,19 @@ Public Class Einstellungen
             Try
                 'Informationen speichern
                 bs1.EndEdit()
-                myConn_CGQBB.Open()
+                myConn.Open()
 
                 ' This local adapter hides the field. SqlCommandBuilder derives the UPDATE, INSERT
                 ' and DELETE commands from this SELECT. Only rows loaded into ds are written, so a
                 ' group leader saves only their group.
-                Dim da1 As New System.Data.SqlClient.SqlDataAdapter("SELECT m.id,m.benutzerID, m.vorname, m.nachname, m.vorname + ' ' + m.nachname as 'Name', m.winusername, m.email, m.Aktiv, m.rechte, m.Bild, m.urlaub, m.gruppe, m.urlaubvorjahr FROM Mitarbeiter m WHERE m.benutzerid > 0;", myConn_CGQBB)
+                Dim da1 As New System.Data.SqlClient.SqlDataAdapter("SELECT m.id,m.benutzerID, m.vorname, m.nachname, m.vorname + ' ' + m.nachname as 'Name', m.winusername, m.email, m.Aktiv, m.rechte, m.Bild, m.urlaub, m.gruppe, m.urlaubvorjahr FROM Mitarbeiter m WHERE m.benutzerid > 0;", myConn)
                 Dim myCMB As New System.Data.SqlClient.SqlCommandBuilder(da1)
                 da1.Update(ds, "Mitarbeiter")
-                myConn_CGQBB.Close()
+                myConn.Close()
 
             Catch ex As Exception
                 log.Error(ex.Message, ex)
-                myConn_CGQBB.Close()
+                myConn.Close()
             End Try
         End If
     End Sub
