@@ -622,14 +622,14 @@ Partial Public Class Zeiterfassung
         log.Debug("Ende TerminHinzufuegen()")
     End Sub
 
-    Private Sub BarButtonItem5_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnConfigDB.ItemClick
-        log.Debug("Start BarButtonItem5_ItemClick()")
+    Private Sub btnConfigDB_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnConfigDB.ItemClick
+        log.Debug("Start btnConfigDB_ItemClick()")
         Using Data As New Datenbank
             Datenbank.boolweiter = True
             Datenbank.dbwechsel = True
             Data.ShowDialog()
         End Using
-        log.Debug("Ende BarButtonItem5_ItemClick()")
+        log.Debug("Ende btnConfigDB_ItemClick()")
     End Sub
 
     Private Sub btn_label_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnConfigStatus.ItemClick

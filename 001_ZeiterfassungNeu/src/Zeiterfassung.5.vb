@@ -109,8 +109,8 @@ Partial Public Class Zeiterfassung
 #End Region
 #Region "Einstellungen ändern"
 
-    Private Sub BarButtonItem6_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnConfigMitarbeiter.ItemClick
-        log.Debug("Start BarButtonItem6_ItemClick()")
+    Private Sub btnConfigMitarbeiter_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnConfigMitarbeiter.ItemClick
+        log.Debug("Start btnConfigMitarbeiter_ItemClick()")
         Using fenster As New Einstellungen
             fenster.ShowDialog()
         End Using
@@ -121,7 +121,7 @@ Partial Public Class Zeiterfassung
         ' rights.
         recht = HoleBerechtigung()
         refreshdata()
-        log.Debug("Ende BarButtonItem6_ItemClick()")
+        log.Debug("Ende btnConfigMitarbeiter_ItemClick()")
     End Sub
 #End Region
 #Region "Eintrag löschen"
@@ -200,8 +200,8 @@ Partial Public Class Zeiterfassung
 #End Region
 #Region "Benutzergruppe anpassen"
 
-    Private Sub BarButtonItem10_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnConfigBenutzergruppen.ItemClick
-        log.Debug("Start BarButtonItem10_ItemClick()")
+    Private Sub btnConfigBenutzergruppen_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnConfigBenutzergruppen.ItemClick
+        log.Debug("Start btnConfigBenutzergruppen_ItemClick()")
         Using fenster As New Benutzergruppen
             fenster.ShowDialog()
         End Using
@@ -214,7 +214,7 @@ Partial Public Class Zeiterfassung
         HoleMitarbeiter()
         LabelsEintragen()
         StatusEintragen()
-        log.Debug("Ende BarButtonItem10_ItemClick()")
+        log.Debug("Ende btnConfigBenutzergruppen_ItemClick()")
     End Sub
 
 #End Region
