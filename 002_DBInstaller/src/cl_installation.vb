@@ -150,12 +150,12 @@ Public Class cl_installation
             args.Add(labeltext)
             args.Add(label_ausgabe)
             pub_sender = sender
-            ngw_fertig = False
+            bgw_fertig = False
 
             bgw.RunWorkerAsync(args.ToArray())
             ' Pumping messages here lets ProgressChanged and RunWorkerCompleted run. Without it,
-            ' ngw_fertig is never set and the loop never ends.
-            Do Until ngw_fertig = True
+            ' bgw_fertig is never set and the loop never ends.
+            Do Until bgw_fertig = True
                 Application.DoEvents()
             Loop
 
@@ -165,7 +165,7 @@ Public Class cl_installation
     End Sub
 
     Dim pub_sender As Object
-    Dim ngw_fertig As Boolean = False
+    Dim bgw_fertig As Boolean = False
 
     Private Sub bgw_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles bgw.DoWork
         Threading.Thread.CurrentThread.Priority = System.Threading.ThreadPriority.Lowest
@@ -298,7 +298,7 @@ Public Class cl_installation
     Private Sub bgw_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles bgw.RunWorkerCompleted
         Try
             ' Raised even when DoWork fails, so the wait loop in mysqlinstallation always ends.
-            ngw_fertig = True
+            bgw_fertig = True
         Catch ex As Exception
             cl_datei.WriteFile(Date.Now & ":   " & ex.Message)
         End Try
