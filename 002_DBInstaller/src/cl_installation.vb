@@ -251,7 +251,6 @@ Public Class cl_installation
 
 
         Catch ex As Exception
-            Dim myException = ex.Message
 
             cl_datei.WriteFile(Date.Now & ":   " & sprache & " Installation ist fehlgeschlagen " & ex.Message)
             If label_ausgabe1 = True Then
