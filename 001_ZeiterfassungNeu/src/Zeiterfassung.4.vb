@@ -141,7 +141,6 @@ Partial Public Class Zeiterfassung
             Dim navbarItem As New DevExpress.XtraNavBar.NavBarItem
             navbarItem.Caption = String.Format("{0} {1}", dtusers.Rows.Item(i).Item("Vorname"), dtusers.Rows.Item(i).Item("Nachname"))
             navbarItem.Name = dtusers.Rows.Item(i).Item("BenutzerID")
-            Dim entred_item As DevExpress.XtraNavBar.NavBarItem = navbarItem
             ' SQL Server sorts NULL first in ascending order, so a stamp from today without
             ' Datum_End is picked ahead of closed ones. The range runs from just after midnight to
             ' now. Stempelzeit is the time since Datum as hh:mi:ss, because style 114 gives
@@ -151,44 +150,44 @@ Partial Public Class Zeiterfassung
                 ' Image 1 marks a closed latest stamp and image 0 an open one, meaning the
                 ' employee is still clocked in.
                 If Not IsDBNull(dtStempelAktiv.Rows.Item(0).Item("Datum_End")) Then
-                    entred_item.SmallImageIndex = 1
+                    navbarItem.SmallImageIndex = 1
                 Else
-                    entred_item.SmallImageIndex = 0
+                    navbarItem.SmallImageIndex = 0
                 End If
             Else
                 If i > 0 Then
-                    entred_item.SmallImageIndex = 1
+                    navbarItem.SmallImageIndex = 1
                 End If
             End If
 
             ' Employees without a group go to the first group and skip the recht check below, so
             ' their items keep their default Enabled state.
             If IsDBNull(dtusers.Rows.Item(i).Item("gruppe")) Then
-                NavBarControl1.Groups.Item(0).ItemLinks.Add(entred_item)
+                NavBarControl1.Groups.Item(0).ItemLinks.Add(navbarItem)
             Else
                 ' Right 1 enables only members of the user's own group and right 2 only the user's
                 ' own entry. Any other value leaves Enabled as it is.
                 Select Case recht
                     Case 1
                         If dtusers.Rows.Item(i).Item("gruppe") = _eigeneGruppe Then
-                            entred_item.Enabled = True
-                            entred_item.AppearanceDisabled.ForeColor = SystemColors.InactiveCaption
+                            navbarItem.Enabled = True
+                            navbarItem.AppearanceDisabled.ForeColor = SystemColors.InactiveCaption
                         Else
-                            entred_item.Enabled = False
+                            navbarItem.Enabled = False
                         End If
 
                     Case 2
                         ' Name holds the BenutzerID as text, set above.
-                        If CDbl(entred_item.Name) = aktiverBenutzer Then
-                            entred_item.Enabled = True
+                        If CDbl(navbarItem.Name) = aktiverBenutzer Then
+                            navbarItem.Enabled = True
                         Else
-                            entred_item.Enabled = False
+                            navbarItem.Enabled = False
                         End If
                 End Select
 
                 ' The gruppe value is used directly as the group index, so HoleMitarbeitergruppen
                 ' must already have built the groups in that order.
-                NavBarControl1.Groups.Item(dtusers.Rows.Item(i).Item("gruppe")).ItemLinks.add(entred_item)
+                NavBarControl1.Groups.Item(dtusers.Rows.Item(i).Item("gruppe")).ItemLinks.add(navbarItem)
             End If
         Next
         NavBarControl1.LinkSelectionMode = DevExpress.XtraNavBar.LinkSelectionModeType.OneInGroup
