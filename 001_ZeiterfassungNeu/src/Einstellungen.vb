@@ -333,9 +333,8 @@ Public Class Einstellungen
     End Sub
 
     Private Sub btnChangePW_Click(sender As Object, e As EventArgs) Handles btnChangePW.Click
-        Dim pWindow As New Passwort
-        pWindow.BenutzerID = benutzerid
-        Using ze As Passwort = pWindow
+        Passwort.BenutzerID = benutzerid
+        Using ze As New Passwort
             ze.ShowDialog()
         End Using
     End Sub
