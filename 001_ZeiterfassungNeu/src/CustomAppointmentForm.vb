@@ -74,7 +74,7 @@ Public Class CustomAppointmentForm
         appStatus.DisplayName = "Ein/ -Ausgestempelt"
         appStatus.MenuCaption = "Ein/ -Ausgestempelt"
         appStatus.Color = Drawing.Color.FromArgb(141, 179, 226)
-        AddStatusIfMissing(CType(appStatus, IAppointmentStatus))
+        AddStatusIfMissing(appStatus)
 
         Dim dt As DataTable = sql.SqlDt(
             "SELECT Bezeichnung,Farbe FROM Grund WHERE Aktiv = 1;", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
@@ -88,7 +88,7 @@ Public Class CustomAppointmentForm
             AppointmentStatus.MenuCaption = dt.Rows(index)("Bezeichnung")
             AppointmentStatus.Color = Drawing.Color.FromArgb(dt.Rows(index)("Farbe"))
             ComboBoxEdit1.Properties.Items.Add(dt.Rows(index)("Bezeichnung"))
-            AddStatusIfMissing(CType(AppointmentStatus, IAppointmentStatus))
+            AddStatusIfMissing(AppointmentStatus)
         Next
 
         Try
@@ -218,11 +218,11 @@ Public Class CustomAppointmentForm
             "SELECT Bezeichnung,Farbe FROM Grund WHERE Aktiv = 1;", AppconfigHelper.ReadConfigValue("DB_Connectionstring"), AppconfigHelper.ReadConfigValue("DB_Art"))
 
         Dim customAppointmentStatus As New DevExpress.XtraScheduler.AppointmentStatus() With {.DisplayName = Nothing, .MenuCaption = "Leer", .Color = Drawing.Color.DarkGray}
-        AddStatusIfMissing(CType(customAppointmentStatus, IAppointmentStatus))
+        AddStatusIfMissing(customAppointmentStatus)
 
         For index = 0 To odt.Rows.Count - 1
             Dim AppointmentStatus As New DevExpress.XtraScheduler.AppointmentStatus() With {.DisplayName = odt.Rows(index)("Bezeichnung"), .MenuCaption = odt.Rows(index)("Bezeichnung"), .Color = Drawing.Color.FromArgb(odt.Rows(index)("Farbe"))}
-            AddStatusIfMissing(CType(AppointmentStatus, IAppointmentStatus))
+            AddStatusIfMissing(AppointmentStatus)
         Next
     End Sub
 
