@@ -257,7 +257,7 @@ Public Class CustomAppointmentForm
         document.SaveAs(fn)
 
         Try
-            Process.Start("WINWORD.EXE", Convert.ToString(Chr(34)) & fn & Chr(34))
+            Process.Start("WINWORD.EXE", ControlChars.Quote & fn & ControlChars.Quote)
         Catch ex As Exception
             log.Error(ex.Message, ex)
             Process.Start(fn)

@@ -412,7 +412,7 @@ Partial Public Class Zeiterfassung
                 ' Splitting on CR alone leaves the LF of a CRLF at the start of the next line,
                 ' inside field 0. Every line, the last included, needs at least five fields; a
                 ' shorter one throws, and the catch ends the whole check.
-                For Each s In dbinfoschema.Split(Chr(13))
+                For Each s In dbinfoschema.Split(ControlChars.Cr)
                     Dim infos = s.Split(CChar(";"))
                     Dim tabelle = infos(1)
                     log.Info(String.Format("Tabelle {0} wird gecheckt.", tabelle))

@@ -326,7 +326,7 @@ Namespace DevExpress.XtraRichEdit
             Return px * 100.0F / If(dpi > 1, dpi, 96)
         End Function
         Public Sub ShowPrintPreview()
-            Dim lines = Text.Replace(vbCr, "").Split(ChrW(10))
+            Dim lines = Text.Replace(vbCr, "").Split(ControlChars.Lf)
             Dim imgs = Document.Images.List
             Dim li = 0
             XtraPrinting.PrintPreview.Show(False, New Margins(100, 100, 100, 100),

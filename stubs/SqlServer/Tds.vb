@@ -37,7 +37,7 @@ Namespace SqlServerStandIn
                     Dim from As New IPEndPoint(IPAddress.Any, 0)
                     Dim req = u.Receive(from)
                     If req.Length = 0 OrElse req(0) < 2 OrElse req(0) > 4 Then Continue Do
-                    Dim inst = If(req(0) = 4, Encoding.ASCII.GetString(req, 1, req.Length - 1).TrimEnd(Chr(0)), "MSSQLSERVER")
+                    Dim inst = If(req(0) = 4, Encoding.ASCII.GetString(req, 1, req.Length - 1).TrimEnd(ControlChars.NullChar), "MSSQLSERVER")
                     Dim s = Encoding.ASCII.GetBytes($"ServerName;{Environment.MachineName};InstanceName;{inst.ToUpper()};IsClustered;No;Version;11.0.2100.60;tcp;{Port};;")
                     Dim resp = New Byte() {5, CByte(s.Length And 255), CByte(s.Length >> 8)}.Concat(s).ToArray()
                     u.Send(resp, resp.Length, from)
