@@ -1,4 +1,4 @@
-''' <summary>J12 bis J15: Mitarbeiter, Benutzergruppen, Gründe und Zeitprofile über ihre Fenster.</summary>
+''' <summary>Mitarbeiter, Benutzergruppen, Gründe und Zeitprofile über ihre Fenster.</summary>
 <Collection("Datenbank")>
 Public Class AdministrationTests
     Implements IClassFixture(Of Testdatenbank)
@@ -8,7 +8,7 @@ Public Class AdministrationTests
     End Function
 
     <Fact>
-    Public Sub J12_MitarbeiterAnlegenBearbeitenMitBildPasswortUndLoeschen()
+    Public Sub MitarbeiterAnlegenBearbeitenMitBildPasswortUndLoeschen()
         ZeiterfassungNeu.Zeiterfassung.recht = 0 : ZeiterfassungNeu.Zeiterfassung.angemeldeterBenutzer = 1
         Dim bild = Path.Combine(Path.GetTempPath(), "zt_foto.png")
         Using b As New Bitmap(400, 200) : b.Save(bild, Imaging.ImageFormat.Png) : End Using
@@ -62,7 +62,7 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
-    Public Sub J12_RechteBegrenzenDieListeUndDieSchaltflaechen()
+    Public Sub RechteBegrenzenDieListeUndDieSchaltflaechen()
         Testdatenbank.Mitarbeiter(50, "Leiter", "x", 1, 0)
         Testdatenbank.Mitarbeiter(51, "Kollege", "x", 2, 0)
         Testdatenbank.Mitarbeiter(52, "Fremd", "x", 2, 5)
@@ -94,7 +94,7 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
-    Public Sub J12_QRCodeUndUrlaubsantragsvorlage()
+    Public Sub QRCodeUndUrlaubsantragsvorlage()
         ZeiterfassungNeu.Zeiterfassung.recht = 0 : ZeiterfassungNeu.Zeiterfassung.angemeldeterBenutzer = 1
         Dim bilder = 0
         Dim vorlage = Path.Combine(Application.StartupPath, "Urlaubsantrag.docx")
@@ -123,7 +123,7 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
-    Public Sub J13_BenutzergruppenAnlegenAendernUndLoeschenMitNeunummerierung()
+    Public Sub BenutzergruppenAnlegenAendernUndLoeschenMitNeunummerierung()
         Testdatenbank.Mitarbeiter(60, "Gruppe3", "x", 2, 3)
         Try
             Using d As New Dialoge(Dialoge.Antwort(DialogResult.Yes)), frm As New Benutzergruppen()
@@ -155,7 +155,7 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
-    Public Sub J14_GruendeImStatusfensterAnlegenUndAendernLabelsSchreibtDieFarbeAlsZahl()
+    Public Sub GruendeImStatusfensterAnlegenUndAendernLabelsSchreibtDieFarbeAlsZahl()
         Dim zeilen = 0
         Try
             Using d As New Dialoge(Dialoge.Einmal(Sub(f)
@@ -193,7 +193,7 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
-    Public Sub J15_ZeitprofileAnlegenZuweisenUndLoeschen()
+    Public Sub ZeitprofileAnlegenZuweisenUndLoeschen()
         Testdatenbank.Mitarbeiter(70, "Profilnutzer", "x")
         Dim montag = New Date(Now.Year, 3, 2).AddDays((8 - CInt(New Date(Now.Year, 3, 2).DayOfWeek)) Mod 7)
         Try

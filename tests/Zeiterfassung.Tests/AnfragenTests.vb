@@ -1,4 +1,4 @@
-''' <summary>J11: Reiter Terminanfragen, Anträge bestätigen, ablehnen und zurückziehen.</summary>
+''' <summary>Reiter Terminanfragen, Anträge bestätigen, ablehnen und zurückziehen.</summary>
 <Collection("Datenbank")>
 Public Class AnfragenTests
     Implements IClassFixture(Of Testdatenbank)

@@ -1,5 +1,5 @@
 ''' <summary>
-''' J3, J4, J5: Anmeldung über das Anmeldeformular bis zum Hauptfenster, hinter der Lizenzprüfung
+''' Anmeldung über das Anmeldeformular bis zum Hauptfenster, hinter der Lizenzprüfung
 ''' (ohne CodeMeter wird die Installationsfrage mit Nein beantwortet: Testversion).
 ''' </summary>
 <Collection("Datenbank")>

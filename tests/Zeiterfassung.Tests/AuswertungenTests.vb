@@ -1,4 +1,4 @@
-''' <summary>J18 Übersicht Arbeitszeiten, J19 Ressourcenverwaltung, J20 Diagrammansicht und Kalenderexport.</summary>
+''' <summary>Übersicht Arbeitszeiten, Ressourcenverwaltung, Diagrammansicht und Kalenderexport.</summary>
 <Collection("Datenbank")>
 Public Class AuswertungenTests
     Implements IClassFixture(Of Testdatenbank)

@@ -1,4 +1,4 @@
-''' <summary>J2: Erster Start, Datenbank anlegen und Einstellungen schreiben.</summary>
+''' <summary>Erster Start, Datenbank anlegen und Einstellungen schreiben.</summary>
 <Collection("Datenbank")>
 Public Class DatenbankTests
     Implements IClassFixture(Of Testdatenbank)

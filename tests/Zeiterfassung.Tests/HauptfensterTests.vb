@@ -1,4 +1,4 @@
-''' <summary>J6-J10: Hauptfenster, Stempeln, neuer Eintrag, Eintrag bearbeiten, ändern und löschen.</summary>
+''' <summary>Hauptfenster, Stempeln, neuer Eintrag, Eintrag bearbeiten, ändern und löschen.</summary>
 <Collection("Datenbank")>
 Public Class HauptfensterTests
     Implements IClassFixture(Of Testdatenbank)

@@ -1,4 +1,4 @@
-''' <summary>J21: Info; J22: Webdienst bereitstellen (WSMessagebox).</summary>
+''' <summary>Info; Webdienst bereitstellen (WSMessagebox).</summary>
 <Collection("Datenbank")>
 Public Class HilfeTests
     Implements IClassFixture(Of Testdatenbank)

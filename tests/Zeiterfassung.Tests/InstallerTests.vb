@@ -1,5 +1,5 @@
 ''' <summary>
-''' J24: das Installationsfenster mit dem Ordner von P1 als Argument, wie P1 es startet; msiexec ist
+''' Das Installationsfenster mit dem Ordner von P1 als Argument, wie P1 es startet; msiexec ist
 ''' der Stellvertreter aus stubs/Hosts (PATH über stubs/Hosts/path.sh, so wie .ci/run die Tests startet).
 ''' </summary>
 Public Class InstallerTests

@@ -1,4 +1,4 @@
-''' <summary>J1: Start mit -SQL:, so wie ein Macro das Programm aufruft.</summary>
+''' <summary>Start mit -SQL:, so wie ein Macro das Programm aufruft.</summary>
 <Collection("Datenbank")>
 Public Class KommandozeileTests
     Implements IClassFixture(Of Testdatenbank)

@@ -1,4 +1,4 @@
-''' <summary>J17: Macro anlegen (Tasks), unter "Meine Macros" zeigen, ändern und löschen, beide über das Menüband.</summary>
+''' <summary>Macro anlegen (Tasks), unter "Meine Macros" zeigen, ändern und löschen, beide über das Menüband.</summary>
 <Collection("Datenbank")>
 Public Class MacrosTests
     Implements IClassFixture(Of Testdatenbank)
@@ -44,7 +44,7 @@ Public Class MacrosTests
         End Using
         Assert.Equal({"Test " & Testdatenbank.Name, "3", "07:30", "16:00", "True", "Montag,Freitag"}, gezeigt)
         Assert.Equal({"Test " & Testdatenbank.Name, "3", "07:30", "17:00", "True", "Montag"}, geaendert)
-        ' Die Befehlszeile, mit der der Aufgabenplaner das Programm startet (J1): erst ausstempeln, dann der Eintrag.
+        ' Die Befehlszeile, mit der der Aufgabenplaner das Programm startet: erst ausstempeln, dann der Eintrag.
         Assert.StartsWith("-SQL:ausstempeln#1# -SQL:INSERT INTO stempel (BenutzerID, Datum, Grund,sichtbar,status,zeitprofil,Datum_End) VALUES (1,", befehl)
         Assert.Contains("' 07:30:00:00',3,1,1,", befehl)
         Assert.Contains("' 17:00:00:00');", befehl)

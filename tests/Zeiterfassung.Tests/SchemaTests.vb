@@ -1,4 +1,4 @@
-''' <summary>J23: Start mit "update" legt fehlende Tabellen und Spalten aus der Ressource dbinfoschema an.</summary>
+''' <summary>Start mit "update" legt fehlende Tabellen und Spalten aus der Ressource dbinfoschema an.</summary>
 <Collection("Datenbank")>
 Public Class SchemaTests
     Implements IClassFixture(Of Testdatenbank)

@@ -1,5 +1,5 @@
 ''' <summary>
-''' J25: der SOAP-Dienst, so aufgerufen wie ASP.NET ihn aufruft: neue Instanz je Aufruf, der Kopf
+''' Der SOAP-Dienst, so aufgerufen wie ASP.NET ihn aufruft: neue Instanz je Aufruf, der Kopf
 ''' UserCredentials im Feld consumer, dann die Webmethode. Die Verbindung dbconnection kommt in die
 ''' Konfiguration des Testprozesses (sonst steht sie in Web.config).
 ''' </summary>

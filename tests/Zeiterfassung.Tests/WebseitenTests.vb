@@ -1,5 +1,5 @@
 ''' <summary>
-''' J26: die Seiten im Host der Webanwendung (start.sh) als eigener Prozess, auf einer Kopie der
+''' Die Seiten im Host der Webanwendung (start.sh) als eigener Prozess, auf einer Kopie der
 ''' Seite, deren dbconnection auf die Testdatenbank zeigt (eine Seite im Testprozess stellt dessen
 ''' Konfiguration auf die der Webanwendung um).
 ''' </summary>
