@@ -27,6 +27,15 @@ Partial Public Class Login
         End If
     End Sub
 
+    ''' <summary>BenutzerID des angemeldeten Namens, unter denselben Bedingungen wie in CheckUser.</summary>
+    Public Shared Function BenutzeridVon(winusername As String) As String
+        Using con As New SqlConnection(System.Configuration.ConfigurationManager.ConnectionStrings("dbconnection").ConnectionString), cmd As New SqlCommand("SELECT BenutzerID FROM mitarbeiter WHERE BenutzerID > 0 AND winusername = @name;", con)
+            cmd.Parameters.AddWithValue("@name", winusername)
+            con.Open()
+            Return Convert.ToString(cmd.ExecuteScalar())
+        End Using
+    End Function
+
     Protected Function CheckUser() As Boolean
 
         If Maincontainer.service.consumer Is Nothing Then Return False
@@ -47,9 +56,6 @@ Partial Public Class Login
                 Dim entry() As String = userList.Item(al).ToArray
 
                 If (entry(1) IsNot Nothing) And (entry(0) = UserName.Text) And (entry(1) = Password.Text) Then
-
-                    SOAPHeaderService.Benutzerid = CInt(benutzerDt.Rows(al).Item("benutzerID"))
-                    SOAPHeaderService.Benutzerid = CInt(benutzerDt.Rows(al).Item("benutzerID"))
 
                     Return True
                 End If

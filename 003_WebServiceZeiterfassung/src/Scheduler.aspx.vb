@@ -13,12 +13,7 @@ Partial Public Class Scheduler
         ' Set on every request, so the view opens at the current server time.
         ASPxScheduler1.Start = Now
         ' Termine des angemeldeten Mitarbeiters
-        Dim benutzerid As String
-        Using con As New SqlConnection(CarsSchedulingDataSource.ConnectionString), cmd As New SqlCommand("SELECT BenutzerID FROM mitarbeiter WHERE BenutzerID > 0 AND winusername = @name;", con)
-            cmd.Parameters.AddWithValue("@name", User.Identity.Name)
-            con.Open()
-            benutzerid = Convert.ToString(cmd.ExecuteScalar())
-        End Using
+        Dim benutzerid As String = Login.BenutzeridVon(User.Identity.Name)
         CarsSchedulingDataSource.SelectParameters("BenutzerID").DefaultValue = benutzerid
         CarsSchedulingDataSource.InsertParameters("BenutzerID").DefaultValue = benutzerid
     End Sub
