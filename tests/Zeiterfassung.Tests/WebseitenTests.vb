@@ -30,14 +30,31 @@ Public Class WebseitenTests
         Using r As New StreamReader(antwort.GetResponseStream()) : Return r.ReadToEnd() : End Using
     End Function
 
+    Private Shared Function VersteckteFelder(seite As String) As Dictionary(Of String, String)
+        Return Regex.Matches(seite, "<input type=""hidden"" name=""([^""]+)"" id=""[^""]*"" value=""([^""]*)""").Cast(Of Match).ToDictionary(Function(m) m.Groups(1).Value, Function(m) WebUtility.HtmlDecode(m.Groups(2).Value))
+    End Function
+
+    Private Shared Function Absenden(url As String, cookies As CookieContainer, felder As Dictionary(Of String, String)) As HttpWebResponse
+        Return Abrufen(url, cookies, String.Join("&", felder.Select(Function(f) f.Key & "=" & Uri.EscapeDataString(f.Value))))
+    End Function
+
     ''' <summary>Das Anmeldeformular wie ein Browser absenden: versteckte Felder der Seite, Name, Passwort, Knopf.</summary>
     Private Shared Function Anmelden(basis As String, cookies As CookieContainer, benutzer As String, passwort As String) As HttpWebResponse
         Dim seite = Text(Abrufen(basis & "Login.aspx", cookies))
-        Dim felder = Regex.Matches(seite, "<input type=""hidden"" name=""([^""]+)"" id=""[^""]*"" value=""([^""]*)""").Cast(Of Match).ToDictionary(Function(m) m.Groups(1).Value, Function(m) WebUtility.HtmlDecode(m.Groups(2).Value))
+        Dim felder = VersteckteFelder(seite)
         For Each feld In {"UserName=" & benutzer, "Password=" & passwort, "LoginButton=Anmelden"}
             felder(Regex.Match(seite, "name=""([^""]*\$" & feld.Split("="c)(0) & ")""").Groups(1).Value) = feld.Split("="c)(1)
         Next
-        Return Abrufen(basis & "Login.aspx", cookies, String.Join("&", felder.Select(Function(f) f.Key & "=" & Uri.EscapeDataString(f.Value))))
+        Return Absenden(basis & "Login.aspx", cookies, felder)
+    End Function
+
+    ''' <summary>Die Seite abrufen und wie ein Browser zurücksenden, ausgelöst vom Steuerelement ziel (leer: ohne Auslöser).</summary>
+    Private Shared Function Zuruecksenden(url As String, cookies As CookieContainer, ziel As String, argument As String) As HttpWebResponse
+        Dim seite = Text(Abrufen(url, cookies))
+        Dim felder = VersteckteFelder(seite)
+        felder("__EVENTTARGET") = If(ziel = "", "", Regex.Match(seite, "[\w$]*\$" & ziel).Value)
+        felder("__EVENTARGUMENT") = argument
+        Return Absenden(url, cookies, felder)
     End Function
 
     <Fact>
@@ -83,6 +100,10 @@ Public Class WebseitenTests
             Dim kalender = Text(Abrufen(basis & "Scheduler.aspx", cookies))
             Assert.Contains("<td>Webtermin</td>", kalender)
             Assert.DoesNotContain("<td>Kaitermin</td>", kalender)
+            ' Ebenso fragt die Auswertung der ersten Sitzung deren Einträge ab.
+            Zuruecksenden(basis & "Default.aspx", cookies, "DashboardListe", "0").Close()
+            Zuruecksenden(basis & "WebForm1.aspx", cookies, "", "").Close()
+            Assert.Contains("stempel.BenutzerID = 2601 ", File.ReadAllText(Path.Combine(seite, "App_Data", "Auswertungen", "Einzelnachweis.xml")))
         Finally
             ' start.sh wird zu nginx; dessen Kinder sind fastcgi-mono-server4 und die nginx-Arbeiter.
             Dim kinder = Process.Start(New ProcessStartInfo("pgrep", $"-P {host.Id}") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
