@@ -9,11 +9,6 @@ Partial Public Class Login
 
     Protected Sub LoginButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LoginButton.Click
 
-        Dim usercred As New UserCredentials
-        usercred.userName = UserName.Text
-        usercred.password = Password.Text
-        Maincontainer.service.consumer = usercred
-
         If CheckUser() = True Then
             FormsAuthentication.RedirectFromLoginPage(UserName.Text, RememberMe.Checked)
         Else
@@ -37,8 +32,6 @@ Partial Public Class Login
     End Function
 
     Protected Function CheckUser() As Boolean
-
-        If Maincontainer.service.consumer Is Nothing Then Return False
 
         Dim sqlstr As String = String.Format("SELECT winusername,passwort,benutzerID FROM mitarbeiter WHERE BenutzerID > 0 AND winusername = '{0}';", Replace(UserName.Text, "'", "''"))
         Dim sqlconnstr As String = System.Configuration.ConfigurationManager.ConnectionStrings("dbconnection").ConnectionString
