@@ -77,6 +77,7 @@ Public Class AddZeitprofil
             Catch ex As Exception
                 log.Error(ex.Message, ex)
                 MasterConnection.Close()
+                XtraMessageBox.Show("Beim Ändern des Zeitprofils ist ein Fehler aufgetreten.", MyBase.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             ' Reloading also runs after a failed update, so unsaved edits are dropped and the form
             ' shows what the database holds.

@@ -313,10 +313,9 @@ Public Class Einstellungen
                     txtUrlaubLetztesJahr.Text = 0
                 End If
             Else
-                ' With carry-over off, both fields read 0. The leftover-allowance handler ignores
-                ' the change while the setting is off.
+                ' With carry-over off, the leftover reads 0. Last year's allowance is bound to the
+                ' row and keeps its stored value.
                 txtUrlaubLetztesJahr.Text = 0
-                txtUrlaubLetztesJahrGesamt2.Text = 0
             End If
 
         Catch ex As Exception
@@ -411,6 +410,7 @@ Public Class Einstellungen
             Catch ex As Exception
                 log.Error(ex.Message, ex)
                 myConn.Close()
+                XtraMessageBox.Show("Beim Speichern der Änderungen ist ein Fehler aufgetreten.", ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
     End Sub

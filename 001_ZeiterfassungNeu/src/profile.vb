@@ -316,11 +316,12 @@ Public Class profile
 
 #Region "Functions"
     Private Sub RemoveSelectedWeekends()
+        ' Without a selected range there is nothing to filter.
+        If DateNavigator1.SelectedRanges.Count = 0 Then Exit Sub
         ' Batches the AddSelection calls. EndUpdate must follow on every path, or the navigator
         ' stays frozen.
         DateNavigator1.BeginUpdate()
         ' Only the first selected range is filtered. The copy keeps its bounds after RemoveAt(0).
-        ' At least one range must be selected.
         Dim displayRanges As List(Of DateRange) = DateNavigator1.SelectedRanges.ToList()
         DateNavigator1.SelectedRanges.RemoveAt(0)
         Dim date0 As DateTime = displayRanges(0).StartDate

@@ -44,6 +44,21 @@ Public Class AdministrationTests
             Assert.Equal("0", AppconfigHelper.ReadConfigValue("EintraegeLöschen"))
             Assert.Equal("True", AppconfigHelper.ReadConfigValue("Heilige Drei Könige"))
             Assert.Equal("28", frm.txtUrlaubRest.Text)
+            ' Ohne Vorjahresurlaub zeigt das Feld 0, der gespeicherte Anspruch des Vorjahres bleibt.
+            AppconfigHelper.WriteConfigValue("Vorjahresurlaub", "0")
+            Testdatenbank.Ausfuehren("UPDATE Mitarbeiter SET urlaubvorjahr = 5 WHERE Vorname = 'Erika';", Nothing)
+            Using ohne As New Einstellungen()
+                ohne.Show()
+                ohne.ListBoxControl1.SelectedIndex = ohne.ListBoxControl1.FindStringExact("Erika Muster")
+                ohne.ValidateChildren()
+                ohne.btnSave.PerformClick()
+                ' Eine schon vergebene Kartennummer lässt das Speichern scheitern.
+                ohne.txtKartennummer.Text = "1" : ohne.ValidateChildren()
+                ohne.btnSave.PerformClick()
+            End Using
+            AppconfigHelper.WriteConfigValue("Vorjahresurlaub", "1")
+            Assert.Contains("Beim Speichern der Änderungen ist ein Fehler aufgetreten.", d.Meldungen)
+            Assert.Equal(5, Zahl("SELECT urlaubvorjahr FROM Mitarbeiter WHERE Vorname = 'Erika';"))
 
             frm.btnChangePW.PerformClick()
             Assert.Equal("neu", Crypting.Entschlüsseln(CStr(Testdatenbank.Wert("SELECT passwort FROM Mitarbeiter WHERE Vorname = 'Erika';")), "SYRINEX-Zeiterfassung"))
@@ -206,12 +221,17 @@ Public Class AdministrationTests
                                                   a.SimpleButton1.PerformClick()
                                                   a.TextEdit1.Text = "Spätdienst" : a.SimpleButton2.PerformClick()
                                                   a.ListBoxControl1.SelectedIndex = 1 : a.SimpleButton3.PerformClick()
+                                                  ' Zwischenzeitlich anderswo geändert: das Ändern scheitert und wird gemeldet.
+                                                  Testdatenbank.Ausfuehren("UPDATE Zeitprofile SET farbe = 1;", Nothing)
+                                                  a.TextEdit1.Text = "Nachtdienst" : a.ValidateChildren()
+                                                  a.SimpleButton1.PerformClick()
                                                   f.Close()
                                               End If
                                           End Sub)), frm As New profile()
                 frm.Show()
                 frm.SimpleButton1.PerformClick()
                 Assert.Equal("Frühdienst", Testdatenbank.Wert("SELECT Bezeichnung FROM Zeitprofile;"))
+                Assert.Contains("Beim Ändern des Zeitprofils ist ein Fehler aufgetreten.", d.Meldungen)
                 Assert.DoesNotContain("Operation fehlgeschlagen. Beim Löschen des Zeitprofils ist ein Fehler aufgetreten.", d.Meldungen)
                 Assert.Equal("06:00:00", frm.LabelControl1.Text)
                 frm.lstMitarbeiter.SelectedIndex = frm.lstMitarbeiter.ItemCount - 1
@@ -236,6 +256,14 @@ Public Class AdministrationTests
                 frm.DateNavigator1.SelectedRanges.Add(New DevExpress.XtraEditors.Controls.DateRange(montag, montag.AddDays(7)))
                 frm.SimpleButton3.PerformClick()
                 Assert.Equal(5, Zahl("SELECT COUNT(*) FROM Zeitprofil_zuordnung WHERE mitarbeiterID = 70;"))
+                ' Nur ein Samstag gewählt: der Filter lässt keinen Tag übrig, erneutes Einschalten filtert nichts mehr.
+                frm.CheckEdit1.Checked = False
+                frm.DateNavigator1.SelectedRanges.Clear()
+                frm.DateNavigator1.SelectedRanges.Add(New DevExpress.XtraEditors.Controls.DateRange(montag.AddDays(5), montag.AddDays(6)))
+                frm.CheckEdit1.Checked = True
+                frm.CheckEdit1.Checked = False
+                frm.CheckEdit1.Checked = True
+                Assert.Equal(0, frm.DateNavigator1.SelectedRanges.Count)
             End Using
         Finally
             Testdatenbank.Ausfuehren("DELETE FROM Zeitprofil_zuordnung; DELETE FROM Zeitprofile; DELETE FROM Mitarbeiter WHERE BenutzerID = 70;", Nothing)
