@@ -284,9 +284,7 @@ Partial Public Class Zeiterfassung
         log.Debug("Start fillDataUrlaubScheduler()")
         Dim dt As DataTable = sql.SqlDt(query, constring, dbart, parameter)
 
-        ' The storage is refilled only when the row count differs from the appointment count. A
-        ' result with the same count but different rows leaves the old appointments on screen.
-        If SchedulerControl2.Storage.Appointments.Count <> dt.Rows.Count Then
+        ' The storage is refilled on every call, so changed rows show even when their count stays.
             SchedulerControl2.Storage.Appointments.Clear()
             If dt.Rows.Count > 0 Then
                 Dim applist As List(Of Appointment) = New List(Of Appointment)
@@ -373,7 +371,6 @@ Partial Public Class Zeiterfassung
                 Next
                 SchedulerControl2.Storage.Appointments.AddRange(applist.ToArray())
             End If
-        End If
         log.Debug("Ende fillDataUrlaubScheduler()")
     End Sub
 

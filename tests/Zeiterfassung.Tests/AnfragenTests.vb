@@ -57,7 +57,11 @@ Public Class AnfragenTests
     Public Sub AdminBestaetigtDieGanzeKette()
         Antrag(303, "Willi", #3/10/2031#)
         Testdatenbank.Mitarbeiter(311, "Anna", "x", 0)
-        Aktion(311, "Willi", "Bestätigen", Sub(f) Assert.Contains("Willi Muster", f.GridView2.GetRowCellValue(f.GridView2.RowCount - 1, "Name")))
+        Aktion(311, "Willi", "Bestätigen", Sub(f)
+                                               Assert.Contains("Willi Muster", f.GridView2.GetRowCellValue(f.GridView2.RowCount - 1, "Name"))
+                                               ' Der Urlaubskalender zeigt die Kette danach als sichtbar, obwohl die Zahl der Einträge gleich bleibt.
+                                               Assert.Equal({"True", "True", "True"}, f.SchedulerControl2.Storage.Appointments.Items.Where(Function(a) CInt(a.ResourceId) = 303).Select(Function(a) a.Location))
+                                           End Sub)
         Assert.Equal("1/True,1/True,1/True", Status(303))
     End Sub
 
