@@ -244,7 +244,12 @@ Public Class Anmeldung
             'vorhandene Benutzernamen aus Datenbank löschen und LDAP-Benutzer hinzufügen
             SplashScreenManager.ShowForm(Me, GetType(WaitForm1), False, False, False)
             ComboBoxEdit1.Properties.Items.Clear()
-            ComboBoxEdit1.Properties.Items.AddRange(HoleLDAPBenutzer())
+            Try
+                ComboBoxEdit1.Properties.Items.AddRange(HoleLDAPBenutzer())
+            Catch ex As Exception
+                log.Error(ex.Message, ex)
+                XtraMessageBox.Show("Die Benutzer der Domäne konnten nicht geladen werden.", Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
             SplashScreenManager.CloseForm()
         Else
             'vorhandene Benutzernamen löschen und Benutzer aus der Datenbank hinzufügen

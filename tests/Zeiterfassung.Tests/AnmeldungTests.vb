@@ -67,6 +67,19 @@ Public Class AnmeldungTests
     Public Sub DomaenenkontoMeldetSichUeberLdapAn()
         Testdatenbank.Mitarbeiter(14, "Max", Nothing, winusername:="mmuster")
         Dim meldungen As New List(Of String)
+        ' Ist die Domäne nicht erreichbar (keine Kontendatei), meldet das Anhaken den Fehler und schließt das Wartefenster.
+        Dim konten = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "accounts.txt")
+        File.Move(konten, konten & ".weg")
+        Try
+            Using d As New Dialoge(Behandeln), frm As New Anmeldung()
+                frm.Show()
+                frm.CheckEdit1.Checked = True
+                Assert.Contains("Die Benutzer der Domäne konnten nicht geladen werden.", d.Meldungen)
+                Assert.Empty(Application.OpenForms.OfType(Of WaitForm1)())
+            End Using
+        Finally
+            File.Move(konten & ".weg", konten)
+        End Try
         Assert.Null(Anmelden("mmuster", "falsch", meldungen, True))
         Assert.Contains("Der Benutzer oder das Passwort ist nicht korrekt.", meldungen)
         Assert.EndsWith(" *** TESTVERSION ***", Anmelden("mmuster", "Passwort1", meldungen, True, Sub(frm) Assert.True(frm.ComboBoxEdit1.Properties.Items.Contains("mmuster"))))
