@@ -104,6 +104,7 @@ Public Class cl_installation
                             benendet = True
                         End If
                     Loop
+                    If proz2.ExitCode <> 0 AndAlso proz2.ExitCode <> 3010 AndAlso proz2.ExitCode <> 1641 Then Throw New Exception("msiexec endete mit Fehlercode " & proz2.ExitCode)
                     cl_datei.WriteFile(Date.Now & ":   " & "Installation Codemeter war erfolgreich")
                     label_ausgabe(sender, "Installation von " & labeltext & " war erfolgreich", Color.Green)
 
@@ -233,7 +234,9 @@ Public Class cl_installation
 
 
                 Dim benendet As Boolean = False
+                proz.StandardOutput.ReadToEnd()
                 proz.WaitForExit()
+                If proz.ExitCode <> 0 AndAlso proz.ExitCode <> 3010 AndAlso proz.ExitCode <> 1641 Then Throw New Exception(pfad & " endete mit Fehlercode " & proz.ExitCode)
                 Application.DoEvents()
                 If label_ausgabe1 = True Then
                     bgw.ReportProgress(2, Dateiname)

@@ -16,8 +16,21 @@ Public Class InstallerTests
         Assert.Equal({"Installation von CodeMeter Runtime  war erfolgreich|Green", "Installation von Microsoft SQL Server  war erfolgreich|Green"}, Installieren())
         ' Der Wächter Fehlschlag gehört zu einer laufenden Installation.
         Assert.False(Global.DBInstaller.My.MyProject.Forms.Fehlschlag.Timer1.Enabled)
-        ' Ohne msiexec auf dem PATH lässt sich kein Installer starten.
+        ' Ein msiexec, das mehr ausgibt, als die Pipe fasst, läuft trotzdem zu Ende. Bleibt seine Ausgabe
+        ' ungelesen, hängt es; nach 20 s gibt es mit Fehler auf, damit der Test nicht ewig wartet.
         Dim pfad = Environment.GetEnvironmentVariable("PATH")
+        File.WriteAllText(Path.Combine(ordner, "msiexec"), "#!/bin/sh" & vbLf & "head -c 300000 /dev/zero | timeout 20 tr '\0' x" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(ordner, "msiexec")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", ordner & ":" & pfad)
+        Try
+            Assert.Equal({"Installation von CodeMeter Runtime  war erfolgreich|Green", "Installation von Microsoft SQL Server  war erfolgreich|Green"}, Installieren())
+        Finally
+            Environment.SetEnvironmentVariable("PATH", pfad)
+        End Try
+        ' Fehlt das Paket, endet msiexec mit Fehlercode 1619 (unter Linux 83): die Installation ist fehlgeschlagen.
+        File.Delete(Path.Combine(ordner, "SQL", "SQLServer2012.msi"))
+        Assert.Equal({"Installation von CodeMeter Runtime  war erfolgreich|Green", "Microsoft SQL Server Installation Fehlgeschlagen|Red"}, Installieren())
+        ' Ohne msiexec auf dem PATH lässt sich kein Installer starten.
         Environment.SetEnvironmentVariable("PATH", "/nirgends")
         Try
             Assert.Equal({"Microsoft SQL Server Installation Fehlgeschlagen|Red"}, Installieren())
@@ -27,6 +40,7 @@ Public Class InstallerTests
         Dim text = File.ReadAllText(log)
         Assert.Contains("Installation Codemeter war erfolgreich", text)
         Assert.Contains("SQL Server  Installation ist fehlgeschlagen", text)
+        Assert.Contains("SQL Server  Installation ist fehlgeschlagen msiexec endete mit Fehlercode", text)
         Assert.Contains("Installation beendet", text)
         Directory.Delete(ordner, True)
     End Sub
