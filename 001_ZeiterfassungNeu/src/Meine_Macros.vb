@@ -34,6 +34,8 @@ Public Class Meine_Macros
         'aktions-ListBox leeren
 
         ListBoxControl1.Items.Clear()
+        ' Nothing is selected after refilling, so there is nothing to delete yet.
+        SimpleButton3.Enabled = False
 
         'Liste deklarieren
 
@@ -164,7 +166,7 @@ Public Class Meine_Macros
 
                 'wenn Maroc nicht gefunden wird
                 LayoutControlGroup1.Enabled = False
-                SimpleButton3.Enabled = True
+                SimpleButton3.Enabled = False
             End If
         End If
     End Sub
@@ -305,13 +307,14 @@ Public Class Meine_Macros
                 ' saved again. The saved name "ProductName - name" is what FillMacroForm filters
                 ' on.
                 oTask.Save(String.Format("{1} - {0}", Trim(TextEdit1.Text), ProductName))
+                DevExpress.XtraEditors.XtraMessageBox.Show("Das Macro wurde erfolgreich geändert.", ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
                 log.Error(ex.Message, ex)
+                XtraMessageBox.Show("Das Macro konnte nicht gespeichert werden.", ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             oTask.Close()
 
             act.Dispose()
-            DevExpress.XtraEditors.XtraMessageBox.Show("Das Macro wurde erfolgreich geändert.", ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             ' Refilling clears the list, so the edited macro has to be selected again.
             FillMacroForm()
         Else
@@ -320,9 +323,9 @@ Public Class Meine_Macros
     End Sub
 
     Private Function CheckObjects() As Boolean
-        ' All fields must be filled: name, user name, password, a start time and at least one
-        ' weekday. All conditions are evaluated because And does not short-circuit.
-        If (TextEdit1.Text <> Nothing And txtUsername.Text <> Nothing And txtPassword.Text <> Nothing And CInt(LookUpEdit1.EditValue) >= 0 And TimeEdit1.EditValue <> Nothing And CheckedListBoxControl1.CheckedItemsCount > 0) Then
+        ' All fields must be filled: name, user name, password, a status, a start time and at
+        ' least one weekday. All conditions are evaluated because And does not short-circuit.
+        If (TextEdit1.Text <> Nothing And txtUsername.Text <> Nothing And txtPassword.Text <> Nothing And LookUpEdit1.EditValue IsNot Nothing And CInt(LookUpEdit1.EditValue) >= 0 And TimeEdit1.EditValue <> Nothing And CheckedListBoxControl1.CheckedItemsCount > 0) Then
             Return True
         Else
             Return False

@@ -7,6 +7,8 @@ Public Class MacrosTests
     Public Sub MacroAnlegenZeigenAendernLoeschen()
         Dim name = "SYRINEX-Zeiterfassung - Test " & Testdatenbank.Name
         Dim gezeigt As New List(Of String), geaendert As New List(Of String), befehl = "", nachLoeschen As List(Of String) = Nothing
+        ' Ob "Macro löschen" ohne gewähltes Macro bedienbar ist: beim Öffnen, nach Abwählen, nach dem Löschen.
+        Dim loeschenAn As New List(Of Boolean), meldungen As List(Of String) = Nothing
         Using d As New Dialoge(Dialoge.Einmal(Sub(f)
                                                   If TypeOf f Is Einführung Then f.Close()
                                                   Dim t = TryCast(f, Tasks)
@@ -23,6 +25,7 @@ Public Class MacrosTests
                                                   End If
                                                   Dim m = TryCast(f, Meine_Macros)
                                                   If m IsNot Nothing Then
+                                                      loeschenAn.Add(m.SimpleButton3.Enabled)
                                                       m.ListBoxControl1.SelectedItem = name
                                                       Dim zeigen = Sub(ziel As List(Of String)) ziel.AddRange({m.TextEdit1.Text, CStr(m.LookUpEdit1.EditValue), m.TimeEdit1.Time.ToString("HH:mm"), m.TimeEdit2.Time.ToString("HH:mm"), CStr(m.CheckEdit1.Checked),
                                                                                                                String.Join(",", m.CheckedListBoxControl1.CheckedItems.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) i.Description.ToString()))})
@@ -31,12 +34,26 @@ Public Class MacrosTests
                                                       m.CheckedListBoxControl1.Items(4).CheckState = CheckState.Unchecked
                                                       m.TimeEdit2.Time = Date.Today.AddHours(17)
                                                       m.txtPassword.Text = "geheim"
+                                                      ' Ohne Status speichern: die Meldung "lückenlos".
+                                                      m.LookUpEdit1.EditValue = Nothing
+                                                      m.SimpleButton1.PerformClick()
+                                                      m.LookUpEdit1.EditValue = 3
                                                       m.SimpleButton1.PerformClick()
                                                       m.ListBoxControl1.SelectedItem = name
                                                       zeigen(geaendert)
                                                       befehl = New TaskScheduler.ScheduledTasks().OpenTask(name).Parameters
+                                                      m.ListBoxControl1.SelectedIndex = -1
+                                                      loeschenAn.Add(m.SimpleButton3.Enabled)
+                                                      m.ListBoxControl1.SelectedItem = name
                                                       m.SimpleButton3.PerformClick()
                                                       nachLoeschen = m.ListBoxControl1.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToList()
+                                                      loeschenAn.Add(m.SimpleButton3.Enabled)
+                                                      ' Neu anlegen (wie oben) und unter einem Namen speichern, den der Aufgabenplaner nicht speichern kann.
+                                                      m.SimpleButton2.PerformClick()
+                                                      m.ListBoxControl1.SelectedItem = name
+                                                      m.TextEdit1.Text = "Test/" & Testdatenbank.Name
+                                                      m.SimpleButton1.PerformClick()
+                                                      meldungen = d.Meldungen.ToList()
                                                       m.Close()
                                                   End If
                                               End Sub))
@@ -49,5 +66,9 @@ Public Class MacrosTests
         Assert.Contains("' 07:30:00:00',3,1,1,", befehl)
         Assert.Contains("' 17:00:00:00');", befehl)
         Assert.DoesNotContain(name, nachLoeschen)
+        Assert.Equal({False, False, False}, loeschenAn)
+        Assert.Contains("Das Macro kann nicht erstellt werden. Bitte füllen Sie die Form lückenlos aus, um ein Macro erfolgreich zu erstellen.", meldungen)
+        ' Nach dem misslungenen Speichern die Fehlermeldung und keine Erfolgsmeldung.
+        Assert.Equal("Das Macro konnte nicht gespeichert werden.", meldungen.Last())
     End Sub
 End Class
