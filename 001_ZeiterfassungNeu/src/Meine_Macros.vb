@@ -34,7 +34,8 @@ Public Class Meine_Macros
         'aktions-ListBox leeren
 
         ListBoxControl1.Items.Clear()
-        ' Nothing is selected after refilling, so there is nothing to delete yet.
+        ' Nothing is selected after refilling, so there is nothing to edit or delete yet.
+        LayoutControlGroup1.Enabled = False
         SimpleButton3.Enabled = False
 
         'Liste deklarieren

@@ -48,6 +48,8 @@ Public Class MacrosTests
                                                       m.SimpleButton3.PerformClick()
                                                       nachLoeschen = m.ListBoxControl1.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToList()
                                                       loeschenAn.Add(m.SimpleButton3.Enabled)
+                                                      ' Speichern ohne gewähltes Macro bleibt ohne Wirkung.
+                                                      m.SimpleButton1.PerformClick()
                                                       ' Neu anlegen (wie oben) und unter einem Namen speichern, den der Aufgabenplaner nicht speichern kann.
                                                       m.SimpleButton2.PerformClick()
                                                       m.ListBoxControl1.SelectedItem = name
