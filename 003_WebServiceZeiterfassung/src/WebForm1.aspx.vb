@@ -37,31 +37,34 @@ Public Class WebForm1
             ASPxDashboardViewer1.DashboardSource = Nothing
             Dim benutzerid As String = Login.BenutzeridVon(User.Identity.Name)
             Dim doc As New XmlDocument()
+            ' Jeder Benutzer schreibt seine Abfrage in eine eigene Datei (die Vorlagen bleiben unverändert), damit der Viewer nicht die eines anderen liest.
+            Dim ordner As String = "~/App_Data/Auswertungen/" & benutzerid & "/"
+            IO.Directory.CreateDirectory(Server.MapPath(ordner))
 
             Select Case Maincontainer.activedashboard
                 Case "Einzelnachweis"
                     doc.Load(Server.MapPath("~/App_Data/Auswertungen/Einzelnachweis.xml"))
                     doc.SelectSingleNode("//DataProvider/@Sql").Value = String.Format("SELECT CONVERT(VARCHAR(8),DATEADD(SECOND, DATEDIFF(SECOND, stempel.Datum, ISNULL(stempel.Datum_End,GETDATE())), 0), 114) AS Stempelzeit, stempel.Datum as Datum,ISNULL(stempel.Datum_End,GETDATE()) AS Datum_End,mitarbeiter.Vorname AS Vorname,mitarbeiter.Nachname AS Nachname,grund.Bezeichnung AS Bezeichnung FROM dbo.stempel stempel LEFT JOIN dbo.mitarbeiter mitarbeiter ON (mitarbeiter.BenutzerID = stempel.BenutzerID) LEFT JOIN dbo.grund grund ON (grund.ID = stempel.Grund) WHERE stempel.status != 2 AND stempel.sichtbar = 1 AND mitarbeiter.Aktiv = 1 AND stempel.Datum < ISNULL(stempel.Datum_End,GETDATE()) AND stempel.BenutzerID = {0} AND stempel.Datum BETWEEN '{1}' AND '{2}';", benutzerid, ASPxDateEdit1.Date.ToString("dd.MM.yyyy") & " 00:00:00", ASPxDateEdit3.Date.ToString("dd.MM.yyyy") & " 23:59:59")
-                    doc.Save(Server.MapPath("~/App_Data/Auswertungen/Einzelnachweis.xml"))
-                    ASPxDashboardViewer1.DashboardSource = "~/App_Data/Auswertungen/Einzelnachweis.xml"
+                    doc.Save(Server.MapPath(ordner & "Einzelnachweis.xml"))
+                    ASPxDashboardViewer1.DashboardSource = ordner & "Einzelnachweis.xml"
                 Case "Diagramm"
                     doc.Load(Server.MapPath("~/App_Data/Auswertungen/einfache Stempelauswertung.xml"))
                     Dim nodes As XmlNodeList = doc.SelectNodes("//DataProvider/@Sql")
 
                     nodes(0).Value = String.Format("SELECT stempel.Datum AS Datum, stempel.Grund AS Grund, stempel.geaendert AS geaendert,stempel.Notiz AS Notiz, ISNULL(stempel.Datum_End,GETDATE()) AS Datum_End, mitarbeiter.Vorname AS mitarbeiter_Vorname, mitarbeiter.Nachname AS mitarbeiter_Nachname, mitarbeiter.Aktiv AS Aktiv,stempel.Datum_End - stempel.Datum AS Zeitspanne,ISNULL(grund.Bezeichnung,'Ein-/Ausgestempelt') AS Bezeichnung FROM dbo.stempel stempel LEFT JOIN dbo.mitarbeiter mitarbeiter ON (mitarbeiter.BenutzerID = stempel.BenutzerID) LEFT JOIN dbo.grund grund ON (grund.ID = stempel.grund) WHERE stempel.status != 2 AND stempel.sichtbar = 1 AND stempel.BenutzerID ={0} AND stempel.Datum < ISNULL(stempel.Datum_End,GETDATE()) AND stempel.Datum BETWEEN '{1}' AND '{2}'", benutzerid, ASPxDateEdit1.Date.ToString("dd.MM.yyyy") & " 00:00:00", ASPxDateEdit3.Date.ToString("dd.MM.yyyy") & " 23:59:59")
                     nodes(1).Value = String.Format("SELECT stempel.Datum AS Datum, stempel.Grund AS Grund, stempel.geaendert AS geaendert,stempel.Notiz AS Notiz, ISNULL(stempel.Datum_End,GETDATE()) AS Datum_End, mitarbeiter.Vorname AS mitarbeiter_Vorname, mitarbeiter.Nachname AS mitarbeiter_Nachname, mitarbeiter.Aktiv AS Aktiv,stempel.Datum_End - stempel.Datum AS Zeitspanne,ISNULL(grund.Bezeichnung,'Ein-/Ausgestempelt') AS Bezeichnung FROM stempel stempel LEFT JOIN dbo.mitarbeiter mitarbeiter ON (mitarbeiter.BenutzerID = stempel.BenutzerID) LEFT JOIN dbo.grund grund ON (grund.ID = stempel.grund) WHERE stempel.status != 2 AND stempel.sichtbar = 1 AND stempel.BenutzerID ={0} AND stempel.Datum < ISNULL(stempel.Datum_End,GETDATE()) AND stempel.Datum BETWEEN '{1}' AND '{2}' AND (stempel.grund IS NULL OR stempel.grund = 0)", benutzerid, ASPxDateEdit1.Date.ToString("dd.MM.yyyy") & " 00:00:00", ASPxDateEdit3.Date.ToString("dd.MM.yyyy") & " 23:59:59")
-                    doc.Save(Server.MapPath("~/App_Data/Auswertungen/einfache Stempelauswertung.xml"))
-                    ASPxDashboardViewer1.DashboardSource = "~/App_Data/Auswertungen/einfache Stempelauswertung.xml"
+                    doc.Save(Server.MapPath(ordner & "einfache Stempelauswertung.xml"))
+                    ASPxDashboardViewer1.DashboardSource = ordner & "einfache Stempelauswertung.xml"
                 Case "Tabelle"
                     doc.Load(Server.MapPath("~/App_Data/Auswertungen/Stempelauswertung-Tabelle 2.xml"))
                     doc.SelectSingleNode("//DataProvider/@Sql").Value = String.Format("SELECT CONVERT(VARCHAR(8),DATEADD(SECOND, DATEDIFF(SECOND, stempel.Datum, stempel.datum_End), 0), 114) AS Stempelzeit, stempel.Datum as Datum,ISNULL(stempel.Datum_End,GETDATE()) AS Datum_End,mitarbeiter.Vorname AS Vorname,mitarbeiter.Nachname AS Nachname,grund.Bezeichnung AS Bezeichnung FROM dbo.stempel stempel LEFT JOIN dbo.mitarbeiter mitarbeiter ON (mitarbeiter.BenutzerID = stempel.BenutzerID) LEFT JOIN dbo.grund grund ON (grund.ID = stempel.Grund) WHERE stempel.status != 2 AND stempel.sichtbar = 1 AND mitarbeiter.Aktiv = 1 AND stempel.BenutzerID = {0} AND stempel.Datum < ISNULL(stempel.Datum_End,GETDATE()) AND stempel.Datum BETWEEN '{1}' AND '{2}';", benutzerid, ASPxDateEdit1.Date.ToString("dd.MM.yyyy") & " 00:00:00", ASPxDateEdit3.Date.ToString("dd.MM.yyyy") & " 23:59:59")
-                    doc.Save(Server.MapPath("~/App_Data/Auswertungen/Stempelauswertung-Tabelle 2.xml"))
-                    ASPxDashboardViewer1.DashboardSource = "~/App_Data/Auswertungen/Stempelauswertung-Tabelle 2.xml"
+                    doc.Save(Server.MapPath(ordner & "Stempelauswertung-Tabelle 2.xml"))
+                    ASPxDashboardViewer1.DashboardSource = ordner & "Stempelauswertung-Tabelle 2.xml"
                 Case "Urlaubs- und Krankheits-Tage"
                     doc.Load(Server.MapPath("~/App_Data/Auswertungen/Urlaubs- und Krankheits-Tage.xml"))
                     doc.SelectSingleNode("//DataProvider/@Sql").Value = String.Format("SELECT CONVERT(VARCHAR(8),DATEADD(SECOND, DATEDIFF(SECOND, stempel.Datum, ISNULL(stempel.Datum_End,GETDATE())), 0), 114) AS Stempelzeit, stempel.Datum as Datum,ISNULL(stempel.Datum_End,GETDATE()) AS Datum_End,mitarbeiter.Vorname AS Vorname,mitarbeiter.Nachname AS Nachname,grund.Bezeichnung AS Bezeichnung FROM dbo.stempel stempel LEFT JOIN dbo.mitarbeiter mitarbeiter ON (mitarbeiter.BenutzerID = stempel.BenutzerID) LEFT JOIN dbo.grund grund ON (grund.ID = stempel.Grund) WHERE stempel.status != 2 AND stempel.sichtbar = 1 AND mitarbeiter.Aktiv = 1 AND stempel.Datum < ISNULL(stempel.Datum_End,GETDATE()) AND stempel.BenutzerID = {0} AND stempel.Datum BETWEEN '{1}' AND '{2}';", benutzerid, ASPxDateEdit1.Date.ToString("dd.MM.yyyy") & " 00:00:00", ASPxDateEdit3.Date.ToString("dd.MM.yyyy") & " 23:59:59")
-                    doc.Save(Server.MapPath("~/App_Data/Auswertungen/Urlaubs- und Krankheits-Tage.xml"))
-                    ASPxDashboardViewer1.DashboardSource = "~/App_Data/Auswertungen/Urlaubs- und Krankheits-Tage.xml"
+                    doc.Save(Server.MapPath(ordner & "Urlaubs- und Krankheits-Tage.xml"))
+                    ASPxDashboardViewer1.DashboardSource = ordner & "Urlaubs- und Krankheits-Tage.xml"
 
             End Select
 

@@ -57,6 +57,15 @@ Public Class WebseitenTests
         Return Absenden(url, cookies, felder)
     End Function
 
+    ''' <summary>Die Seite abrufen und den Rückruf des Steuerelements ziel senden, wie ihn die Seite im Browser nach dem Laden auslöst.</summary>
+    Private Shared Function Rueckruf(url As String, cookies As CookieContainer, ziel As String) As String
+        Dim seite = Text(Abrufen(url, cookies))
+        Dim felder = VersteckteFelder(seite)
+        felder("__CALLBACKID") = Regex.Match(seite, "[\w$]*\$" & ziel).Value
+        felder("__CALLBACKPARAM") = ""
+        Return Text(Absenden(url, cookies, felder))
+    End Function
+
     <Fact>
     Public Sub AnmeldungFuehrtZumKalenderMitDenEigenenEintraegen()
         Testdatenbank.Mitarbeiter(2601, "Wiebke", "pw", winusername:="wiebke")
@@ -103,7 +112,17 @@ Public Class WebseitenTests
             ' Ebenso fragt die Auswertung der ersten Sitzung deren Einträge ab.
             Zuruecksenden(basis & "Default.aspx", cookies, "DashboardListe", "0").Close()
             Zuruecksenden(basis & "WebForm1.aspx", cookies, "", "").Close()
-            Assert.Contains("stempel.BenutzerID = 2601 ", File.ReadAllText(Path.Combine(seite, "App_Data", "Auswertungen", "Einzelnachweis.xml")))
+            Assert.Contains("stempel.BenutzerID = 2601 ", File.ReadAllText(Path.Combine(seite, "App_Data", "Auswertungen", "2601", "Einzelnachweis.xml")))
+            ' Richtet danach ein anderer dieselbe Auswertung ein, bleibt die Vorlage, wie sie ist, und die Abfrage der ersten Sitzung die ihre.
+            Dim kai As New CookieContainer
+            Anmelden(basis, kai, "kai", "pw2").Close()
+            Zuruecksenden(basis & "Default.aspx", kai, "DashboardListe", "0").Close()
+            Zuruecksenden(basis & "WebForm1.aspx", kai, "", "").Close()
+            Assert.Equal(File.ReadAllText(Path.Combine(p3, "src", "App_Data", "Auswertungen", "Einzelnachweis.xml")), File.ReadAllText(Path.Combine(seite, "App_Data", "Auswertungen", "Einzelnachweis.xml")))
+            Assert.Contains("stempel.BenutzerID = 2601 ", File.ReadAllText(Path.Combine(seite, "App_Data", "Auswertungen", "2601", "Einzelnachweis.xml")))
+            Dim dashboard = Rueckruf(basis & "WebForm1.aspx", cookies, "ASPxDashboardViewer1")
+            Assert.Contains("<td>Wiebke</td>", dashboard)
+            Assert.DoesNotContain("<td>Kai</td>", dashboard)
         Finally
             ' start.sh wird zu nginx; dessen Kinder sind fastcgi-mono-server4 und die nginx-Arbeiter.
             Dim kinder = Process.Start(New ProcessStartInfo("pgrep", $"-P {host.Id}") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
