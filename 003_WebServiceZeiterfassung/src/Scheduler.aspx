@@ -3,7 +3,7 @@
 <asp:Content ContentPlaceHolderID="ContentPlaceHolder1" runat="server">
     <asp:SqlDataSource ID="CarsSchedulingDataSource" runat="server" ConnectionString="<%$ ConnectionStrings:dbconnection %>"
         SelectCommand="SELECT s.ID, s.Datum, s.Datum_End, ISNULL(g.Bezeichnung, 'Ein-/Ausgestempelt') AS Bezeichnung, s.notiz FROM stempel s LEFT JOIN grund g ON g.ID = s.Grund WHERE s.BenutzerID = @BenutzerID AND s.status != 2"
-        InsertCommand="INSERT INTO stempel (BenutzerID, Datum, Datum_End, Grund, sichtbar, notiz) VALUES (@BenutzerID, @Datum, @Datum_End, 0, 1, @notiz)">
+        InsertCommand="INSERT INTO stempel (BenutzerID, Datum, Datum_End, Grund, sichtbar, notiz) VALUES (@BenutzerID, @Datum, @Datum_End, 0, 1, @notiz); SELECT @ID = SCOPE_IDENTITY()">
         <SelectParameters>
             <asp:Parameter Name="BenutzerID" Type="Int32" />
         </SelectParameters>
@@ -12,6 +12,7 @@
             <asp:Parameter Name="Datum" Type="DateTime" />
             <asp:Parameter Name="Datum_End" Type="DateTime" />
             <asp:Parameter Name="notiz" Type="String" />
+            <asp:Parameter Name="ID" Direction="Output" Type="Int32" Size="10" />
         </InsertParameters>
     </asp:SqlDataSource>
     <dxwschs:ASPxScheduler ID="ASPxScheduler1" runat="server" AppointmentDataSourceID="CarsSchedulingDataSource" OnAppointmentRowInserted="ASPxScheduler1_AppointmentRowInserted">

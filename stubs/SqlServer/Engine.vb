@@ -7,6 +7,8 @@ Namespace SqlServerStandIn
         Private pg As NpgsqlConnection
         Private fmtOnly, browse As Boolean
         Private inProc As Boolean
+        Private outs As New Dictionary(Of String, Integer)
+        Private ReadOnly assigned As New Dictionary(Of String, Object())(StringComparer.OrdinalIgnoreCase)
         Private ReadOnly cols As New Dictionary(Of String, Object())
         Private Shared ReadOnly Prepared As New HashSet(Of String)
 
@@ -103,13 +105,18 @@ CREATE OR REPLACE FUNCTION mssql_standin_2() RETURNS int LANGUAGE sql AS 'SELECT
             Return w.ToArray()
         End Function
 
-        ''' <summary>Runs a batch (or the statement of sp_executesql with its parameters).</summary>
-        Public Function Batch(text As String, Optional pars As Dictionary(Of String, Object) = Nothing) As Byte()
+        ''' <summary>Runs a batch (or the statement of sp_executesql with its parameters; output parameters by name and ordinal).</summary>
+        Public Function Batch(text As String, Optional pars As Dictionary(Of String, Object) = Nothing, Optional outPars As Dictionary(Of String, Integer) = Nothing) As Byte()
             Dim w As New Tokens
             inProc = pars IsNot Nothing
+            outs = If(outPars, New Dictionary(Of String, Integer)) : assigned.Clear()
             Try
                 Run(Tokenize(text, pars), w)
-                If inProc Then w.ReturnStatus(0) : w.Done(0, 0, 0, &HFE) Else w.Done(0, 0, 0)
+                If inProc Then w.ReturnStatus(0)
+                For Each a In assigned
+                    w.ReturnValue(outs(a.Key), a.Key) : TypeInfo(w, CStr(a.Value(1)), 0) : WriteValue(w, CStr(a.Value(1)), 0, a.Value(0))
+                Next
+                If inProc Then w.Done(0, 0, 0, &HFE) Else w.Done(0, 0, 0)
             Catch ex As Exception
                 Dim pe = TryCast(ex, PostgresException)
                 Dim codes As New Dictionary(Of String, Integer) From {{"42P01", 208}, {"42703", 207}, {"23505", 2627}, {"42P04", 1801}, {"23502", 515},
@@ -211,6 +218,13 @@ CREATE OR REPLACE FUNCTION mssql_standin_2() RETURNS int LANGUAGE sql AS 'SELECT
                 End If
                 w.Done(more, 0, 0, doneTok)
             ElseIf kw = "BEGIN" OrElse kw = "COMMIT" OrElse kw = "ROLLBACK" OrElse kw = "GO" OrElse kw = "PRINT" Then
+                w.Done(more, 0, 0, doneTok)
+            ElseIf kw = "SELECT" AndAlso st.Count > 2 AndAlso st(1).Kind = "v"c AndAlso st(2).Text = "=" AndAlso outs.ContainsKey(st(1).Text) Then
+                ' SELECT @p = expr into an output parameter: no result set, the value goes back after the batch
+                lastPg = Translate(st.Take(1).Concat(st.Skip(3)).ToList())(0)
+                Using cmd As New NpgsqlCommand(lastPg, pg), r = cmd.ExecuteReader()
+                    If r.Read() Then assigned(st(1).Text) = {r.GetValue(0), TdsKind(r.GetDataTypeName(0), {r.GetValue(0)})}
+                End Using
                 w.Done(more, 0, 0, doneTok)
             Else
                 If kw = "SELECT" Then st = InKeyOrder(st)
@@ -366,17 +380,7 @@ CREATE OR REPLACE FUNCTION mssql_standin_2() RETURNS int LANGUAGE sql AS 'SELECT
                 Dim o = origins(i)
                 Dim flags = If(o Is Nothing, 1, If(CBool(o(2)), &H11, 9))
                 w.W.Write(0) : w.W.Write(CUShort(flags))
-                Select Case kinds(i)
-                    Case "int", "smallint", "bigint" : w.W.Write(New Byte() {&H26, CByte(If(kinds(i) = "int", 4, If(kinds(i) = "smallint", 2, 8)))})
-                    Case "bit" : w.W.Write(New Byte() {&H68, 1})
-                    Case "float" : w.W.Write(New Byte() {&H6D, 8})
-                    Case "decimal" : w.W.Write(New Byte() {&H6C, 17, 38, CByte(scales(i))})
-                    Case "datetime" : w.W.Write(New Byte() {&H6F, 8})
-                    Case "date" : w.W.Write(CByte(&H28))
-                    Case "time" : w.W.Write(New Byte() {&H29, 7})
-                    Case "varbinary" : w.W.Write(CByte(&HA5)) : w.W.Write(UShort.MaxValue)
-                    Case Else : w.W.Write(CByte(&HE7)) : w.W.Write(UShort.MaxValue) : w.W.Write(Tokens.Collation)
-                End Select
+                TypeInfo(w, kinds(i), scales(i))
                 w.BStr(If(rs.Names(i).StartsWith(NoName), "", rs.Names(i)))
             Next
             If browse Then
@@ -406,6 +410,20 @@ CREATE OR REPLACE FUNCTION mssql_standin_2() RETURNS int LANGUAGE sql AS 'SELECT
                     WriteValue(w, kinds(i), scales(i), row(i))
                 Next
             Next
+        End Sub
+
+        Private Shared Sub TypeInfo(w As Tokens, kind As String, scale As Integer)
+            Select Case kind
+                Case "int", "smallint", "bigint" : w.W.Write(New Byte() {&H26, CByte(If(kind = "int", 4, If(kind = "smallint", 2, 8)))})
+                Case "bit" : w.W.Write(New Byte() {&H68, 1})
+                Case "float" : w.W.Write(New Byte() {&H6D, 8})
+                Case "decimal" : w.W.Write(New Byte() {&H6C, 17, 38, CByte(scale)})
+                Case "datetime" : w.W.Write(New Byte() {&H6F, 8})
+                Case "date" : w.W.Write(CByte(&H28))
+                Case "time" : w.W.Write(New Byte() {&H29, 7})
+                Case "varbinary" : w.W.Write(CByte(&HA5)) : w.W.Write(UShort.MaxValue)
+                Case Else : w.W.Write(CByte(&HE7)) : w.W.Write(UShort.MaxValue) : w.W.Write(Tokens.Collation)
+            End Select
         End Sub
 
         Private Shared Sub WriteValue(w As Tokens, kind As String, scale As Integer, v As Object)

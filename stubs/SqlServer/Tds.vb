@@ -163,10 +163,10 @@ Namespace SqlServerStandIn
             Dim nameLen = r.U16()
             Dim proc = If(nameLen = &HFFFF, "#" & r.U16(), r.Str(nameLen))
             r.U16()
-            Dim pars As New List(Of KeyValuePair(Of String, Object))
+            Dim pars As New List(Of KeyValuePair(Of String, Object)), outs As New Dictionary(Of String, Integer)(StringComparer.OrdinalIgnoreCase)
             While r.Pos < m.Length
                 Dim name = r.Str(r.U8())
-                r.U8()
+                If (r.U8() And 1) = 1 Then outs(name) = pars.Count ' output parameter (by reference): name -> ordinal
                 pars.Add(New KeyValuePair(Of String, Object)(name, r.Value()))
             End While
             If proc <> "#10" AndAlso proc.ToLower() <> "sp_executesql" Then
@@ -176,9 +176,9 @@ Namespace SqlServerStandIn
             End If
             Dim values As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
             For Each p In pars.Skip(2)
-                values(p.Key) = p.Value
+                If Not outs.ContainsKey(p.Key) Then values(p.Key) = p.Value
             Next
-            Return eng.Batch(CStr(pars(0).Value), values)
+            Return eng.Batch(CStr(pars(0).Value), values, outs)
         End Function
     End Class
 
@@ -359,6 +359,10 @@ Namespace SqlServerStandIn
         End Sub
         Public Sub ReturnStatus(v As Integer)
             W.Write(CByte(&H79)) : W.Write(v)
+        End Sub
+        ' RETURNVALUE of an output parameter up to its TYPE_INFO (status 1, user type 0, flags 0).
+        Public Sub ReturnValue(ordinal As Integer, name As String)
+            W.Write(CByte(&HAC)) : W.Write(CUShort(ordinal)) : BStr(name) : W.Write(CByte(1)) : W.Write(0) : W.Write(CUShort(0))
         End Sub
         Public Sub Plp(b() As Byte)
             If b Is Nothing Then W.Write(ULong.MaxValue) : Return

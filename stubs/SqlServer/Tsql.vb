@@ -275,6 +275,7 @@ Namespace SqlServerStandIn
             Select Case name
                 Case "isnull" : Return "coalesce(" & String.Join(", ", Args(inner)) & ")"
                 Case "getdate", "sysdatetime" : Return "localtimestamp(2)"
+                Case "scope_identity" : Return "lastval()"
                 Case "dateadd" : Return $"dateadd({Unit(a(0))}, {Join(Xl(a(1)))}, {DateArg(a(2))})"
                 Case "datediff" : Return $"datediff({Unit(a(0))}, {DateArg(a(1))}, {DateArg(a(2))})"
                 Case "datepart" : Return $"datepart({Unit(a(0))}, {DateArg(a(1))})"

@@ -109,6 +109,15 @@ Public Class WebseitenTests
             Dim kalender = Text(Abrufen(basis & "Scheduler.aspx", cookies))
             Assert.Contains("<td>Webtermin</td>", kalender)
             Assert.DoesNotContain("<td>Kaitermin</td>", kalender)
+            ' Ein neuer Termin aus dem Kalender wird gespeichert und dort angezeigt.
+            Dim formular = Text(Abrufen(basis & "Scheduler.aspx", cookies))
+            Dim felder = VersteckteFelder(formular), planer = Regex.Match(formular, "name=""([\w$]*)\$start""").Groups(1).Value
+            felder(planer & "$start") = Date.Today.ToString("yyyy-MM-dd") & "T12:00"
+            felder(planer & "$end") = Date.Today.ToString("yyyy-MM-dd") & "T13:00"
+            felder(planer & "$description") = "Neuer Webtermin"
+            felder(planer) = "Einfügen"
+            Absenden(basis & "Scheduler.aspx", cookies, felder).Close()
+            Assert.Contains("<td>Neuer Webtermin</td>", Text(Abrufen(basis & "Scheduler.aspx", cookies)))
             ' Ebenso fragt die Auswertung der ersten Sitzung deren Einträge ab.
             Zuruecksenden(basis & "Default.aspx", cookies, "DashboardListe", "0").Close()
             Zuruecksenden(basis & "WebForm1.aspx", cookies, "", "").Close()
