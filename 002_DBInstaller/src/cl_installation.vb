@@ -104,7 +104,7 @@ Public Class cl_installation
                             benendet = True
                         End If
                     Loop
-                    If proz2.ExitCode <> 0 AndAlso proz2.ExitCode <> 3010 AndAlso proz2.ExitCode <> 1641 Then Throw New Exception("msiexec endete mit Fehlercode " & proz2.ExitCode)
+                    PruefeExitcode(proz2, "msiexec")
                     cl_datei.WriteFile(Date.Now & ":   " & "Installation Codemeter war erfolgreich")
                     label_ausgabe(sender, "Installation von " & labeltext & " war erfolgreich", Color.Green)
 
@@ -121,6 +121,14 @@ Public Class cl_installation
             sender.Controls.RemoveByKey(labeltext)
             label_ausgabe(sender, Dateiname, Color.Red)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Throws when the installer ended with an error code, so the caller's failure branch runs.
+    ''' 0 is success, as are msiexec's 3010 and 1641 (success, restart needed or started).
+    ''' </summary>
+    Private Shared Sub PruefeExitcode(prozess As System.Diagnostics.Process, name As String)
+        If prozess.ExitCode <> 0 AndAlso prozess.ExitCode <> 3010 AndAlso prozess.ExitCode <> 1641 Then Throw New Exception(name & " endete mit Fehlercode " & prozess.ExitCode)
     End Sub
 
     Public WithEvents bgw As New BackgroundWorker()
@@ -236,7 +244,7 @@ Public Class cl_installation
                 Dim benendet As Boolean = False
                 proz.StandardOutput.ReadToEnd()
                 proz.WaitForExit()
-                If proz.ExitCode <> 0 AndAlso proz.ExitCode <> 3010 AndAlso proz.ExitCode <> 1641 Then Throw New Exception(pfad & " endete mit Fehlercode " & proz.ExitCode)
+                PruefeExitcode(proz, pfad)
                 Application.DoEvents()
                 If label_ausgabe1 = True Then
                     bgw.ReportProgress(2, Dateiname)
